@@ -537,6 +537,8 @@ Public Class MultiModelEditControl
                 End Select
             End If
 
+            AddHandler EditControl.AfterDataLoaded, AddressOf EditControl_AfterDataLoaded
+
             ' This passes on a manager assigned before the editor existed.
             SetMetaEditManagerForControl()
 
