@@ -5,7 +5,7 @@ Public Class NoteLabel
     ''' The getter parses this text back with DateTime.Parse, so it must stay parseable in the
     ''' current culture.
     ''' </summary>
-    Private m_dateLabel As String = "6/27/2008 12:00 AM"
+    Private m_dateLabel As String = New DateTime(2008, 6, 27).ToString
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -32,6 +32,7 @@ Public Class NoteLabel
         End Get
         Set(ByVal value As DateTime)
             m_dateLabel = value.ToString
+            Me.Invalidate()
         End Set
     End Property
 
