@@ -94,10 +94,11 @@ Public Class PDFViewerControl
             ' use XPS so users who view via browser don't see the browser controls - they can just use the controls inside the XPS
             Dim tempPDFFilePath As String = GetFileNameForPDFFile()
             Dim fi As IO.FileInfo = New IO.FileInfo(tempPDFFilePath)
-            Dim fs As FileStream = fi.Create()
-            fs.Write(fileBytes, 0, fileBytes.Length)
-            fs.Flush()
-            fs.Close()
+            Using fs As FileStream = fi.Create()
+                fs.Write(fileBytes, 0, fileBytes.Length)
+                fs.Flush()
+                fs.Close()
+            End Using
             Return tempPDFFilePath
         Catch ex As Exception
             WebBrowser1.DocumentText = "<font color='red'>Unable to generate preview: <p>" & ex.Message & _
@@ -118,15 +119,22 @@ Public Class PDFViewerControl
         Return fileName
     End Function
 
+    Private Delegate Sub InvokeNavigate(ByVal filePath As String)
     Private Sub DoNavigate(ByVal filePath As String)
         If WebBrowser1.IsDisposed Then Return
+        If WebBrowser1.InvokeRequired Then
+            WebBrowser1.Invoke(New InvokeNavigate(AddressOf DoNavigate), filePath)
+            Return
+        End If
 
         WebBrowser1.Navigate(filePath)
 
         ' The previous file is queued only after navigating away from it. The current file stays
         ' on disk so OpenFileInExternalWindow can still open it.
         If (m_CurrentFilePath IsNot Nothing) Then
-            m_FilesMarkedForDeletionList.Add(m_CurrentFilePath)
+            SyncLock m_FilesMarkedForDeletionList
+                m_FilesMarkedForDeletionList.Add(m_CurrentFilePath)
+            End SyncLock
         End If
         m_CurrentFilePath = filePath
 
@@ -145,22 +153,26 @@ Public Class PDFViewerControl
 
         ' Runs backwards so RemoveAt does not shift entries not yet visited. A file that fails to
         ' delete stays in the list and is retried on the next cleanup.
-        For i = m_FilesMarkedForDeletionList.Count - 1 To 0 Step -1
-            Try
-                Dim fileName As String = m_FilesMarkedForDeletionList(i)
-                If File.Exists(fileName) Then
-                    File.Delete(fileName)
-                End If
-                m_FilesMarkedForDeletionList.RemoveAt(i)
-            Catch ex As Exception
-                If DebugMode Then LogException(New Exception("PDF Viewer Control: Error while trying to delete the temporary file. This message will only be displayed in DEBUG mode. ", ex))
-            End Try
-        Next
+        SyncLock m_FilesMarkedForDeletionList
+            For i = m_FilesMarkedForDeletionList.Count - 1 To 0 Step -1
+                Try
+                    Dim fileName As String = m_FilesMarkedForDeletionList(i)
+                    If File.Exists(fileName) Then
+                        File.Delete(fileName)
+                    End If
+                    m_FilesMarkedForDeletionList.RemoveAt(i)
+                Catch ex As Exception
+                    If DebugMode Then LogException(New Exception("PDF Viewer Control: Error while trying to delete the temporary file. This message will only be displayed in DEBUG mode. ", ex))
+                End Try
+            Next
+        End SyncLock
     End Sub
 
     Private Sub PDFViewerControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' delete any files associated with this control
-        m_FilesMarkedForDeletionList.Add(m_CurrentFilePath)
+        SyncLock m_FilesMarkedForDeletionList
+            m_FilesMarkedForDeletionList.Add(m_CurrentFilePath)
+        End SyncLock
         DoCleanup()
     End Sub
 
