@@ -437,10 +437,15 @@ Public Class ReportGridControl
             m_ReportMenuModel = value
 
             If m_reportListControl IsNot Nothing Then
-                ' The events bound in BindReportListControlEvents stay attached to the view model
-                ' that was current when they were bound. Assigning a new model here does not
-                ' rebind them.
+                ' The events bound in BindReportListControlEvents are moved from the old view model
+                ' to the new one.
+                If m_reportListControl.ViewModel IsNot Nothing Then
+                    UnbindReportListControlEvents()
+                End If
                 m_reportListControl.ViewModel = value
+                If value IsNot Nothing Then
+                    BindReportListControlEvents()
+                End If
             End If
         End Set
     End Property
