@@ -2,11 +2,12 @@ Public Class RoundButton
 
     Protected Overrides Sub OnPaint(ByVal pevent As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(pevent)
-        Dim path As New System.Drawing.Drawing2D.GraphicsPath
+        Using path As New System.Drawing.Drawing2D.GraphicsPath
         Dim g As Graphics = pevent.Graphics
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         ' The button is clipped to a 17-pixel circle, and only that area draws and takes clicks.
         path.AddEllipse(1, 1, 17, 17)
-        Me.Region = New Region(path)
+        If Me.Region Is Nothing Then Me.Region = New Region(path)
+        End Using
     End Sub
 End Class
