@@ -410,7 +410,7 @@ Public Class SwitchArgumentIndex
     ''' </summary>
     Public Function GetLookupValue(ByVal ddTblName As String, ByVal value As Object) As Object
         If m_lookupData.Tables.Contains(ddTblName) Then
-            Dim addedRows() As DataRow = m_lookupData.Tables(ddTblName).Select(String.Format("{0}='{1}'", "ValueKEY", value))
+            Dim addedRows() As DataRow = m_lookupData.Tables(ddTblName).Select(String.Format("{0}='{1}'", "ValueKEY", Convert.ToString(value).Replace("'", "''")))
             If addedRows IsNot Nothing AndAlso addedRows.Length > 0 Then
                 value = addedRows(0).Item("DataVALUE")
             End If
@@ -426,7 +426,7 @@ Public Class SwitchArgumentIndex
         ' same way in any table.
         Dim dropDownTable As String = Displays.DropDownTableName(fieldName)
         If m_lookupData.Tables.Contains(dropDownTable) Then
-            Dim addedRows() As DataRow = m_lookupData.Tables(dropDownTable).Select(String.Format("{0}='{1}'", "ValueKEY", val))
+            Dim addedRows() As DataRow = m_lookupData.Tables(dropDownTable).Select(String.Format("{0}='{1}'", "ValueKEY", Convert.ToString(val).Replace("'", "''")))
             If addedRows IsNot Nothing AndAlso addedRows.Length > 0 Then
                 val = addedRows(0).Item("DataVALUE")
             End If
