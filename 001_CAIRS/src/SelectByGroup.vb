@@ -71,7 +71,7 @@ Public Class SelectByGroup
     End Sub
 
     Protected Function GetLongestTextLength(ByVal table As DataTable, ByVal columnName As String) As Integer
-        Dim g As Graphics = Me.groupComboBox.CreateGraphics()
+        Using g As Graphics = Me.groupComboBox.CreateGraphics()
         Dim maxLength As Integer = 0
         For Each row As DataRow In table.Rows
             Dim tempSize As SizeF = g.MeasureString(row(columnName).ToString(), groupComboBox.Font)
@@ -83,6 +83,7 @@ Public Class SelectByGroup
         ' The 25 pixels are padding beyond the widest text. For example, a widest item of 170.4 px
         ' gives 170 + 25 = 195. An empty table gives 25.
         Return maxLength + 25
+        End Using
     End Function
     ''' <summary>
     ''' Name of the table to search in GridSearchControl
