@@ -56,7 +56,7 @@ Public Class ServerObjectStorage
         End Sub
 
         Public Overrides Sub Remove(key As String)
-            Dim ms = New ModelState("ObjStorage.SELECT")
+            Dim ms = New ModelState("ObjStorage.DELETE")
             ms.HashTable("ValueKEY") = key
             If m_IsAsync Then
                 WinController.TransferControlAsync(ms, m_CallBack)
