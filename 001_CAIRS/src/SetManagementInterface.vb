@@ -116,8 +116,7 @@ Public Class SetManagementInterface
         End If
         Me.LoadDevice()
         ' These two are attached only after LoadDevice. ClickButton, reached from
-        ' SelectedAppearanceChanged, walks _physicalButtons, which would throw while it is still
-        ' Nothing.
+        ' SelectedAppearanceChanged, walks _physicalButtons, which LoadDevice builds.
         AddHandler configuredSet.SelectedAppearanceChanged, AddressOf configuredSet_SelectedAppearanceChanged
         AddHandler configuredSet.ButtonTextChanged, AddressOf configuredSet_ButtonTextChanged
         Me.Invalidate()
@@ -446,13 +445,15 @@ Public Class SetManagementInterface
     Public Sub ClickButton(ByVal btnNumber As Int32, ByVal btnType As SetTypeButton.ButtonType)
         Dim appearance As ButtonAppearance = Me.configuredSet.GetButtonAppearance(btnNumber, btnType)
         Dim x, y As Int32
-        For Each entry As ButtonDescriptor In Me._physicalButtons
-            If entry.ButtonGUID = appearance.ButtonGuid Then
-                x = entry.Left
-                y = entry.Top
-                Exit For
-            End If
-        Next
+        If Me._physicalButtons IsNot Nothing Then
+            For Each entry As ButtonDescriptor In Me._physicalButtons
+                If entry.ButtonGUID = appearance.ButtonGuid Then
+                    x = entry.Left
+                    y = entry.Top
+                    Exit For
+                End If
+            Next
+        End If
         ' Select the application and redraw (except in the form)
         Me.configuredSet.SelectedAppearance = appearance
         Me.SelectedAppearance = appearance
@@ -512,8 +513,9 @@ Public Class SetManagementInterface
         ' positions the shortened text.
         Dim textSize As SizeF = g.MeasureString(ba.ToString(), m_font)
         Dim text As String = Me.GetTruncatedString(g, ba.ToString, textSize, bd, ba)
-        Dim textBrush As SolidBrush = New SolidBrush(bd.ButtonFontColor)
-        g.DrawString(text, m_font, textBrush, Me.GetLocation(g, New Point(bd.Left, bd.Top), bd.ButtonAlignment, text, New Size(bd.Width, bd.Height), textSize))
+        Using textBrush As SolidBrush = New SolidBrush(bd.ButtonFontColor)
+            g.DrawString(text, m_font, textBrush, Me.GetLocation(g, New Point(bd.Left, bd.Top), bd.ButtonAlignment, text, New Size(bd.Width, bd.Height), textSize))
+        End Using
     End Sub
 
     Private Function GetLocation(g As Graphics, topLeft As Point, align As SetTypeButton.TextAlignment, text As String, btnSize As Size, textSize As SizeF) As Point
