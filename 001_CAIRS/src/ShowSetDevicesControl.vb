@@ -150,6 +150,8 @@ Public Class ShowSetDevicesControl
                 'cannot verify what is deleted
             ElseIf row(deleteDateCaption) Is DBNull.Value Then
                 'the value is ok as Null.  Do nothing.
+            ElseIf row(installDateCaption) Is DBNull.Value Then
+                'no install date to compare against.  Do nothing.
             ElseIf CType(row(deleteDateCaption), Date) < CType(row(installDateCaption), Date) Then
                 If showError Then
                     DisplayMessage.ShowMessage("Delete date cannot be earlier then Install Date.", MsgBoxStyle.Information, Nothing)
