@@ -48,7 +48,7 @@ Public Class SimpleDropdown
         _sourceList.Clear()
         ' A blank first entry lets the cell be cleared; its value is the default of the key
         ' column's type, e.g. Guid.Empty for Guid or 0 for Integer.
-        _sourceList.Add(New ListItem With {.Value = Activator.CreateInstance(source.Columns("ValueKEY").DataType), .Display = String.Empty})
+        _sourceList.Add(New ListItem With {.Value = If(source.Columns("ValueKEY").DataType Is GetType(String), CType(String.Empty, Object), Activator.CreateInstance(source.Columns("ValueKEY").DataType)), .Display = String.Empty})
         For Each row As DataRow In source.Rows
             ' Reading fields of a deleted row throws, so those rows are skipped.
             If row.RowState = DataRowState.Deleted Then Continue For
@@ -129,13 +129,16 @@ Public Class SimpleDropdown
 
     Public Function GetText(dataValue As Object, ByRef index As Integer) As String Implements IValueList.GetText
         Dim list() As ListItem = GetListArray()
-        ' DBNull is matched as Guid.Empty, so an empty cell maps to the blank first item when the
-        ' keys are Guids.
-        If dataValue Is DBNull.Value Then dataValue = Guid.Empty
+        ' DBNull is matched as the blank first item's value, so an empty cell maps to that item.
+        If dataValue Is DBNull.Value Then dataValue = If(_sourceList.Count > 0, _sourceList(0).Value, CType(Guid.Empty, Object))
 
 
-        ' First throws when no item matches the value.
-        Dim matchedItem As ListItem = list.Where(Function(i) CType(i.Value, IComparable).CompareTo(dataValue) = 0).First
+        ' Nothing is returned, with index -1, when no item matches the value.
+        Dim matchedItem As ListItem = list.Where(Function(i) CType(i.Value, IComparable).CompareTo(dataValue) = 0).FirstOrDefault
+        If matchedItem Is Nothing Then
+            index = -1
+            Return Nothing
+        End If
         ' Now, set the index.
         index = Array.IndexOf(list, matchedItem)
 
@@ -150,7 +153,11 @@ Public Class SimpleDropdown
     Public Function GetValue(text As String, ByRef index As Integer) As Object Implements IValueList.GetValue
         Dim list() As ListItem = GetListArray()
         ' Takes the first item whose text contains the given text, not necessarily an exact match.
-        Dim matchedItem As ListItem = list.Where(Function(i) i.Display.Contains(text)).First
+        Dim matchedItem As ListItem = list.Where(Function(i) i.Display.Contains(text)).FirstOrDefault
+        If matchedItem Is Nothing Then
+            index = -1
+            Return Nothing
+        End If
         index = Array.IndexOf(list, matchedItem)
         Return matchedItem.Value
     End Function
@@ -159,7 +166,11 @@ Public Class SimpleDropdown
         Dim list() As ListItem = GetListArray()
         ' Only items after beginAtIndex are considered, so a search can continue past an earlier
         ' hit.
-        Dim matchedItem As ListItem = list.Where(Function(i) i.Display.Contains(text) AndAlso Array.IndexOf(list, i) > beginAtIndex).First
+        Dim matchedItem As ListItem = list.Where(Function(i) If([partial], i.Display.Contains(text), i.Display = text) AndAlso Array.IndexOf(list, i) > beginAtIndex).FirstOrDefault
+        If matchedItem Is Nothing Then
+            index = -1
+            Return Nothing
+        End If
         index = Array.IndexOf(list, matchedItem)
         Return matchedItem.Value
     End Function
