@@ -216,6 +216,7 @@ Const mc_HeaderWidth As Integer = 85
     Public Sub LoadData()
         ClearSearchManager()
 
+        ObjectHelper.DisposeExistingObject(m_treeSiteList)
         m_treeSiteList = New UniqueGridTreeController(Me.grdSite.UltraGrid, Me.SiteListActionSet)
         m_treeSiteList.UseLoadOnDemand = False
         m_treeSiteList.LoadData()
@@ -377,7 +378,7 @@ Const mc_HeaderWidth As Integer = 85
         Dim treeNode As ZenleMexBand = Me.m_treeSiteList.PrimaryBand
         ' Create a child band before loading data, since
         ' we may load all levels of child data.
-        Dim maxLevel As Int32 = treeNode.GetAllChildBands.Count
+        Dim maxLevel As Int32 = Me.MaximumSiteLevel.Value - Me.MinimumSiteLevel.Value
 
         For i As Int32 = 1 To maxLevel ' Create the maximum nested levels
             'Load the child bands
