@@ -64,8 +64,11 @@ Public Class SpeedDialGroupManagment
 
         memberGuid = CType(e.Row.Item(SpdMemSchema.Fn(SpeedDialGroupMember.Fields.Guid, False)), Guid)
 
-        ' First throws unless a request exists for this member. AddMember and DeleteMember are the
-        ' places that create one.
+        ' AddMember and DeleteMember create a request for their member; a row loaded from the
+        ' database gets one here on its first edit.
+        If Not MemberRequest.Any(Function(m) m.Value = memberGuid) Then
+            _memRequest.Add(Guid.NewGuid(), memberGuid)
+        End If
         speedDialGroupMemberGuid = MemberRequest.Where(Function(m) m.Value = memberGuid).First().Key
         confSet.SetScriptFieldToValue(SpdMemSchema.TableName, e.Column.ColumnName, e.ProposedValue, e.ProposedValue, confSet.PrimaryKey, Unique.DTO.Table.SetTypeButton.ButtonType.Empty, False, False, False, "", Unique.CAIRS.Common.Schema.SwitchScriptTableAssoc.DataRowState.ScriptUpdate, True,
                                       speedDialGroupMemberGuid)
