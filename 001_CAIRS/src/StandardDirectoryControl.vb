@@ -104,6 +104,12 @@ Public Class StandardDirectoryControl
 
         ' The existing directory object is kept until the result arrives. Only its number is
         ' overwritten, so a failed load can find and mark it.
+        If whichButton.Data.Directory Is Nothing Then
+            Dim l_directory As New DirectoryDataModel()
+            l_directory.IsLoading = True
+            l_directory.DTO = New Unique.DTO.Table.StandardDirectory.DTOBasic()
+            whichButton.Data.Directory = l_directory
+        End If
         whichButton.Data.Directory.DTO.StandardDirectoryNumber = mc_StatusLoading
         UpdateStandardButtonDirectoryAsync(whichButton, l_SelectDataResponse.RecordGuid, False)
 
