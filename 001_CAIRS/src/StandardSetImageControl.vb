@@ -149,6 +149,7 @@ Public Class StandardSetImageControl
 
             If e.Exception IsNot Nothing Then
                 'This can happen when we switch from one set type to another quickly
+                If e.HashTable("GUID") IsNot Nothing AndAlso CurrentSetTypeGuid <> Unique.Utilities.GuidHelper.ObjectToGuid(e.HashTable("GUID")) Then Return
                 ViewModel.ImageException = e.Exception
                 Return
             End If
