@@ -97,8 +97,11 @@ Public Class StartupManager
 
 
                 ' FinishStartup can return without creating the main form if the warning is
-                ' declined. The admin checks and startup events below still run in that case.
+                ' declined. The admin checks and startup events below are skipped in that case.
                 FinishStartup()
+                If m_frmMain Is Nothing Then
+                    Exit Sub
+                End If
 
                 If Not ApplicationData.Privileges Is Nothing Then
                     If ApplicationData.Privileges.IsSystemAdministrator Then
@@ -307,6 +310,10 @@ Public Class StartupManager
     ''' the deserialized dictionary.
     ''' </summary>
     Private Sub LoadSchemaMetadataComplete(ByVal sender As Object, ByVal e As ModelState)
+        If e.Exception IsNot Nothing Then
+            FrmCoreProgressNotification.ShowForError(New ApplicationException("Failed to load metadata.  Some systems may be unavailable, such as Global Report creation.", e.Exception))
+            Return
+        End If
         Dim jsonAllSchema As String = e.HashTable("JsonData").ToString
 
         Dim definitionsAllSchema As Collections.Concurrent.ConcurrentDictionary(Of String, Unique.Meta.DBSchema.RootDefinition) = Newtonsoft.Json.JsonConvert.DeserializeObject(Of System.Collections.Concurrent.ConcurrentDictionary(Of String, Unique.Meta.DBSchema.RootDefinition))(jsonAllSchema)
