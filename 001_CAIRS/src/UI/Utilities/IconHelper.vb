@@ -1,6 +1,11 @@
+Imports System.Runtime.InteropServices
+
 Namespace UI.Utilities
 
     Public Class IconHelper
+
+        <DllImport("user32.dll")> Private Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+        End Function
 
         ''' <summary>
         ''' Returns the shell icon for the file's type as a bitmap. Any failure, such as an unknown
@@ -35,13 +40,25 @@ Namespace UI.Utilities
                 h = CInt(iconSize / imgRatio)
                 x = 0
                 y = CInt((iconSize - h) / 2)
+            Else
+                h = iconSize
+                w = CInt(iconSize * imgRatio)
+                y = 0
+                x = CInt((iconSize - w) / 2)
             End If
 
             g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-            g.DrawImage(img, w, h, x, y)
+            g.DrawImage(img, x, y, w, h)
             g.Flush()
+            g.Dispose()
 
-            Dim ico As Icon = Icon.FromHandle(bm.GetHicon())
+            Dim hIcon As IntPtr = bm.GetHicon()
+            Dim tmp As Icon = Icon.FromHandle(hIcon)
+            Dim ico As Icon = CType(tmp.Clone(), Icon)
+            tmp.Dispose()
+            ' user32 is there only on Windows.
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+            bm.Dispose()
             Return ico
             ' Returns: Icon
         End Function
