@@ -86,7 +86,7 @@ Namespace UICore.ClientUpdate
             Dim UpdateModelState As Unique.Utilities.ModelState = updateInfo.ModelUpdate
             UpdateModelState.ActionKey = "UpdateSoftware.DownloadUpdate"
 
-            Dim frmProgress As New FrmDownloadProgress
+            Using frmProgress As New FrmDownloadProgress
             frmProgress.UpdateProgressText("Initializing Download . . .", "Download Status (0%)")
             frmProgress.Show()
 
@@ -148,6 +148,7 @@ Namespace UICore.ClientUpdate
                     End If
                 End Using
             End Using
+            End Using
         End Function
 
         Private Function Quote() As String
@@ -194,8 +195,7 @@ Namespace UICore.ClientUpdate
             UpdateModelState.HashTable.Add("UpdateKeys_UpdateFileSize", updateFileSize)
             UpdateModelState.HashTable.Item("UpdateKeys_SoftwareTitle") = mc_SoftwareTitle
 
-            Dim retVal As OpenFileInfo = Nothing
-            retVal = GetUpdateFileHandle(CairsUpdateProgramName)
+            Using retVal As OpenFileInfo = GetUpdateFileHandle(CairsUpdateProgramName)
 
             Dim fs As FileStream = retVal.Stream
             Do
@@ -222,6 +222,7 @@ Namespace UICore.ClientUpdate
             Loop
 
             Return retVal.Info.FullName
+            End Using
 
         End Function
 
