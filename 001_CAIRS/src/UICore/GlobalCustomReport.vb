@@ -44,6 +44,7 @@ Public Class GlobalCustomReport
             ' The checks above ensure schema and translation data are non-empty. So each
             ' callback's own WaitForMetaDataToLoad returns False and does not add to the list
             ' being iterated.
+            LstWait = Nothing
             For Each eachWait In myList
                 eachWait.Invoke()
             Next
@@ -67,9 +68,9 @@ Public Class GlobalCustomReport
         Dim waitMode As Boolean = False
 
         Dim schemaCollection = ApplicationData.MetaSchemaData
-        waitMode = waitMode OrElse Not schemaCollection.Any
+        waitMode = waitMode OrElse schemaCollection Is Nothing OrElse Not schemaCollection.Any
         Dim translationCollection = ApplicationData.MetaTranslationData
-        waitMode = waitMode OrElse Not translationCollection.Any
+        waitMode = waitMode OrElse translationCollection Is Nothing OrElse Not translationCollection.Any
         If waitMode Then
             'add to wait list here
             If LstWait Is Nothing Then LstWait = New List(Of WaitComplete)
