@@ -81,6 +81,14 @@ Namespace UICore.Metadata
 
     Private Sub CategoryLoadCompleted(sender As Object, e As Unique.Utilities.ModelState)
       If e.Exception IsNot Nothing Then
+        DisplayMessage.ShowErrorForm(Nothing, New Exception("Failed to load metadata for export.", e.Exception), Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+        Try
+          For Each filePath As String In m_lstFile
+            System.IO.File.Delete(filePath)
+          Next
+        Catch ex As Exception
+          DisplayMessage.ShowErrorForm(Nothing, New Exception("Failed to delete temporary metadata export files.", ex), Microsoft.SqlServer.MessageBox.ExceptionMessageBoxSymbol.Error, "")
+        End Try
         PerformCleanup()
       Else
         Dim storage As MetaJSONStorage = e.HashTable.Item(Constants.CustomValueKey)
