@@ -13,9 +13,13 @@ Namespace UICore.Metadata
         End If
         TotalFiles = files.Length
         TransferUtil.UpdateProgress("Reading files and starting uploads.")
+        Dim contents(TotalFiles - 1) As String
+        For idx As Integer = 0 To TotalFiles - 1 Step 1
+          contents(idx) = System.IO.File.ReadAllText(files(idx))
+        Next
         For idx As Integer = 0 To TotalFiles - 1 Step 1
           Dim file As String = files(idx)
-          Dim storage As String = System.IO.File.ReadAllText(file)
+          Dim storage As String = contents(idx)
           TransferUtil.TransferDTOListFromRaw(storage, AddressOf ActionCompleted, file)
         Next
 
