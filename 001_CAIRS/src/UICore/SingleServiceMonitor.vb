@@ -172,7 +172,7 @@ Namespace UICore
             m_frmNotify = New FrmCoreServiceMonitor()
             Dim model As Unique.Utilities.ModelState = CreateModel(ProcessKey)
             model.LogAction = False
-            If ManageExceptionIfAny(model.Exception) Then
+            If ManageExceptionIfAny(modelToCheck.Exception) Then
                 Return
             End If
             UpdateProgress("Process request sent.  Waiting for process to start.")
