@@ -257,8 +257,8 @@ Public Class AccountHelper
 
                     If m_IsFilterOrgByAccount Then
                         .HashTable("Filter Organizations By Account") = IsOrganizationFilteredByAccount()
-                        ' The organization list is keyed only by the pay term.
-                        newDropdownValue = varPayTerm.ToString
+                        ' The organization list is keyed by the account and the pay term.
+                        newDropdownValue &= varPayTerm.ToString
                     Else
                         'do not need to call Account Management PROC to get Account Management dropdowns, since filter not active
                         Exit Sub
