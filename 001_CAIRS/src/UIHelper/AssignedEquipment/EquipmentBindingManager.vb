@@ -610,6 +610,12 @@ Public Class EquipmentBindingManager
         RemoveHandler e.TransferCommand.AsyncCommandEnded, AddressOf UpdateDropdownOtherField_AfterLoad
 
         If ManageExceptionAfterLoad(e) Then
+            ' The column was marked as loaded when the request started; clear it so it can be requested again.
+            Dim failedCommand As UpdateStandardDropdownCommand = DirectCast(e.TransferCommand, UpdateStandardDropdownCommand)
+            Dim failedColumn As DataColumn = GetDataColumnForRowAndColumn(failedCommand.TargetRow, failedCommand.ModelState.HashTable("Field_Name").ToString)
+            If failedColumn IsNot Nothing Then
+                Unique.CAIRS.Common.Display.Properties.ColumnDropdownIsPreloaded(failedColumn) = False
+            End If
             Exit Sub
         End If
 
