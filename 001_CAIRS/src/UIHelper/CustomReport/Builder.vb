@@ -63,7 +63,8 @@ Namespace UIHelper.CustomReport
 		Private WithEvents m_generateReportActionManager As Unique.CAIRS.Core.Business.CustomReport.ReportBuilder.ReportActionManager
 		Public Sub GenerateReportAsync()
 			' Each call replaces the manager. WithEvents moves the completion handler to the new
-			' one, and only the latest manager is disposed.
+			' one, and the previous manager is disposed before it is replaced.
+			If m_generateReportActionManager IsNot Nothing Then m_generateReportActionManager.Dispose()
 			m_generateReportActionManager = ReportBuilder.CreateGenerateReportCommandGroup(False)
 			' The progress form is built around the manager before processing starts.
 			Dim frmNotif As New FrmCoreProgressNotification(m_generateReportActionManager)
@@ -71,6 +72,7 @@ Namespace UIHelper.CustomReport
 		End Sub
 		Public Sub GenerateReportTemplateAsync()
 			' True builds the template group, while GenerateReportAsync passes False.
+			If m_generateReportActionManager IsNot Nothing Then m_generateReportActionManager.Dispose()
 			m_generateReportActionManager = ReportBuilder.CreateGenerateReportCommandGroup(True)
 			Dim frmNotif As New FrmCoreProgressNotification(m_generateReportActionManager)
 			m_generateReportActionManager.ProcessGroupAsync()
