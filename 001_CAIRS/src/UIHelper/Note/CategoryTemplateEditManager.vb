@@ -369,6 +369,9 @@ Namespace UIHelper.Note
 		Private Sub CategoryEditManager_NoteCategorySaved(sender As Object, e As CategoryActionEventArgs) Handles CategoryEditManager.NoteCategorySaved
 			' The match is by Guid, and a match is updated in place so editors showing that object
 			' see the change. A Guid that is not found means a new category, which is appended.
+			If Me.CategoryList Is Nothing Then
+				Return
+			End If
 			For Each ctg In Me.CategoryList
 				If ctg.Guid = e.Category.Guid Then
 					ctg.CategoryName = e.Category.CategoryName
