@@ -327,8 +327,8 @@ Namespace UIHelper.Note
 
 			Dim wpfNote As New NoteViewModel(Me)
 			wpfNote.Guid = itemDTO.GUID
-			SetWPFNoteOwnerName(itemDTO, wpfNote)
 			wpfNote.CreatedByName = itemDTO.AuthorName
+			SetWPFNoteOwnerName(itemDTO, wpfNote)
 			wpfNote.CreationDate = itemDTO.NoteDate
 			wpfNote.NoteSubject = itemDTO.Subject
 			wpfNote.NoteText = itemDTO.NoteText
