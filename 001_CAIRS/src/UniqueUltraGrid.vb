@@ -80,7 +80,7 @@ Public Class UniqueUltraGrid
             If TypeOf row.ListObject Is DataRowView Then
                 dr = CType(row.ListObject, DataRowView).Row
             Else
-                dr = CType(row.ListObject, DataRow)
+                dr = TryCast(row.ListObject, DataRow)
             End If
             If Not dr Is Nothing Then
                 ' A deleted DataRow gets only Undelete; every other state gets only Delete.
