@@ -9,6 +9,12 @@ Public Class SwitchRequestProgress
     Public Sub ShowProgress(requestID As Guid, statusCheck As Unique.DTO.Table.SwitchRequest.ProcessStatus, statusMsg As String, callingForm As Form)
         ' A new form is created for each call. Handlers are attached before ShowDialog so no event
         ' raised while the form is open is missed.
+        m_success = False
+        If frm_SwitchProgress IsNot Nothing Then
+            RemoveHandler frm_SwitchProgress.RequestFailed, AddressOf SwitchRequestFailed
+            RemoveHandler frm_SwitchProgress.RequestCompletedSuccessfully, AddressOf SwitchRequestSuccess
+            frm_SwitchProgress.Dispose()
+        End If
         frm_SwitchProgress = New FrmSwitchProgressNew
         AddHandler frm_SwitchProgress.RequestFailed, AddressOf SwitchRequestFailed
         AddHandler frm_SwitchProgress.RequestCompletedSuccessfully, AddressOf SwitchRequestSuccess
