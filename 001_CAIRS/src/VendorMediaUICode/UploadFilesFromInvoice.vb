@@ -74,6 +74,7 @@ Public Class UploadFilesFromInvoice
             Exit Sub
         End If
 
+        Me.IsCancelled = False
         m_frmProgress = New FrmCoreProgressNotification
         AddHandler m_frmProgress.RequestCancel, AddressOf UploadFilesFromInvoiceAsync_RequestCancel
         m_frmProgress.ShowProgress("Initializing upload process ...", True)
