@@ -294,10 +294,11 @@ Public Class WorkCenterFieldControl
     End Sub
     Private Function GetConfigComponentCount(ByVal fldName As String) As String
         Dim tblFields As DataTable = m_dsDataFields.Tables("WorkOrderField")
-        ' An empty field table shows a message, stops in the debugger and leaves the cell blank.
+        ' An empty field table shows a message, stops in an attached debugger and leaves the cell
+        ' blank.
         If tblFields.Rows.Count = 0 Then
             MsgBox("Error loading work center fields, system can not find any.")
-            Stop
+            If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
             Return ""
         End If
         ' The work order is taken from the first field row only.
