@@ -106,9 +106,10 @@ Public Class WorkOrderHelper
       pk.HashTable.Add("GUID", keyValue)
       ' A failed load is shown to the user instead of being thrown.
       Try
-         WinController.TransferControl(pk)
+         If Not WinController.TransferControl(pk) Then Exit Sub
       Catch ex As Exception
          DisplayMessage.ShowMessage("There was an error getting a data record " & dataTableName & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, Nothing)
+         Exit Sub
       End Try
 
       Dim dTable As DataTable = pk.HashTable("DataTable")
