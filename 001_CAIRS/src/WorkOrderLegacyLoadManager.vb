@@ -48,7 +48,7 @@ Public Class WorkOrderLegacyLoadManager
   ''' </summary>
   Public Function LoadComponentRecord(actionKeySelect As String, recordGuid As Guid, componentString As String) As ModelState
     Dim result As ModelState = Nothing
-    Dim blnLoadFromCache As Boolean = DictComponentRecord.TryGetValue(recordGuid, result)
+    Dim blnLoadFromCache As Boolean = Not DisableCache AndAlso DictComponentRecord.TryGetValue(recordGuid, result)
     If Not blnLoadFromCache Then
       result = New ModelState(actionKeySelect)
       result.HashTable.Add("GUID", recordGuid)
