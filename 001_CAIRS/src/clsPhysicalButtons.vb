@@ -385,7 +385,10 @@ Public Class clsPhysicalButtons
         For i As Integer = ds_Buttons.Tables("SetTypeButton").Rows.Count - 1 To 0 Step -1
             If Not ds_Buttons.Tables("SetTypeButton").Rows(i).RowState = DataRowState.Deleted Then
                 If btnGuid = CType(ds_Buttons.Tables("SetTypeButton").Rows(i).Item(SetTypeButton.Fields.GUID.ToString), Guid) Then
+                    Dim delType As Integer = CInt(ds_Buttons.Tables("SetTypeButton").Rows(i).Item(SetTypeButton.Fields.Button_Type.ToString))
+                    Dim delName As String = CStr(ds_Buttons.Tables("SetTypeButton").Rows(i).Item(SetTypeButton.Fields.Physical_Button_Number.ToString))
                     ds_Buttons.Tables("SetTypeButton").Rows(i).Delete()
+                    RenumberButtons(delType, delName)
                     Exit For
                 End If
             End If
@@ -396,6 +399,10 @@ Public Class clsPhysicalButtons
                 Dim tmpBtn As ctlButton = CType(m_PictureBox.Controls(i), ctlButton)
                 If tmpBtn.ButtonGuid = btnGuid Then
                     m_PictureBox.Controls.RemoveAt(i)
+                    RemoveHandler tmpBtn.Click, AddressOf ButtonClicked
+                    RemoveHandler tmpBtn.ButtonSizeChanged, AddressOf ButtonSizeChanged
+                    btnCollection.Remove(tmpBtn)
+                    tmpBtn.Dispose()
                     Exit For
                 End If
             End If
