@@ -202,6 +202,8 @@ Public Class clsSetTypeDefinition
             ' An existing set type is expected to have an image row. With none, Rows(0) throws.
             Dim data() As Byte = ds.Tables(defImage.TableName).Rows(0)(defImage.Fn(Schema.SetTypeImage.Fields.Set_Image))
             writer.Write(data, 0, data.Length)
+            writer.Flush()
+            stream.Position = 0
 
             ' The stream stays open because Image.FromStream needs its stream for the lifetime of
             ' the image.
