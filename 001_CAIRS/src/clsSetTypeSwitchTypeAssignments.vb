@@ -54,10 +54,12 @@ Public Class clsSetTypeSwitchTypeAssignments
         ' Returns Nothing on cancel or duplicate, so callers must handle Nothing.
         If dlgAssigment.DialogResult = Windows.Forms.DialogResult.Cancel Then
             dlgAssigment.Close()
+            dlgAssigment.Dispose()
             Return Nothing
         End If
 
         Dim assignedSwitchType As Unique.DTO.Table.Switch.SwitchType = dlgAssigment.SwitchType
+        dlgAssigment.Dispose()
 
         ' Keys are SwitchType values, so a switch type already in the dictionary is refused.
         If dicAssociatedSwitchTypes.ContainsKey(assignedSwitchType) Then
@@ -67,6 +69,7 @@ Public Class clsSetTypeSwitchTypeAssignments
 
         Dim switchAssignment As New clsSetTypeSwitchAssignment(SetTypeGUID, assignedSwitchType)
         SwitchAssociations.Add(switchAssignment)
+        dicAssociatedSwitchTypes.Add(CInt(assignedSwitchType), assignedSwitchType.ToString)
         Return switchAssignment
     End Function
 
