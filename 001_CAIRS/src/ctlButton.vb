@@ -166,8 +166,9 @@ Public Class ctlButton
 
         Dim rect As Rectangle = GetSelectRectangle()
         If m_isSelected Then
-            Dim pen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Yellow, 1.5)
-            e.Graphics.DrawRectangle(pen, rect)
+            Using pen As System.Drawing.Pen = New System.Drawing.Pen(System.Drawing.Color.Yellow, 1.5)
+                e.Graphics.DrawRectangle(pen, rect)
+            End Using
         End If
     End Sub
 #End Region
@@ -214,8 +215,8 @@ Public Class ctlButton
 
                 ' Mouse coordinates are relative to the button's top-left corner, so the cursor
                 ' position becomes the new size. This event fires on every move while resizing.
-                Me.Width = e.X
-                Me.Height = e.Y
+                If Me.Cursor <> Cursors.HSplit Then Me.Width = e.X
+                If Me.Cursor <> Cursors.VSplit Then Me.Height = e.Y
 
                 RaiseEvent ButtonSizeChanged(Me.Size)
 
@@ -255,6 +256,7 @@ Public Class ctlButton
 
     Private Sub ButtonControl_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         If m_canResize Then
+            If m_MouseDown Then Me.Parent.ResumeLayout()
             m_MouseDown = False
             Me.Cursor = Cursors.Default
         End If
