@@ -30,6 +30,7 @@ Public Class ctlOptionalWorkCenters
     Public Sub MakeSelections()
         ' A new dialog is made on every call. Assigning it to the WithEvents field moves the
         ' Cancel_Click and Activate_Centers handlers to this instance.
+        If m_SelectWorkCenters IsNot Nothing Then m_SelectWorkCenters.Dispose()
         m_SelectWorkCenters = New Frm_SelectOptionalWorkCenters(WOParent, m_dsWorkCenterTbl)
         m_SelectWorkCenters.ShowDialog()
     End Sub
