@@ -70,8 +70,9 @@ Public Class ctlPictureBox
     Private Sub devicePic_OnPaint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         'Draw a selection rectangle
         If Not m_selectionRectangle.IsEmpty Then
-            Dim pen As New System.Drawing.Pen(Drawing.Color.Red, 1)
-            e.Graphics.DrawRectangle(pen, m_selectionRectangle)
+            Using pen As New System.Drawing.Pen(Drawing.Color.Red, 1)
+                e.Graphics.DrawRectangle(pen, m_selectionRectangle)
+            End Using
         End If
     End Sub
 
