@@ -71,6 +71,7 @@ Public Class ctlTollTicketControlNumber
       SetTCOGroupNameLabel(valuesResult.TCOGroupName)
       SetControlNumberControlsToValid(Nothing, Nothing)
     End If
+    Return mControlNumber.Validated
   End Function
 
   Friend Function GetVIP_TCORow() As DataRow
