@@ -55,8 +55,8 @@ Public Class ctlWorkOrderInfo
     End Sub
 
     ''' <summary>
-    ''' The DueDate column is typed DateTime, so utxDueDate.Text must convert to a date when
-    ''' assigned. WorkFlow is read from the hidden utxWorkFlowSelection, not from the combo, and
+    ''' The DueDate column is typed DateTime, so utxDueDate.Text is stored as a date, or as DBNull
+    ''' when it is not a date. WorkFlow is read from the hidden utxWorkFlowSelection, not from the combo, and
     ''' Description and PortalRequest are left as DBNull.
     ''' </summary>
     Public Sub LoadAMC()
@@ -74,7 +74,12 @@ Public Class ctlWorkOrderInfo
         dr("WorkFlow") = utxWorkFlowSelection.Text
         dr("OrderNumber") = utxWorkOrderNumber.Text
         dr("AltOrderNumber") = utxAltOrderNumber.Text
-        dr("DueDate") = utxDueDate.Text
+        Dim dueDate As DateTime
+        If DateTime.TryParse(utxDueDate.Text, dueDate) Then
+            dr("DueDate") = dueDate
+        Else
+            dr("DueDate") = DBNull.Value
+        End If
         dt.Rows.Add(dr)
 
         Dim myDS As DataSet = New DataSet
@@ -91,9 +96,9 @@ Public Class ctlWorkOrderInfo
     Private Sub SetupToolTip()
 
         ToolTipMgr.InitialDelay = 500
-        ' Keeps tips up for 1,500,000 ms (25 minutes), replacing the designer's 15,000. This runs
-        ' on Load and again after each LoadAMC.
-        ToolTipMgr.AutoPopDelay = 1500000
+        ' Keeps tips up for 32,767 ms, the longest the native tooltip allows, replacing the
+        ' designer's 15,000. This runs on Load and again after each LoadAMC.
+        ToolTipMgr.AutoPopDelay = 32767
         ToolTipMgr.Active = True
 
     End Sub
