@@ -24,7 +24,6 @@ Public Class FrmConsolidateNumberPlansCompare
 #Region " Constructors "
     Public Sub New(ByVal p_basicActions As Unique.CAIRS.Common.ActionSetBase, Optional ByVal deleteFunction As FrmGenericEditDetails.DeleteRecordDelegate = Nothing)
         Me.New(deleteFunction)
-        Me.InitializeComponent()
         Me.New_CommonInitialize()
     End Sub
 
@@ -281,9 +280,6 @@ Public Class FrmConsolidateNumberPlansCompare
     ''' <param name="grdControl">The GRD control.</param>
     ''' <returns>UniqueGridTreeController.</returns>
     Protected Overridable Function CreateTreeController(ByVal ListActionKey As String, grdControl As GridControl, searchGUID As Guid) As UniqueGridTreeController
-
-        ' Dispose of existing tree if it exists
-        Me.DisposeTreeController()
 
         ' Create a new tree
         Dim newTree As New UniqueGridTreeController(grdControl.UltraGrid, New UniqueActionSet(ListActionKey, Nothing, Nothing, Nothing, Nothing, Nothing))
