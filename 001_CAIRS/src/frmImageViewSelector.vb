@@ -54,22 +54,38 @@ Public Class frmImageViewSelector
         Me.Close()
     End Sub
 
-    Private Sub DisplayImage(ByVal imgBytes As Byte())
+    Private Function DisplayImage(ByVal imgBytes As Byte()) As Boolean
 
         If imgBytes Is Nothing = False Then
             Dim arr As Byte() = imgBytes
-            m_imageStream = New MemoryStream(arr)
-            m_image = Image.FromStream(m_imageStream)
-            PictureBox1.Image = m_image
+            Dim newStream As MemoryStream = New MemoryStream(arr)
+            Dim newImage As Image
+            Try
+                newImage = Image.FromStream(newStream)
+            Catch ex As ArgumentException
+                newStream.Close()
+                DisplayMessage.Show("This image could not be displayed.", "Cannot display image", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                Return False
+            End Try
+            PictureBox1.Image = newImage
+            If m_image IsNot Nothing Then
+                m_image.Dispose()
+            End If
+            If m_imageStream IsNot Nothing Then
+                m_imageStream.Close()
+            End If
+            m_image = newImage
+            m_imageStream = newStream
 
             ' Height comes first, so a 400-wide, 300-high image reads "300px x 400px".
             lblHeightWidth.Text = CStr(PictureBox1.Image.Height) & "px x " & CStr(PictureBox1.Image.Width) & "px"
+            Return True
         Else
             DisplayMessage.Show("This image could not be displayed.", "Cannot display image", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End If
+        Return False
 
-
-    End Sub
+    End Function
 
     Private Sub GetImage()
 
@@ -110,11 +126,12 @@ Public Class frmImageViewSelector
                     fStream.Read(bytes, 0, CInt(numBytes))
                 End If
             Finally
-                fStream.Close()
+                If fStream IsNot Nothing Then
+                    fStream.Close()
+                End If
             End Try
 
-            DisplayImage(bytes)
-            If bytes IsNot Nothing Then
+            If DisplayImage(bytes) Then
                 Me.m_imageCell.Value = bytes.Clone()
             End If
 
