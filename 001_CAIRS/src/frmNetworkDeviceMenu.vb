@@ -136,6 +136,7 @@ Public Class FrmNetworkDeviceMenu
 
         item.AddActionClass(New Unique.CAIRS.Common.Actions.NetworkDeviceType, "Dropdown Management")
         item.AddActionClass(New Unique.CAIRS.Common.Actions.NetworkDevicePortType, "Dropdown Management")
+        item.AddActionClass(New Unique.CAIRS.Common.Actions.NetworkDeviceAdapterType, "Dropdown Management")
 
         Return item
 
