@@ -47,6 +47,8 @@ Public Class FrmProjectPackages
             Return True
         Else
             SavePackageFields()
+            m_lstAmcFieldsDatatable.Clear()
+            m_fieldsHaveChanges = False
             Return MyBase.SaveDetails_AfterSave()
         End If
     End Function
@@ -633,7 +635,7 @@ Public Class FrmProjectPackages
 
         If amcFields.HasChanges Then
             ' Makes the form report unsaved changes even though these edits live outside the main
-            ' model. Nothing in this class resets it.
+            ' model. It is reset after the package fields are saved.
             m_fieldsHaveChanges = True
             ' Commits the cell still being edited, so the cached model state holds its value.
             amcFields.UpdateActiveCell()
@@ -773,6 +775,7 @@ Public Class FrmProjectPackages
                 searchFilter.AddItemToSearch(searchItem)
             Case SubOrderFilterText(SubOrderFilter.Closed_Orders)
                 'Status is closed
+                searchFilter = New Group(SearchOperator.Or)
                 searchItem = New Item(statusFld, "=", CByte(1), DbType.Byte, "", SimpleSqlFunctionType.None)
                 searchFilter.AddItemToSearch(searchItem)
                 searchItem = New Item(statusFld, "=", CByte(5), DbType.Byte, "", SimpleSqlFunctionType.None)
