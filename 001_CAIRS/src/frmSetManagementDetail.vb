@@ -135,10 +135,14 @@ Public Class frmSetManagementDetail
 
         If FileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If FileDialog1.FileName.Trim() <> "" Then
-                upbSetImage.Image = Image.FromFile(FileDialog1.FileName)
+                Dim oldImage As Image = upbSetImage.Image
+                Using fileImage As Image = Image.FromFile(FileDialog1.FileName)
+                    upbSetImage.Image = New System.Drawing.Bitmap(fileImage)
+                End Using
                 Dim stream As New System.IO.MemoryStream()
                 upbSetImage.Image.Save(stream, Imaging.ImageFormat.Jpeg)
                 SetTypeDefinition.SetTypeImage = CType(upbSetImage.Image, System.Drawing.Bitmap)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
         End If
 
@@ -178,6 +182,7 @@ Public Class frmSetManagementDetail
                 returnValue = CStr(_physicalButtonLabelCount)
             Case Unique.DTO.Table.SetTypeButton.ButtonType.Expansion
                 _physicalExpansionCount += 1
+                returnValue = CStr(_physicalExpansionCount)
             Case Else
                 returnValue = "1"
         End Select
@@ -320,10 +325,10 @@ Public Class frmSetManagementDetail
 
     Private Sub CreateNewSwitchAssociationTab(ByVal p_switchAssignment As clsSetTypeSwitchAssignment)
         ' The count taken before Add is the new tab's index. With 2 tabs, the new tab is Tabs(2)
-        ' with key "Tab3".
+        ' with a unique key.
         Dim currentNumTabs As Integer = Me.tbcSwitchAssignment.Tabs.Count
         Dim switchAssignmentControl As ctlSetTypeSwitchAssignment = New ctlSetTypeSwitchAssignment(p_switchAssignment, Me._allButtons, SetTypeDefinition)
-        Me.tbcSwitchAssignment.Tabs.Add("Tab" & (currentNumTabs + 1))
+        Me.tbcSwitchAssignment.Tabs.Add("Tab" & System.Guid.NewGuid().ToString("N"))
         Me.tbcSwitchAssignment.Tabs(currentNumTabs).Text = p_switchAssignment.SwitchTypeName
         Me.tbcSwitchAssignment.Tabs(currentNumTabs).TabPage.Controls.Add(switchAssignmentControl)
         switchAssignmentControl.Dock = DockStyle.Fill
