@@ -39,6 +39,7 @@ Public Class frmSubscriberEquipServiceDetails
         'SPMenu Module
         LoadPortalMenuSecurityAsync()
 
+        RemoveHandler amcDetails.TheGrid.AfterCellUpdate, AddressOf TemplateCellUpdated
         AddHandler amcDetails.TheGrid.AfterCellUpdate, AddressOf TemplateCellUpdated
         Return True
     End Function
