@@ -292,7 +292,11 @@ Public Class frmWorkFlowMenu
     ''' The columnName argument is not used. Grouping reloads the list from scratch.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
-        Me.InitForm("WorkFlowMain.LIST")
+        If Me.m_DisplayOption = FormDisplayOptions.Disabled Then
+            Me.InitForm("WorkFlowMain.LIST.Disabled")
+        Else
+            Me.InitForm("WorkFlowMain.LIST")
+        End If
     End Sub
 #End Region
 End Class
