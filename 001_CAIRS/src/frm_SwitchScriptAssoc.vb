@@ -114,6 +114,7 @@ Public Class frm_SwitchScriptAssoc
             ' CInt throws on a DBNull cell, so IsAssigned must hold 0 or 1 in every row.
             If CInt(r.Cells("IsAssigned").Value) <> 1 Then
                 r.Cells("IsAssigned").SetValue(1, True)
+                m_dirtyBit = True
             End If
         Next
     End Sub
@@ -122,6 +123,7 @@ Public Class frm_SwitchScriptAssoc
         For Each r As Infragistics.Win.UltraWinGrid.UltraGridRow In Me.grdScriptAssoc.Rows
             If CInt(r.Cells("IsAssigned").Value) <> 0 Then
                 r.Cells("IsAssigned").SetValue(0, True)
+                m_dirtyBit = True
             End If
         Next
     End Sub
@@ -135,6 +137,8 @@ Public Class frm_SwitchScriptAssoc
     ''' </summary>
     Private Sub SaveScriptAssoc()
         Dim dt As New DataTable
+        Me.grdScriptAssoc.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+        Me.grdScriptAssoc.UpdateData()
         ' GetChanges returns only the added, modified or deleted rows, or Nothing when there are
         ' none, so only edited associations go to the back end.
         dt = m_gridDataSet.Tables(0).GetChanges
