@@ -207,10 +207,9 @@ Partial Public Class frm_WorkOrderDetail
                 Dim dsSegmentList As DataSet = getDSSegmentList(circuitGUID)
                 For Each segmentRow As DataRow In dsSegmentList.Tables(0).Rows
 
-                    ' Connectivity is looked up with the segment row's circuit-GUID column.
-                    ' Connection info is looked up with the column named by the Circuit schema's
-                    ' GUID field.
-                    Dim segmentGUID As Guid = GuidHelper.ObjectToGuid(segmentRow(strSegmentCircuitGUID))
+                    ' Connectivity and connection info are both looked up with the segment's own
+                    ' GUID, from the column named by the Circuit schema's GUID field.
+                    Dim segmentGUID As Guid = GuidHelper.ObjectToGuid(segmentRow(strCircuitGUIDName))
                     Dim circSegmentGUID As Guid = GuidHelper.ObjectToGuid(segmentRow(strCircuitGUIDName))
 
                     ' Each segment row becomes its own export object, titled with the owning
@@ -239,7 +238,7 @@ Partial Public Class frm_WorkOrderDetail
 
     Private Function GetExportObjects_GetCompList(dtComp As DataTable) As List(Of WorkOrderCompLastActionView.DTOBasic)
         Dim objTransfer As New TransferFromDataSet(Of WorkOrderCompLastActionView.DTOBasic)
-        Return objTransfer.TransferFromDataTable(Me.m_dtCiscoList)
+        Return objTransfer.TransferFromDataTable(dtComp)
     End Function
 
     Private Sub GetExportObjects_AddObjects_AddAS5300Phones(ByVal lstExport As List(Of ExportableBaseObject))
