@@ -46,11 +46,17 @@ Partial Public Class frm_WorkOrderDetail
             ' The GUID is quoted because DataTable.Select compares it as a string.
             Dim objDirFilter As String = Schema.DirectoryLine.Fields.SetButtonGUID.ToString & " = '" & primarylineId.ToString & "'"
             Dim objDirarr() As DataRow = objDirectoryLineTbl.Select(objDirFilter)
+            If objDirarr.Length = 0 Then
+                Return "Unknown Primary"
+            End If
             ' Column 1 of the directory line row is read as the number plan listing GUID.
             Dim NPLId As Guid = New Guid(objDirarr(0).Item(1).ToString)
             Dim objddTbl As DataTable = dsDevice.Tables("Dropdown_NumberPlanListingGUID")
             Dim objddFilter As String = "ValueKEY = '" & NPLId.ToString & "'"
             Dim objddarr() As DataRow = objddTbl.Select(objddFilter)
+            If objddarr.Length = 0 Then
+                Return "Unknown Primary"
+            End If
             ' Column 1 of the dropdown row is the display text returned as the set number.
             Return objddarr(0).Item(1).ToString
         ElseIf dsDevice.Tables(0).TableName = "SetManagementList" Then
