@@ -239,11 +239,9 @@ Partial Public Class frm_WorkOrderDetail
     Private Sub WorkOrderHeaderControl1_DueDateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtlWorkOrderInfo1.DueDateChange
         If Not SetHeaderAsDirty() Then Exit Sub
         If isDueDateValid() Then
-            ' For an unsaved order the Create state is not re-evaluated here.
-            ' LoadNewWorkOrderHeaderControls already calls BasicWorkOrderComplete once the
+            ' The Create state is re-evaluated here for saved and unsaved orders alike.
+            ' LoadNewWorkOrderHeaderControls also calls BasicWorkOrderComplete once the
             ' prefills are done.
-            If m_WorkOrderGUID = Guid.Empty Then Exit Sub
-
             BasicWorkOrderComplete()
         End If
     End Sub
