@@ -264,7 +264,12 @@ Partial Public Class frm_WorkOrderDetail
 
         ' First clear out any existing work centers
         UnbindWorkCenterFieldControlEvents()
+        Dim oldControls(WorkCenterTableLayoutPanel.Controls.Count - 1) As Control
+        WorkCenterTableLayoutPanel.Controls.CopyTo(oldControls, 0)
         WorkCenterTableLayoutPanel.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            oldControl.Dispose()
+        Next
         Dim flowPanel As New FlowLayoutPanel
 
 
