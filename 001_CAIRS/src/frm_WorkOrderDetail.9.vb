@@ -320,6 +320,8 @@ Partial Public Class frm_WorkOrderDetail
         m_parentForm.dcAS5300Set.IsActive = False
         m_parentForm.dcCiscoSet.IsActive = False
         m_parentForm.dcHardware.IsActive = False
+        m_parentForm.dcStandardSetDevice.IsActive = False
+        m_parentForm.dcBulkImportProject.IsActive = False
     End Sub
 
     ''' <summary>
