@@ -287,6 +287,7 @@ Public Class CAIRSDBDefaults
             End Try
         Next
 
+        bcp.Close()
         oldDbCon.Close()
         Return m_DataCopyLog
 
