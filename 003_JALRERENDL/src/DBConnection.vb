@@ -341,6 +341,8 @@ Public Class DBConnection
                 Return "@" & ParamName
             Case EnumDBType.MSAccess
                 Return "?"
+            Case EnumDBType.ODBC
+                Return "?"
             Case Else
                 DBMessage.ThrowError(DBMessage.EnumDBMsg.DataProviderNotImplemented)
                 Return String.Empty
@@ -693,9 +695,11 @@ Public Class DBConnection
     Public Function GetDatabaseSchemaTables() As ArrayList
         Dim dt As DataTable = GetDatabaseSchemaTable()
         Dim al As New ArrayList
-        For Each Dr As DataRow In dt.Rows
-            al.Add(Dr("TABLE_NAME"))
-        Next
+        If dt IsNot Nothing Then
+            For Each Dr As DataRow In dt.Rows
+                al.Add(Dr("TABLE_NAME"))
+            Next
+        End If
         Return al
     End Function
 
@@ -787,11 +791,11 @@ Public Class DBConnection
     End Function
 
     Public Function DeleteProcedure(ByVal deleteText As String) As Boolean
-        Execute(deleteText)
+        Return Execute(deleteText)
     End Function
 
     Public Function CreateProcedure(ByVal createText As String) As Boolean
-        Execute(createText)
+        Return Execute(createText)
     End Function
 
 End Class
