@@ -68,7 +68,7 @@ Public Class DBCreator
         Dim result As String
 
         Dim initialCatalog As String = String.Empty
-        Dim recoveryModel As Component.RecoveryModelType = Component.RecoveryModelType.Full
+        Dim recoveryModel As Component.RecoveryModelType = Component.RecoveryModelType.BULK_LOGGED
 
         Try
             result = ""
@@ -207,14 +207,15 @@ Public Class DBCreator
             ' procedures, but not the after-conversion that follows.
             watch.Stop()
 
-            result = "Database created successfully"
+            If sFailedToCreateThese <> String.Empty Then
+                result &= vbCrLf & sFailedToCreateThese
+            Else
+                result &= vbCrLf & "Database created successfully"
+            End If
             result &= " - " & watch.Elapsed.ToString()
 
             If createDbMsg <> String.Empty Then
                 result &= vbCrLf & createDbMsg + vbCrLf
-            End If
-            If sFailedToCreateThese <> String.Empty Then
-                result &= vbCrLf & sFailedToCreateThese & vbCrLf
             End If
 
             Dim v3 As New CAIRSDBDefaults(DBConnection.EnumDBType.SQLServer, m_DBConStr)
@@ -245,10 +246,10 @@ Public Class DBCreator
                 ' "3:9".
                 Dim msg As String = CStr(IIf(hours > 0, hours.ToString & ":", "")) & minutes.ToString & ":" & seconds.ToString
 
-                ' "hh" is a 12-hour clock with no AM/PM marker, so 14:05:00 prints as
-                ' 02:05:00.
-                result &= vbCrLf & "CONVERSION Start Time: " & dbCreatorMessages.StartTime.ToString("hh:mm:ss")
-                result &= vbCrLf & "CONVERSION End Time: " & dbCreatorMessages.EndTime.ToString("hh:mm:ss")
+                ' "HH" is a 24-hour clock, so 14:05:00 prints as
+                ' 14:05:00.
+                result &= vbCrLf & "CONVERSION Start Time: " & dbCreatorMessages.StartTime.ToString("HH:mm:ss")
+                result &= vbCrLf & "CONVERSION End Time: " & dbCreatorMessages.EndTime.ToString("HH:mm:ss")
                 result &= vbCrLf & "CONVERSION took: " & msg
 
                 result &= vbCrLf & "Records Processed: " & dbCreatorMessages.NumberOfRecordsProcessed.ToString
@@ -419,11 +420,11 @@ Public Class DBCreator
     ''' intial catalog name from a connection string.
     ''' If it is not found, an empty string is returned.</summary>
     Public Shared Function GetInitialCatalog(ByVal connStr As String) As String
-        ' Captures everything after "Initial Catalog=" up to the next semicolon, since \073
-        ' (';') is the one character left out of the class. For "Data Source=x;Initial
-        ' Catalog=Sales;Integrated Security=True" this gives "Sales". A value with no
-        ' semicolon after it, or one given under the "Database=" keyword, does not match.
-        Dim Res As String = "(Initial Catalog=)([\000-\072\074-\377]*);"
+        ' Captures everything after "Initial Catalog=" up to the next semicolon or the end
+        ' of the string, since \073 (';') is the one character left out of the class. For
+        ' "Data Source=x;Initial Catalog=Sales;Integrated Security=True" this gives "Sales".
+        ' A value given under the "Database=" keyword does not match.
+        Dim Res As String = "(Initial Catalog=)([\000-\072\074-\377]*)"
         Dim ResMatch As Match
 
         ResMatch = Regex.Match(connStr, Res, RegexOptions.IgnoreCase)
