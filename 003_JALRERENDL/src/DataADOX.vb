@@ -166,7 +166,7 @@ Friend Class DataADOXMsAccess
         If CnsUnique.ExtendedProperties.Contains(EnumIndexExtendedProperties.AllowDuplicates.ToString) Then Allowduplicates = CBool(CnsUnique.ExtendedProperties(EnumIndexExtendedProperties.AllowDuplicates.ToString))
         If CnsUnique.ExtendedProperties.Contains(EnumIndexExtendedProperties.AllowDBNNull.ToString) Then AllowDBNNull = CBool(CnsUnique.ExtendedProperties(EnumIndexExtendedProperties.AllowDBNNull.ToString))
         If Not Allowduplicates Then
-            Sql.Append("CREATE INDEX ")
+            Sql.Append("CREATE UNIQUE INDEX ")
             Sql.Append(SQLFn(CnsUnique.ConstraintName, "", True))
             Sql.Append(" ON ")
             Sql.Append(CnsUnique.Table.TableName)
@@ -206,7 +206,7 @@ Friend Class DataADOXMsAccess
             Sql.Append(SQLFn(DCol.ColumnName, "", True))
         Next
         Sql.Append(")")
-        ' This holds exactly when the CREATE UNIQUE INDEX branch was taken, so IGNORE NULL is only
+        ' This holds exactly when the AllowDBNNull branch was taken, so IGNORE NULL is only
         ' added to that statement.
         If Allowduplicates And Not AllowDBNNull Then
             Sql.Append(" WITH IGNORE NULL")
