@@ -235,7 +235,6 @@ Partial Public Class DataADOXSqlServer
                 Else
                     m_schemaColumnName = m_dcSchema.ColumnName
                 End If
-                DbDataTypeAsString = String.Empty
             End Set
         End Property
         Public ReadOnly Property SchemaColumnName() As String
