@@ -283,12 +283,21 @@ Public Class CustomReportGrid
                             cellStyle.Font = newFont
 
                             fg.SetCellStyle(rowIdx, colIdx, cellStyle)
+                        Else
+                            newFont.Dispose()
                         End If
+                    Else
+                        newFont.Dispose()
                     End If
 
                     ' Third, set the text wrapping.
                     ' Can't just change the alignment of the styles because, multiline into multiple cell splits is annoying.
-                    colStyle.WordWrap = oneCell.WrapText
+                    Dim wrapStyle As CellStyle = fg.GetCellStyle(rowIdx, colIdx)
+                    If wrapStyle Is Nothing Then
+                        wrapStyle = fg.Styles.Add(Guid.NewGuid.ToString(), colStyle)
+                        fg.SetCellStyle(rowIdx, colIdx, wrapStyle)
+                    End If
+                    wrapStyle.WordWrap = oneCell.WrapText
                 End If
             Next
         Next
@@ -503,6 +512,9 @@ Public Class CustomReportGrid
 
         Dim selRange As CellRange = fg.Selection
         For idx As Integer = selRange.LeftCol To selRange.RightCol
+            If selRange.RightCol = -1 Then
+                Continue For
+            End If
             AfterResizeColumn(idx)
         Next
 
