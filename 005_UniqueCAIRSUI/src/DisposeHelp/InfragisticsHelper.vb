@@ -123,7 +123,7 @@ Namespace DisposeHelp
             Dim panes As HybridDictionary = TryCast(panesField.GetValue(mgr), HybridDictionary)
             If panes Is Nothing Then Return
             For Each entry As DictionaryEntry In panes
-                If entry.Value.GetType() Is GetType(Infragistics.Shared.SubObjectBase) Then
+                If TypeOf entry.Value Is Infragistics.Shared.SubObjectBase Then
                     If entry.Value IsNot Nothing Then GetRidOfPain(DirectCast(entry.Value, Infragistics.Shared.SubObjectBase), "propChangedDelegate", "SubObjectPropChanged")
                 End If
             Next
@@ -144,7 +144,7 @@ Namespace DisposeHelp
             ' For a group pane, this recurses into the selected and first displayed tab items when
             ' they are themselves group or control panes.
             Dim tabInfoField As FieldInfo = GetType(DockableGroupPane).GetField("tabInfo", BindingFlags.Instance Or BindingFlags.NonPublic)
-            If tabInfoField IsNot Nothing Then
+            If tabInfoField IsNot Nothing AndAlso TypeOf pain Is DockableGroupPane Then
                 Dim tabInfo As TabManager = TryCast(tabInfoField.GetValue(pain), TabManager)
                 If tabInfo IsNot Nothing Then
                     Dim selectedTabField As FieldInfo = GetType(TabManager).GetField("selectedTabItem", BindingFlags.Instance Or BindingFlags.NonPublic)
