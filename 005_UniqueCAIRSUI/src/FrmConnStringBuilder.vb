@@ -111,7 +111,7 @@ Public Class FrmConnStringBuilder
     ''' </summary>
     Private Sub cboDatabase_OpenDropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDatabase.DropDown
         Dim SQLCommand As New System.Data.SqlClient.SqlCommand
-        Dim Dr As SqlDataReader
+        Dim Dr As SqlDataReader = Nothing
         Dim dbs As New List(Of String)
 
         Try
@@ -152,6 +152,9 @@ Public Class FrmConnStringBuilder
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If Dr IsNot Nothing Then Dr.Close()
+            If SQLConnection IsNot Nothing Then SQLConnection.Close()
         End Try
     End Sub
 
