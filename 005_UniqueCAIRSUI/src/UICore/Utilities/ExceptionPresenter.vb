@@ -83,7 +83,7 @@ Namespace UICore.Utilities
                 sb.Append("<b>")
             End If
 
-            sb.Append(ex.Message)
+            sb.Append(System.Net.WebUtility.HtmlEncode(ex.Message))
 
             Dim doNotHideDetailsInError =
                 Unique.Framework.SystemSetting.LoadStandard.GetBoolean("Hide Technical Details In Errors", False)
@@ -97,7 +97,7 @@ Namespace UICore.Utilities
                     sb.Append("<hr />")
                     sb.Append("Details:")
                     sb.Append("<br />")
-                    sb.Append(ex.ToString)
+                    sb.Append(System.Net.WebUtility.HtmlEncode(ex.ToString))
                 End If
             End If
 
