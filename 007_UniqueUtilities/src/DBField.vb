@@ -19,6 +19,7 @@ Public Class DBField
     ''' the key column in that schema, and LookupFields lists the columns shown for each lookup
     ''' row.
     ''' </summary>
+    <Serializable()> _
     Public Class SchemaRelationship
         Private m_RelatedSchema As IClsDataDefinition
         Private m_RelatedGUID As String
@@ -120,6 +121,7 @@ Public Class DBField
     ''' Dropdown manager whose values come from an enum type given as the generic argument, with
     ''' optional display text per value in Descriptions.
     ''' </summary>
+    <Serializable()> _
     Public Class EnumDropdownManagerClass(Of [Enum]) : Inherits DropdownManagerClass
         Private Sub New(ByVal p_enumType As Type)
         End Sub
@@ -135,6 +137,7 @@ Public Class DBField
     ''' Structure that holds information for replicating a the drop down of a custom field within
     ''' the desktop client.
     ''' </summary>
+    <Serializable()> _
     Public Class DropdownManagerClass
         Private m_enumType As Type
         Protected m_hasCustomDropdown As Boolean
@@ -400,6 +403,7 @@ Public Class DBField
     ''' Plain holder naming the action, key column, value column and table used to add a new
     ''' entry from a dropdown.
     ''' </summary>
+    <Serializable()> _
     Public Class DropDownInsertInfo
         Private m_insertActionKey As String
         Private m_primaryKeyName As String
@@ -879,7 +883,7 @@ Public Class DBField
 
     Private ReadOnly Property IDbField_IsCaseSensitive() As Boolean Implements IDbField.IsCaseSensitive
         Get
-            Return m_IsCustomField
+            Return m_caseSensitive
         End Get
     End Property
 
@@ -1024,7 +1028,7 @@ Public Class DBField
         ' A missing column returns Nothing from the collection, and the next line then throws
         ' a NullReferenceException.
         dc = dt.Columns(Me.m_PermName)
-        m_CustomName = dc.Caption
+        Me.CustomName = dc.Caption
         ' Only this flag makes MinLength readable.
         m_IsSyncronized = True
     End Sub
