@@ -130,7 +130,7 @@ Namespace Extenders.DataObject
 
     Public Shared Property ParameterName(ByVal col As DataColumn) As String
       Get
-        Return col.ExtendedProperties(Properties.ExtendedPropertiesColumn.ParameterName.ToString).ToString()
+        Return Convert.ToString(col.ExtendedProperties(Properties.ExtendedPropertiesColumn.ParameterName.ToString))
       End Get
       Set(ByVal value As String)
         col.ExtendedProperties(Properties.ExtendedPropertiesColumn.ParameterName.ToString) = value
