@@ -478,6 +478,8 @@ ByRef psfi As SHFILEINFO,
 ByVal cbFileInfo As Integer,
 ByVal uFlags As Integer) As IntPtr
 
+        Private Declare Auto Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
         ''' <summary>
         ''' Passing a file path to this function will return the associated icon.
         ''' </summary>
@@ -522,7 +524,15 @@ ByVal uFlags As Integer) As IntPtr
     SHGFI_ICON Or iSize)
             End If
 
-            Return Icon.FromHandle(shinfo.hIcon)
+            If retVal = IntPtr.Zero OrElse shinfo.hIcon = IntPtr.Zero Then
+                Throw New IOException("Failed to get icon for file, " & fileName)
+            End If
+
+            Dim shellIcon As Icon = Icon.FromHandle(shinfo.hIcon)
+            Dim result As Icon = CType(shellIcon.Clone(), Icon)
+            shellIcon.Dispose()
+            DestroyIcon(shinfo.hIcon)
+            Return result
         End Function
 
     End Class
