@@ -49,6 +49,7 @@ Public Class ImageFunctions
                 passedImage.VerticalResolution)
             Dim g As Graphics = Graphics.FromImage(bmpRotate)
             g.DrawImage(passedImage, 0, 0, 1, 1)
+            g.Dispose()
         End If
 
         ' The output is always 32bpp RGB with no alpha channel, whatever the source format. A
@@ -60,40 +61,49 @@ Public Class ImageFunctions
             passedImage.HorizontalResolution, _
             passedImage.VerticalResolution)
 
-        Dim graphics_Renamed As Graphics = _
-            Graphics.FromImage(retImage)
+        Dim graphics_Renamed As Graphics = Nothing
+        Dim Attribs As ImageAttributes = Nothing
+        Try
+            graphics_Renamed = Graphics.FromImage(retImage)
 
-        graphics_Renamed.InterpolationMode = _
-            options.InterpolationMode
-        graphics_Renamed.SmoothingMode = options.SmoothingMode
+            graphics_Renamed.InterpolationMode = _
+                InterpolationMode.HighQualityBicubic
+            graphics_Renamed.SmoothingMode = SmoothingMode.HighQuality
 
-        Const FULL_WIDTH_HEIGHT As Single = 1.0F
-        Dim destinationArea As Rectangle = New Rectangle( _
-            0, 0, retImage.Width, retImage.Height)
+            Const FULL_WIDTH_HEIGHT As Single = 1.0F
+            Dim destinationArea As Rectangle = New Rectangle( _
+                0, 0, retImage.Width, retImage.Height)
 
-        Dim sourceArea As RectangleF = New RectangleF( _
-            0, 0, FULL_WIDTH_HEIGHT, FULL_WIDTH_HEIGHT)
+            Dim sourceArea As RectangleF = New RectangleF( _
+                0, 0, passedImage.Width, passedImage.Height)
 
-        Dim Attribs As ImageAttributes = New ImageAttributes()
-        ' TileFlipXY mirrors the edge pixels during sampling, so interpolation does not blend
-        ' a dark border into the image's edges.
-        Attribs.SetWrapMode(WrapMode.TileFlipXY)
+            Attribs = New ImageAttributes()
+            ' TileFlipXY mirrors the edge pixels during sampling, so interpolation does not blend
+            ' a dark border into the image's edges.
+            Attribs.SetWrapMode(WrapMode.TileFlipXY)
 
-        graphics_Renamed.DrawImage(passedImage, _
-            destinationArea, sourceArea.X, _
-            sourceArea.Y, sourceArea.Width, _
-            sourceArea.Height, COPY_UNIT, Attribs)
+            graphics_Renamed.DrawImage(passedImage, _
+                destinationArea, sourceArea.X, _
+                sourceArea.Y, sourceArea.Width, _
+                sourceArea.Height, COPY_UNIT, Attribs)
 
-        ' Reset rotation of the image based on that
-        ' of the original image
-        If (bmpRotate Is Nothing) = False Then
-            retImage.SetResolution( _
-            bmpRotate.HorizontalResolution, _
-            bmpRotate.VerticalResolution)
-        End If
+            ' Reset rotation of the image based on that
+            ' of the original image
+            If (bmpRotate Is Nothing) = False Then
+                retImage.SetResolution( _
+                bmpRotate.HorizontalResolution, _
+                bmpRotate.VerticalResolution)
+            End If
+        Catch
+            retImage.Dispose()
+            Throw
+        Finally
+            If graphics_Renamed IsNot Nothing Then graphics_Renamed.Dispose()
+            If Attribs IsNot Nothing Then Attribs.Dispose()
+            If bmpRotate IsNot Nothing Then bmpRotate.Dispose()
+        End Try
 
         ' The caller owns the returned bitmap and must dispose it.
-        graphics_Renamed.Dispose()
         Return retImage
 
     End Function
