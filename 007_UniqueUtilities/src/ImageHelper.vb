@@ -36,6 +36,9 @@ Public Class ImageHelper
             g.FillRectangle(fontbackBrush, 0, 0, width, height)
             g.DrawString(text, textFont, fontBrush, fontRect)
         End Using
+        textFont.Dispose()
+        fontBrush.Dispose()
+        fontbackBrush.Dispose()
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
         Return bmp
