@@ -21,8 +21,8 @@ Public Class JuniorScriptCompiling
 		'     put in the array, etc.
 
 		'  Begin by checking that the lines contain 2 colons
-		For count As Integer = 1 To scriptText.Length - 1
-			' Indices are zero-based and this loop starts at 1, so index 0 is not checked here.
+		For count As Integer = 0 To scriptText.Length - 1
+			' Indices are zero-based and this loop starts at 0, so every line is checked here.
 			' The "::" test matches anywhere in the line.
 			If Regex.IsMatch(scriptText(count), "::") Then
 				' This is a substring test, so any line containing one of these words passes.
@@ -50,9 +50,9 @@ Public Class JuniorScriptCompiling
 		For Each line As String In scriptText
 			' Because of ElseIf, a line containing both words counts only as a TRIGGER. Only the
 			' totals are compared, not the order or nesting.
-			If Regex.IsMatch(line, "TRIGGER") Then
+			If Regex.IsMatch(line, "^\s*::\s*TRIGGER\b") Then
 				triggercount += 1
-			ElseIf Regex.IsMatch(line, "END") Then
+			ElseIf Regex.IsMatch(line, "^\s*::\s*END\b") Then
 				endcount += 1
 			End If
 		Next
