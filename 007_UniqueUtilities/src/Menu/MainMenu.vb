@@ -670,6 +670,7 @@ Public Class MenuMain
         Dim Loop1 As Integer
         For Loop1 = 0 To MenuMainItemCol.Count - 1
             Dim NewMenuItem As New WindowsMenuItem(MenuMainItemCol.Item(Loop1).CustomName)
+            NewMenuItem.MenuItem = MenuMainItemCol.Item(Loop1)
             AddWindowsSubMenu(NewMenuItem, MenuMainItemCol.Item(Loop1).SubMenu)
             Menu.MenuItems.Add(NewMenuItem)
         Next
