@@ -149,6 +149,7 @@ Public Class Numbers
         End If
         Return returnValue
     End Function
+    Private Shared ReadOnly m_randomGenerator As New System.Random()
     ''' <summary>
     ''' Generates A random Number Between min and max values.
     ''' </summary>
@@ -158,14 +159,16 @@ Public Class Numbers
     ''' <remarks></remarks>
     Public Shared Function GenerateRandomNumber(ByVal minNumber As Integer, ByVal maxNumber As Integer) As Integer
         Dim MyValue As Integer
-        Dim MyGenerator As New System.Random()
+        Dim MyGenerator As System.Random = m_randomGenerator
         'have to swap numbers if minNumber is > than maxNumber
         If minNumber > maxNumber Then
             Swap(Of Integer).DoSwap(minNumber, maxNumber)
         End If
         ' The upper bound of Random.Next is exclusive, so maxNumber itself is never returned.
         ' Equal bounds always give minNumber.
-        MyValue = MyGenerator.Next(minNumber, maxNumber)
+        SyncLock MyGenerator
+            MyValue = MyGenerator.Next(minNumber, maxNumber)
+        End SyncLock
 
         Return MyValue
     End Function
