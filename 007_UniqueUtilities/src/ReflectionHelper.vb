@@ -101,7 +101,7 @@ Public Class ReflectionHelper
             End If
             ' If we've gotten this far, make sure it fits into 
             ' the correct type 
-            If DoesBaseTypeMatch(possible, baseType.Name) = _
+            If DoesBaseTypeMatch(possible, baseType.FullName) = _
                 True Then
                 l.Add(possible)
             End If
@@ -113,7 +113,9 @@ Public Class ReflectionHelper
     ''' Falling through returns False, the default for Boolean.
     ''' </summary>
     Private Function DoesBaseTypeMatch(ByVal type As Type, ByVal baseTypeName As String) As Boolean
-        If type.BaseType.Name = baseTypeName Then
+        If type.BaseType.FullName = baseTypeName OrElse _
+            (type.BaseType.IsGenericType AndAlso _
+             type.BaseType.GetGenericTypeDefinition().FullName = baseTypeName) Then
             Return True
         ElseIf type.BaseType.BaseType IsNot Nothing Then
             Return DoesBaseTypeMatch(type.BaseType, baseTypeName)
