@@ -121,9 +121,9 @@ Public Class SearchTypes
             Case EqualTo
                 Return "="
             Case GreaterThanOrEqual
-                Return ">"
+                Return ">="
             Case LessThanOrEqual
-                Return "<"
+                Return "<="
             Case Between
                 Return ("{" & searchType & "}")
             Case BeginsWith
@@ -412,14 +412,14 @@ Public Class SearchTypes
             If searchGroup IsNot Nothing Then
                 Dim addOR As Boolean = False
                 For Each searchItem As Item In searchGroup.Items
-                    If addOR = True Then returnText.Append(" AND ")
+                    If addOR = True Then returnText.Append(If(searchData.SearchOperator = "<>", " OR ", " AND "))
 
                     returnText.Append("[")
                     returnText.Append(searchCol.ColumnName)
                     returnText.Append("] ")
                     returnText.Append(searchItem.SearchOperator)
                     returnText.Append(" #")
-                    returnText.Append(searchText)
+                    returnText.Append(CDate(searchItem.ParameterValue).ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture))
                     returnText.Append("#")
                     addOR = True
                 Next
@@ -445,7 +445,7 @@ Public Class SearchTypes
                 returnText.Append("] ")
                 returnText.Append(searchItemOfData.SearchOperator)
                 returnText.Append(" ")
-                returnText.Append(searchText)
+                returnText.Append(Convert.ToString(searchItemOfData.ParameterValue, Globalization.CultureInfo.InvariantCulture))
             End If
         End If
         Return returnText.ToString
