@@ -118,7 +118,7 @@ Public Class TableFilter
                 End If
             End If
         Next
-        Return True
+        Return group.SearchOperatorValue <> SearchOperator.OR
     End Function
 
     Private Function RowMeetsCriteria_SearchItem(ByVal dr As DataRow, ByVal item As Item, ByVal lstSearchColumns As List(Of DataColumn)) As Boolean
