@@ -184,7 +184,12 @@ Public Class CompressionHelper
                 ms.Position = 0
 
                 buffer2 = New Byte(length - 1) {}
-                s.Read(buffer2, 0, length)
+                Dim offset As Integer = 0
+                While offset < length
+                    Dim n As Integer = s.Read(buffer2, offset, length - offset)
+                    If n = 0 Then Exit While
+                    offset += n
+                End While
             End Using
         End Using
         Return buffer2
