@@ -665,7 +665,7 @@ Public Class Workbook
             End Set
         End Property
 
-        Private Shared m_fileName As String
+        Private m_fileName As String
 
         Public ReadOnly Property FileName() As String
             Get
@@ -826,7 +826,7 @@ Public Class Workbook
             Using fs As New FileStream(Path.Combine(m_workingDirectory.FullName, m_fileName), FileMode.Open, FileAccess.ReadWrite)
                 Dim numberOfCharactersToSeek As Integer = 12
                 fs.Seek(fs.Length - numberOfCharactersToSeek, SeekOrigin.Current)
-                Dim buffer(numberOfCharactersToSeek) As Byte
+                Dim buffer(numberOfCharactersToSeek - 1) As Byte
                 If fs.Read(buffer, 0, numberOfCharactersToSeek) > 0 Then
                     Dim closePieces As String = System.Text.Encoding.UTF8.GetString(buffer)
                     ' Both closing tags are exactly 12 bytes in UTF-8, which matches the seek
@@ -834,7 +834,7 @@ Public Class Workbook
                     Dim closingTags() As String = {"</sheetData>", "</worksheet>"}
 
                     If Array.IndexOf(closingTags, closePieces) > -1 Then
-                        fs.Seek(fs.Position - 12, SeekOrigin.Current)
+                        fs.Seek(fs.Position - 12, SeekOrigin.Begin)
                     End If
                 End If
                 Using writer As XmlTextWriter = New XmlTextWriter(fs, System.Text.Encoding.UTF8)
@@ -898,14 +898,14 @@ Public Class Workbook
         ''' </summary>
         Private Sub EndWorksheet()
             Using fs As New FileStream(Path.Combine(m_workingDirectory.FullName, m_fileName), FileMode.Open, FileAccess.ReadWrite)
-                Using writer As XmlTextWriter = New XmlTextWriter(fs, System.Text.Encoding.UTF8)
+                Using writer As XmlTextWriter = New XmlTextWriter(fs, New System.Text.UTF8Encoding(False))
                     Dim numberOfCharactersToSeek As Integer = 12
                     fs.Seek(fs.Length - numberOfCharactersToSeek, SeekOrigin.Current)
-                    Dim buffer(numberOfCharactersToSeek) As Byte
+                    Dim buffer(numberOfCharactersToSeek - 1) As Byte
                     If fs.Read(buffer, 0, numberOfCharactersToSeek) > 0 Then
                         Dim closePieces As String = System.Text.Encoding.UTF8.GetString(buffer)
                         If closePieces = "</worksheet>" Then
-                            fs.Seek(fs.Length - 12, SeekOrigin.Current)
+                            fs.Seek(fs.Length - 12, SeekOrigin.Begin)
                         End If
                     End If
                     writer.WriteStartElement("pageMargins")
