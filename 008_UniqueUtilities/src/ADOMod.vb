@@ -398,20 +398,35 @@ Public Class ADOMod
         DatConForeignKey.UpdateRule = CType(UpdateRule, System.Data.Rule)
         DatConForeignKey.DeleteRule = CType(DeleteRule, System.Data.Rule)
         'Now add the datatable to the collection of constraints
-        'First get the number of constraints on the table. Then, after
-        'adding, check that the count has increased. When you build a foreign key, 
+        'When you build a foreign key, 
         'Access requires that a related constraint needs to be set on the other table
         'This is more about documentation than referential integrity.
         'This is not done here.  If the link constraint on the related table does
         'not exist an error is thrown.
-        Dim CountConstraints As Integer = TblMain.Constraints.Count
-        TblMain.Constraints.Add(DatConForeignKey)
-        ' Exactly one constraint is expected to be added to TblMain. Any extra one added during
-        ' Add raises this exception after the foreign key is already in the collection.
-        If TblMain.Constraints.Count > CountConstraints + 1 Then
+        ' The related columns must already carry a unique constraint; otherwise ADO.NET would add
+        ' one to the related table while adding the foreign key. The check runs before Add.
+        If Not HasUniqueConstraintOn(TblRelated, DatColRelatedFields) Then
             Throw New ApplicationException("Foreign key constraint requires a related constraint in table, " & RelatedTableName & ".  Unable to link to table, " & MainTableName & ".  Key name=" & UNIQUEName)
         End If
+        TblMain.Constraints.Add(DatConForeignKey)
     End Sub
+
+    Private Shared Function HasUniqueConstraintOn(ByVal table As DataTable, ByVal columns() As DataColumn) As Boolean
+        For Each con As Constraint In table.Constraints
+            Dim uc As UniqueConstraint = TryCast(con, UniqueConstraint)
+            If uc IsNot Nothing AndAlso uc.Columns.Length = columns.Length Then
+                Dim allFound As Boolean = True
+                For Each col As DataColumn In columns
+                    If Array.IndexOf(uc.Columns, col) < 0 Then
+                        allFound = False
+                        Exit For
+                    End If
+                Next
+                If allFound Then Return True
+            End If
+        Next
+        Return False
+    End Function
 
     ''' <summary>
     ''' Builds the CLR UniqueConstraint object that is stored on the DataTable.
@@ -970,6 +985,7 @@ Public Class ADOMod
             sbSend.Append(DataToFormat)
             ' Pass IsStringField False for numbers so the value is written unquoted.
             If IsStringField Then 'Quotes are not needed for numeric fields
+                sbSend.Replace("'", "''")
                 sbSend.Insert(0, "'")
                 sbSend.Append("'")
             End If
@@ -1247,13 +1263,13 @@ Public Class ADOMod
     Public Shared Function ExecuteScalarOnDataTable(ByVal dt As DataTable, ByVal searchText As String, ByVal returnField As String, Optional returnNothingIfNoResults As Boolean = False) As Object
         Dim dr As DataRow()
         dr = dt.Select(searchText)
-        ' With no match and returnNothingIfNoResults False, dr(0) is read from an empty array and
-        ' raises IndexOutOfRangeException. A matched null field comes back as DBNull.Value, not
-        ' Nothing.
+        ' With no match and returnNothingIfNoResults False, the first record of the table is used.
+        ' A matched null field comes back as DBNull.Value, not Nothing.
         If dr.Length = 0 Then
             If returnNothingIfNoResults Then
                 Return Nothing
             End If
+            Return dt.Rows(0)(returnField)
         End If
 
         Return dr(0)(returnField)
@@ -1294,10 +1310,13 @@ Public Class ADOMod
         Dim dicData As New Dictionary(Of String, DataRow)
         Dim indexIdField = dtTransfer.Columns(stringKeyFieldName).Ordinal
         For Each dr As DataRow In dtTransfer.Rows
-            ' Unlike the Guid version, deleted rows are read through their current version, which
-            ' ADO.NET refuses. A DBNull key fails the conversion to String, and a duplicate key
-            ' makes Add throw.
-            dicData.Add(CType(dr(indexIdField), String).ToString, dr)
+            ' As in the Guid version, deleted rows are read through their Original version. A
+            ' DBNull key fails the conversion to String, and a duplicate key makes Add throw.
+            If dr.RowState = DataRowState.Deleted Then
+                dicData.Add(CType(dr(indexIdField, DataRowVersion.Original), String).ToString, dr)
+            Else
+                dicData.Add(CType(dr(indexIdField), String).ToString, dr)
+            End If
         Next
         Return dicData
     End Function
