@@ -414,11 +414,13 @@ Public Class ConvHelper
 
     'checks to see if item starts with a ' on the left
     'only does this with a string 
-    If Strings.Left(valueToConvert, 1) = "'" Then
+    If valueToConvert Is Nothing Then
+      Return "Null"
+    ElseIf Strings.Left(valueToConvert, 1) = "'" Then
 
-      Return valueToConvert
+      Return "'" + New Guid(valueToConvert.Trim("'"c)).ToString + "'"
     Else
-      Return "'" + valueToConvert.ToString + "'"
+      Return "'" + New Guid(valueToConvert).ToString + "'"
     End If
   End Function
 
@@ -525,7 +527,7 @@ Public Class ConvHelper
           Continue For
         End If
         Select Case _char
-          Case "Y", "M", "D", "H", "S", "T", "J"
+          Case "Y", "M", "D", "h", "m", "S", "s", "T", "t", "J"
             _lastMask = _char
             _validMasks.Add(_char)
         End Select
