@@ -11,7 +11,7 @@ Public Class Encrypt
     ' Initialization vector to 3DES algorithm
     Private m_desIV() As Byte = m_utf8.GetBytes("IV_PLCHD")
     Private Const c_validPasswordExp As String = "^(?=.*[!-/:-@[-`{-~])(?=.*\d)(?=.*[a-zA-Z]).{6,15}$" ' Len 6 - 15, 1 sp char | 1 dig | 1 alpha char
-    Private Const c_validStrongPasswordExp As String = "^.*(?=.{14,})(?=.*\d){2,}(?=.*[a-z]){2,}(?=.*[A-Z]){2,}(?=.*[@#$%^!&+=()]){2,}.*$" ' Len 14+, 2 dig | 2 lower case | 2 uppercase | 2 special chars 
+    Private Const c_validStrongPasswordExp As String = "^(?=.{14,})(?=(?:.*\d){2})(?=(?:.*[a-z]){2})(?=(?:.*[A-Z]){2})(?=(?:.*[@#$%^!&+=()]){2}).*$" ' Len 14+, 2 dig | 2 lower case | 2 uppercase | 2 special chars 
 
     Public Sub New()
         ' Intentionally Empty
@@ -126,7 +126,7 @@ Public Class Encrypt
                 passwordRegEx = c_validStrongPasswordExp
             End If
         End If
-        passwordMatch = (System.Text.RegularExpressions.Regex.IsMatch(clrPassword, passwordRegEx) AndAlso Not clrPassword.Contains(userName))
+        passwordMatch = (System.Text.RegularExpressions.Regex.IsMatch(clrPassword, passwordRegEx) AndAlso (String.IsNullOrEmpty(userName) OrElse Not clrPassword.Contains(userName)))
         Return passwordMatch
     End Function
 
