@@ -49,7 +49,7 @@ Public Module Extensions
 #Region "IsNumber"
 
     Function IsNumber(ByVal value As String) As Boolean
-        Return Regex.IsMatch(value, "-?[\.0-9]+")
+        Return Regex.IsMatch(value, "^-?[\.0-9]+$")
     End Function
 
 #End Region
