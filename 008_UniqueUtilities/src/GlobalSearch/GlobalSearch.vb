@@ -206,15 +206,16 @@ Public Class SearchResultCollection
 
     Private m_highlightRegex As Regex
     ''' <summary>
-    ''' Every non-alphanumeric character of Query becomes an alternation bar, so "foo-bar baz" gives
+    ''' Each run of non-alphanumeric characters of Query becomes one alternation bar, with bars at the
+    ''' ends dropped, so "foo-bar baz" gives
     ''' "(foo|bar|baz)", matched ignoring case. The regex is cached, so later changes to Query are
     ''' not picked up.
     ''' </summary>
     Private ReadOnly Property HighlightRegex As Regex
         Get
             If m_highlightRegex Is Nothing Then
-                Dim p = New Regex("[^a-zA-Z0-9]")
-                Dim pattern As String = $"({p.Replace(Query, "|")})"
+                Dim p = New Regex("[^a-zA-Z0-9]+")
+                Dim pattern As String = $"({p.Replace(Query, "|").Trim("|"c)})"
                 m_highlightRegex = New Regex(pattern, RegexOptions.IgnoreCase)
             End If
             Return m_highlightRegex
