@@ -161,8 +161,8 @@ Public Class SolrRecordCollection
 
     Private Sub JsonDeleteByGUID(ByRef sb As Text.StringBuilder)
         If DeleteByGUID IsNot Nothing Then
-            ' A comma is needed before the deletes when the add section ran.
-            JsonAddComma(Records IsNot Nothing, sb)
+            ' A comma is needed before the deletes when the add section wrote anything.
+            JsonAddComma(sb.Length > 1 AndAlso DeleteByGUID.Count > 0, sb)
             For idx As Integer = 0 To DeleteByGUID.Count - 1
                 Dim delGuid As Guid = DeleteByGUID(idx)
                 sb.Append("""delete"":{""")
@@ -177,8 +177,8 @@ Public Class SolrRecordCollection
 
     Private Sub JsonDeleteByEntity(ByRef sb As Text.StringBuilder)
         If DeleteByEntity IsNot Nothing Then
-            ' A comma is needed before these deletes when either earlier section ran.
-            JsonAddComma(Records IsNot Nothing OrElse DeleteByGUID IsNot Nothing, sb)
+            ' A comma is needed before these deletes when either earlier section wrote anything.
+            JsonAddComma(sb.Length > 1 AndAlso DeleteByEntity.Count > 0, sb)
             For idx As Integer = 0 To DeleteByEntity.Count - 1
                 Dim ent As SolrConstants.Entity = DeleteByEntity(idx)
                 sb.Append("""delete"":{""")
