@@ -639,9 +639,9 @@ Public Class HtmlErrorReportTemplate
             ' remains. The main title token appears twice in the template, and both
             ' occurrences get the same replacement.
             retHTML = Me.FindAndReplaceText(retHTML,
-                                                        New FindReplace(___MAIN_TITLE___, If(Not String.IsNullOrEmpty(Me.MainTitle), CStr(<h1 _locID="ConversionReport"><%= Me.MainTitle %></h1>), "")),
-                                                        New FindReplace(___OVERVIEW_TITLE___, If(Not String.IsNullOrEmpty(Me.OverviewTitle), CStr(<h2 _locID="OverviewTitle"><%= Me.OverviewTitle %></h2>), "")),
-                                                        New FindReplace(___DETAILED_REPORT_TITLE___, If(Not String.IsNullOrEmpty(Me.DetailedReportTitle), CStr(<h2 _locID="SolutionAndProjectsTitle"><%= Me.DetailedReportTitle %></h2>), "")),
+                                                        New FindReplace(___MAIN_TITLE___, If(Not String.IsNullOrEmpty(Me.MainTitle), (<h1 _locID="ConversionReport"><%= Me.MainTitle %></h1>).ToString(), "")),
+                                                        New FindReplace(___OVERVIEW_TITLE___, If(Not String.IsNullOrEmpty(Me.OverviewTitle), (<h2 _locID="OverviewTitle"><%= Me.OverviewTitle %></h2>).ToString(), "")),
+                                                        New FindReplace(___DETAILED_REPORT_TITLE___, If(Not String.IsNullOrEmpty(Me.DetailedReportTitle), (<h2 _locID="SolutionAndProjectsTitle"><%= Me.DetailedReportTitle %></h2>).ToString(), "")),
                                                         New FindReplace(___SUMMARY_TABLE_CONTENT___, summaryTable.ToString()),
                                                         New FindReplace(___DETAIL_CONTENT___, detailContent.ToString()),
                                                         New FindReplace(___SUMMARY_COUNT_TABLE_CONTENT___, GetSummaryCountTRFragment(passCount, failCount, warningCount)))
