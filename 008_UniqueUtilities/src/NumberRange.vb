@@ -132,8 +132,8 @@ Public Class NumberRange
             Else
                 rangeEnd = validPair.value
             End If
-            For i As Integer = validPair.Key To rangeEnd
-                ToList.Add(i)
+            For i As UInt64 = validPair.Key To rangeEnd
+                ToList.Add(CUInt(i))
             Next
 
         End While
