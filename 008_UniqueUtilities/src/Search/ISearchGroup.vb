@@ -125,6 +125,9 @@ End Class
     searchGroupRootLength = sqlBuilder.Length
 
     For Each childGroup As Group In searchGroup.Groups
+      If sqlBuilder.Length > searchGroupRootLength AndAlso childGroup.HasItems() Then
+        sqlBuilder.Append(searchGroup.SearchOperator())
+      End If
       ' Call this method recursively for a children group.
       SearchGroupText(childGroup, sqlBuilder)
     Next
