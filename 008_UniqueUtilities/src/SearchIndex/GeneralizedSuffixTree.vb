@@ -459,9 +459,9 @@ Namespace SearchIndex
                     'Check if the child nodes have child nodes with data
                     For Each outEdge In p_node.Edges.Values
                         'continue at same position in string, but from first implicit node label
-                        GetSuggestion(str, outEdge.ChildNode, bestEdges, bestMatchValue, errorLimit, currentIndex, correction + 1)
+                        ImplicitNodeIteration(str, p_node, bestEdges, bestMatchValue, outEdge, errorLimit, currentIndex, correction + 1, 0)
                         'skip the current char by iterating to the next char of the string's index.
-                        GetSuggestion(str, outEdge.ChildNode, bestEdges, bestMatchValue, errorLimit, currentIndex + 1, correction + 1)
+                        ImplicitNodeIteration(str, p_node, bestEdges, bestMatchValue, outEdge, errorLimit, currentIndex + 1, correction + 1, 0)
                     Next
 
                     'TRY IF ... was changed in the middle.
@@ -489,7 +489,7 @@ Namespace SearchIndex
             If edg.HasImplicitLabels Then 'try match the given char to the current implicit node label iteration
                 Dim x As Integer = implicitNodeLabelOffset
                 ' Stops at the end of the labels or of the query, whichever comes first.
-                Dim max As Integer = Math.Min(edg.ImplicitNodeLabels.Count - 1, str.Length - currentIndex - 1)
+                Dim max As Integer = Math.Min(edg.ImplicitNodeLabels.Count - 1, x + str.Length - currentIndex - 1)
                 While x <= max
                     If str(currentIndex) <> edg.ImplicitNodeLabels(x) Then
 
