@@ -143,7 +143,7 @@ Namespace SearchIndex
                 ' If the category holds no more IDs than remain to skip, all of them are skipped.
                 ' With p_skip 12 and 10 IDs, 2 remain for the next category or edge.
                 If lst.Count > p_skip Then
-                    For i As Integer = p_skip To Math.Min(lst.Count - 1, p_skip + p_max - targetDict(p_category).Count)
+                    For i As Integer = p_skip To Math.Min(lst.Count - 1, p_skip + p_max - GetTotalItemCount(targetDict) - 1)
                         Dim l_ID As UInt32 = lst(i)
                         ' Every ID must be a key of p_SharedNodeDataDict, or the indexer throws
                         ' KeyNotFoundException.
