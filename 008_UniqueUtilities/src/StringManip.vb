@@ -73,20 +73,20 @@ Public Class StringManip
                 Select Case ch
                     Case "n"c
                         ' This is a lowercase A - Z
-                        RetStr.Append(Chr(NextRandom(RndObj, 97, 122)))
+                        RetStr.Append(Chr(NextRandom(RndObj, 97, 123)))
                     Case "N"c
                         ' This is an uppercase A - Z
-                        RetStr.Append(Chr(NextRandom(RndObj, 65, 90)))
+                        RetStr.Append(Chr(NextRandom(RndObj, 65, 91)))
                     Case "x"c
                         ' This is a random number
-                        RetStr.Append(NextRandom(RndObj, 0, 9))
+                        RetStr.Append(NextRandom(RndObj, 0, 10))
                     Case "s"c
                         ' This is a special character - it isn't a full
                         ' list of special chars, just a few
                         RetStr.Append(Chr(NextRandom(RndObj, 35, 38)))
                     Case Else
                         ' If all else fails, just add a lowercase
-                        RetStr.Append(Chr(NextRandom(RndObj, 97, 122)))
+                        RetStr.Append(Chr(NextRandom(RndObj, 97, 123)))
                 End Select
             Next
         End Using
@@ -329,7 +329,7 @@ Public Class StringManip
         If InStr(StringToTrim, KeyToStartFrom) = 0 Then Return StringToTrim
         Dim StringSize As Integer
 
-        StringSize = Len(StringToTrim) - InStr(StringToTrim, KeyToStartFrom)
+        StringSize = Len(StringToTrim) - InStr(StringToTrim, KeyToStartFrom) - Len(KeyToStartFrom) + 1
         Return Microsoft.VisualBasic.Right(StringToTrim, StringSize)
     End Function
 
