@@ -155,7 +155,7 @@ Public Class DataSourceManagerBase(Of TRow As {IFilteredRow, New})
         'Set the editability of columns based in the formFlowAction's "EditableViewList" value.
         TargetControl.SetEditabilityAfterDataLoaded(ActionClass)
 
-        InitializeLoadedData(TargetControl, stateForDataLoad)
+        If stateForDataLoad Is e Then InitializeLoadedData(TargetControl, stateForDataLoad)
 
         ' Grid captions are taken from the primary table's column captions.
         UpdateTargetControlColumnCaptions()
