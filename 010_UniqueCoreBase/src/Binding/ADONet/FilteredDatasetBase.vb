@@ -66,7 +66,9 @@ Namespace Binding.ADONet
       For Each pd As PropertyDescriptor In pdc
         Dim simulator As New MatchingPropertyDescriptor(pd)
         ' The caption becomes the field name in SetValue error messages.
-        simulator.CustomFieldName = dTable.Columns(simulator.Name).Caption
+        If dTable.Columns.Contains(simulator.Name) Then
+          simulator.CustomFieldName = dTable.Columns(simulator.Name).Caption
+        End If
         ' Every write through these descriptors passes through this class's BeforeValueChanged
         ' event.
         AddHandler simulator.BeforeValueChanged, AddressOf OnBeforeValueChanged
