@@ -128,6 +128,9 @@ Namespace DTO.Transfer
             Dim lstDTO As New List(Of DTOType)
 
             For Each drData As DataRow In dtData.Rows
+                If drData.RowState = DataRowState.Deleted AndAlso Not drData.HasVersion(rowVersion) Then
+                    Continue For
+                End If
                 Dim myDTO = DataRow(Of DTOType)(drData, lstPosition, rowVersion)
                 lstDTO.Add(myDTO)
             Next
