@@ -30,7 +30,7 @@ Public Class EventLogWriter
 
 		If message <> "" Then message &= vbCrLf
 		If ex IsNot Nothing Then message &= ex.ToString
-		WriteToEventLog(message, eventType)
+		Return WriteToEventLog(message, eventType)
 
 	End Function
 
