@@ -314,7 +314,7 @@ Namespace GlobalSearch
 			If p_pingAction.HasValue Then
 				pingActionText = String.Concat("?action=", p_pingAction.ToString)
 			End If
-			Return DownloadString(String.Concat(SolrURL, PingRelativeURL))
+			Return DownloadString(String.Concat(SolrURL, PingRelativeURL, pingActionText))
 		End Function
 
 		''' <summary>
@@ -399,7 +399,9 @@ Namespace GlobalSearch
 					Return False
 				End If
 				If Not Directory.Exists(SolrFolder) Then
+					Return False
 				ElseIf Not File.Exists(p_StartJarPath) Then
+					Return False
 				End If
 
 			Catch ex As Exception
