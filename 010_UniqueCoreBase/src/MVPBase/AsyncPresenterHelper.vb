@@ -163,6 +163,7 @@ Namespace MVPBase
 			' and p_throwErrorIfAlreadyRunning is True, the exception comes before
 			' View.BeginProcess.
 			CreateWorker(p_throwErrorIfAlreadyRunning)
+			m_isCancelled = False
 
 			m_watchProgress = Stopwatch.StartNew
 			View.BeginProcess()
@@ -234,7 +235,7 @@ Namespace MVPBase
 		''' <remarks></remarks>
 		Public Sub CancelProcess()
 			' The flag is set even when no worker exists. It stays True until Cancel is set to
-			' False, and BeginProcess does not clear it.
+			' False or BeginProcess starts a new run.
 			m_isCancelled = True
 			If m_bgProcess Is Nothing Then Return
 			' CancelAsync only sets CancellationPending. Work stops only if the DoWork handler
