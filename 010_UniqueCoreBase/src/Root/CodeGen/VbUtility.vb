@@ -7,7 +7,26 @@ Namespace Root.CodeGen
       Public Shared Function ConvertDataTypeToLongString(ByVal dataType As System.Type, ByVal isNullable As Boolean) As String
          Dim strUseType As String
 
-         strUseType = dataType.FullName
+         If dataType.IsGenericType Then
+            ' Generic types are written as Name(Of Arg1, Arg2) rather than the
+            ' Name`2[[...]] form of FullName.
+            strUseType = dataType.GetGenericTypeDefinition().FullName
+            Dim tickIndex As Integer = strUseType.IndexOf("`"c)
+            If tickIndex >= 0 Then
+               strUseType = strUseType.Substring(0, tickIndex)
+            End If
+            Dim typeArgs As System.Type() = dataType.GetGenericArguments()
+            strUseType &= "(Of "
+            For i As Integer = 0 To typeArgs.Length - 1
+               If i > 0 Then
+                  strUseType &= ", "
+               End If
+               strUseType &= ConvertDataTypeToLongString(typeArgs(i), False)
+            Next
+            strUseType &= ")"
+         Else
+            strUseType = dataType.FullName
+         End If
 
          ' Nested types show up as Outer+Inner in FullName. Visual Basic expects Outer.Inner.
          strUseType = Replace(strUseType, "+", ".")
