@@ -76,9 +76,13 @@ Namespace Root
 
       Public Shared Property CommandExecutionManager() As CommandProcessor
          Get
-            ' Created on first read, with no lock.
+            ' Created on first read, checked again inside the lock.
             If m_commandExecutionManager Is Nothing Then
-               m_commandExecutionManager = New CommandProcessor
+               SyncLock m_syncObject
+                  If m_commandExecutionManager Is Nothing Then
+                     m_commandExecutionManager = New CommandProcessor
+                  End If
+               End SyncLock
             End If
             Return m_commandExecutionManager
          End Get
@@ -97,6 +101,7 @@ Namespace Root
          Private m_lstActiveCommand As New List(Of Unique.CoreBase.Root.Interfaces.ICommandBase)
          Private WithEvents m_cmdCurrent As CommandQueueItem
          Private m_asyncArgs As System.ComponentModel.DoWorkEventArgs
+         Private ReadOnly m_queueLock As New Object
 
          Friend Sub New()
             m_asyncWorker = New System.ComponentModel.BackgroundWorker
@@ -104,21 +109,25 @@ Namespace Root
 
          End Sub
          Friend Sub QueueCommand(p_queueData As CommandQueueItem)
-            m_lstCommandQueue.Enqueue(p_queueData)
-            RunNextAsyncProcessIfNeeded()
+            SyncLock m_queueLock
+               m_lstCommandQueue.Enqueue(p_queueData)
+               RunNextAsyncProcessIfNeeded()
+            End SyncLock
          End Sub
 
          Private Sub RunNextAsyncProcessIfNeeded()
             ' Only one command runs at a time. The rest wait until RunWorkerCompleted calls this
             ' method again.
-            If m_asyncWorker.IsBusy Then Return
-            If m_lstCommandQueue.Count = 0 Then Return
+            SyncLock m_queueLock
+               If m_asyncWorker.IsBusy Then Return
+               If m_lstCommandQueue.Count = 0 Then Return
 
 
-            m_cmdCurrent = m_lstCommandQueue.Dequeue
-            ' The started delegate is invoked on the caller's thread before the worker starts.
-            m_cmdCurrent.StartedDelegate.Invoke()
-            m_asyncWorker.RunWorkerAsync()
+               m_cmdCurrent = m_lstCommandQueue.Dequeue
+               ' The started delegate is invoked on the caller's thread before the worker starts.
+               m_cmdCurrent.StartedDelegate.Invoke()
+               m_asyncWorker.RunWorkerAsync()
+            End SyncLock
          End Sub
 
          ''' <summary>
