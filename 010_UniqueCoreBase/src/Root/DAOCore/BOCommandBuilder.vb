@@ -71,6 +71,7 @@ Namespace Root.DAOCore
             Dim element As ISQLElement = New SQLSearchItemElement(searchItem)
             FinalizeThenAddElement(element)
 
+            Return LstElement.Count - 1
         End Function
 
         Public Sub AddSQLNullExpression(ByVal fieldName As String, ByVal [operator] As String) Implements ICommandBuilderBase.AddSQLNullExpression
