@@ -183,7 +183,7 @@ Namespace Root.DAOCore
         Public Function CreateBulkCopyManager() As SqlClient.SqlBulkCopy Implements IConnectionManager.CreateBulkCopyManager
             ' The connection must be a SqlConnection, or the cast throws InvalidCastException.
             Dim conn = DirectCast(Connection, SqlClient.SqlConnection)
-            Return New SqlClient.SqlBulkCopy(conn)
+            Return New SqlClient.SqlBulkCopy(conn, SqlClient.SqlBulkCopyOptions.Default, DirectCast(Transaction, SqlClient.SqlTransaction))
         End Function
 
 
