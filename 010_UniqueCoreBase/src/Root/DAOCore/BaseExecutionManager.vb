@@ -261,6 +261,13 @@ Namespace Root.DAOCore
         ''' <returns>the first column of the first row of the result</returns>
         ''' <remarks></remarks>
         Public Function ExecuteScalar(dataCommand As DbCommand) As Object Implements IExecutionManager.ExecuteScalar
+            ' The shared connection and transaction are attached only when the command has no
+            ' connection of its own.
+            If dataCommand.Connection Is Nothing AndAlso m_connectionManager IsNot Nothing AndAlso m_connectionManager.Connection IsNot Nothing Then
+                dataCommand.Connection = m_connectionManager.Connection
+                dataCommand.Transaction = m_connectionManager.Transaction
+            End If
+
             ' Check connection
             If dataCommand.Connection Is Nothing Then
                 ' Disconnected Environment
