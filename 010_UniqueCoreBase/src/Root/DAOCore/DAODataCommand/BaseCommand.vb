@@ -1,4 +1,5 @@
 Imports System.Data.Common
+Imports System.Globalization
 Imports System.Text
 Imports Unique.Utilities
 Imports Unique.CoreBase.DAO
@@ -230,7 +231,13 @@ Namespace Root.DAOCore.DAODataCommand
             End Select
 
             ' Nothing and DBNull both print as empty text, so a null string parameter shows as ''.
-            Dim result As String = parameter?.Value?.ToString()
+            If TypeOf parameter?.Value Is Byte() Then
+                Return "0x" & BitConverter.ToString(CType(parameter.Value, Byte())).Replace("-", "")
+            End If
+            Dim result As String = Convert.ToString(parameter?.Value, CultureInfo.InvariantCulture)
+            If TypeOf parameter?.Value Is Date Then
+                result = CDate(parameter.Value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture)
+            End If
             If String.IsNullOrEmpty(result) Then
                 result = String.Empty
             End If
