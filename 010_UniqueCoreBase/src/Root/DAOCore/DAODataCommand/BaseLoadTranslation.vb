@@ -18,8 +18,8 @@ Namespace Root.DAOCore.DAODataCommand
     Inherits BaseCommandManager
 
     ''' <summary>
-    ''' Each constructor creates the single-record load command; the connection is handed to it
-    ''' later in AfterConnectionSet.
+    ''' Each constructor creates the single-record load command with this command's manager and
+    ''' connection; later changes reach it in AfterConnectionSet.
     ''' </summary>
     Public Sub New()
       InitProperties()
@@ -45,7 +45,7 @@ Namespace Root.DAOCore.DAODataCommand
     End Sub
 
     Private Sub InitProperties_InitCommands()
-      m_cmdLoadSingle = New StandardLoadSingle(Of TranslationDTOType)()
+      m_cmdLoadSingle = New StandardLoadSingle(Of TranslationDTOType)(BaseDataCommandArgs, Nothing)
     End Sub
 
     ''' <summary>
