@@ -435,6 +435,7 @@ Namespace Root.DAOCore.DAODataCommand
 
         Public Function PagedList(searchCriteria As ISearchCriteria, pageNumber As Integer, pageSize As Integer) As IEnumerable(Of D) Implements ICommandManager(Of D).PagedList
             Dim info = ArgsBaseQueryInfo.ResolveFromISearchCriteria(searchCriteria)
+            info.SelectClauseDefaultList = MergeSelectList(info.SelectClauseDefaultList)
             Using cmd As New StandardPagedQuery(Of D)(info)
                 cmd.PageSize = pageSize
                 Return cmd.LoadPagedData(pageNumber)
