@@ -56,7 +56,7 @@ Namespace Root.DAOCore.DAODataCommand
         Dim propType As Type = column.PropertyInfo.PropertyType
         Dim underlyingType As Type = Nullable.GetUnderlyingType(propType)
 
-        Dim columnToAdd As New DataColumn(column.ColumnName, propType)
+        Dim columnToAdd As New DataColumn(column.ColumnName, If(underlyingType, propType))
 
         ' DataColumn does not accept Nullable(Of T), so the column takes the underlying type and
         ' allows DBNull instead.
