@@ -30,8 +30,8 @@ Namespace Root.DAOCore.DAODataCommand
     End Sub
 
     Public Sub New(Optional ByVal useNoLock As Boolean = False)
-      InitProperties()
       m_useNoLock = useNoLock
+      InitProperties()
     End Sub
 
     Public Sub New(ByVal p_queryInfo As ArgsBaseQueryInfo)
