@@ -68,6 +68,9 @@ Namespace Root.DAOCore.DAODataCommand
             m_posFirstRow = sqlBuilder.AddSQLExpression(Me.RowNumberFieldName, ">", 0, DbType.Int32).Value
             sqlBuilder.AddAndClause()
             m_posLastRow = sqlBuilder.AddSQLExpression(Me.RowNumberFieldName, "<=", 50, DbType.Int32).Value
+            sqlBuilder.AddRawSQLText(" ORDER BY ")
+            sqlBuilder.AddRawSQLText(Me.RowNumberFieldName)
+            sqlBuilder.AddRawSQLText(" ")
         End Sub
 
         Protected Sub SetPageNumber(p_pageNumber As Integer)
