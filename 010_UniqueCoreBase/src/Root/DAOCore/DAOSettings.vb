@@ -27,12 +27,13 @@ Namespace Root.DAOCore
         Public Shared Property CommandTimeout As Integer
             Get
                 If m_commandTimeout Is Nothing Then
+                    Const defaultOnNoConfigTimeoutSeconds As Integer = 300
                     Try
-                        ' CInt turns a missing key into 0 rather than failing. Only text that CInt
-                        ' cannot convert falls back to 300 seconds.
-                        m_commandTimeout = CInt(ConfigurationManager.AppSettings("SQLCommandTimeout"))
+                        ' A missing key, or text that CInt cannot convert, falls back to
+                        ' 300 seconds.
+                        Dim configured = ConfigurationManager.AppSettings("SQLCommandTimeout")
+                        m_commandTimeout = If(configured Is Nothing, defaultOnNoConfigTimeoutSeconds, CInt(configured))
                     Catch ex As System.Exception
-                        Const defaultOnNoConfigTimeoutSeconds As Integer = 300
                         m_commandTimeout = defaultOnNoConfigTimeoutSeconds
                     End Try
                 End If
@@ -49,7 +50,7 @@ Namespace Root.DAOCore
             Get
                 If m_extendedTimeout Is Nothing Then
                     Try
-                        ' The same conversion rules apply: a missing key gives 0, and
+                        ' Here a missing key gives 0, and
                         ' unconvertible text gives 20000.
                         m_extendedTimeout = CInt(ConfigurationManager.AppSettings("SQLExtendedTimeout"))
                     Catch ex As System.Exception
