@@ -50,11 +50,19 @@ Public Class DeleteComputedColumnsOnTable
     End Sub
 
     Protected Overrides Sub AfterConnectionSet()
-
+        m_cmdGetComputedColumnNames.ConnectionManager = ConnectionManager
+        m_cmdDeleteColumn.ConnectionManager = ConnectionManager
     End Sub
 
     Protected Overrides Sub DoDispose()
+        DisposeChildCommands()
+    End Sub
 
+    Private Sub DisposeChildCommands()
+        If m_cmdGetComputedColumnNames IsNot Nothing Then m_cmdGetComputedColumnNames.Dispose()
+        If m_cmdDeleteColumn IsNot Nothing Then m_cmdDeleteColumn.Dispose()
+        m_cmdGetComputedColumnNames = Nothing
+        m_cmdDeleteColumn = Nothing
     End Sub
 
     Public Sub Delete(tableName As String)
