@@ -68,7 +68,7 @@ Public Class DeleteConstraintOrIndex
         cb = CreateBuilder()
 
         cb.AddRawSQLText("ALTER TABLE ")
-        cb.AddRawSQLText(constraintTable)
+        cb.AddRawSQLText("[" + constraintTable.Replace("]", "]]") + "]")
 
         If (constraintType = "Constraint") Then
             cb.AddRawSQLText(" DROP CONSTRAINT ")
