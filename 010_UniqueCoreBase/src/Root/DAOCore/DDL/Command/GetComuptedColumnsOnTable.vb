@@ -80,7 +80,7 @@ Friend Class GetComuptedColumnsOnTable
         cb.AddRawSQLText("')")
 
         Using cmd As DbCommand = cb.BuildDbCommand(True)
-            Dim reader As DbDataReader
+            Dim reader As DbDataReader = Nothing
             Dim nameOrdinal As Integer
 
             Try
@@ -92,11 +92,14 @@ Friend Class GetComuptedColumnsOnTable
                 While (reader.Read())
                     result.Add(reader.GetString(nameOrdinal))
                 End While
-                reader.Close()
 
             Catch ex As Exception
                 Throw New DataException("Failed to load computed columns on the table, " + tableName + vbCrLf &
                                         "Query text: " + cmd.CommandText, ex)
+            Finally
+                If reader IsNot Nothing Then
+                    reader.Close()
+                End If
             End Try
         End Using
 
