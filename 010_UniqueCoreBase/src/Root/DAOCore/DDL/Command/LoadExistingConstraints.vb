@@ -215,6 +215,8 @@ Namespace Root.DAOCore.DDL.Command
             Builder.AddRawSQLText("INFORMATION_SCHEMA.TABLE_CONSTRAINTS.TABLE_NAME")
             Builder.AddCommaToSQLText()
             Builder.AddRawSQLText("INFORMATION_SCHEMA.KEY_COLUMN_USAGE.COLUMN_NAME")
+            Builder.AddCommaToSQLText()
+            Builder.AddRawSQLText("INFORMATION_SCHEMA.KEY_COLUMN_USAGE.ORDINAL_POSITION")
             Builder.AddFromClause()
             Builder.AddInnerJoin("INFORMATION_SCHEMA.TABLE_CONSTRAINTS", "CONSTRAINT_NAME", _
                 "INFORMATION_SCHEMA.KEY_COLUMN_USAGE", "CONSTRAINT_NAME", True)
@@ -247,6 +249,8 @@ Namespace Root.DAOCore.DDL.Command
             ' Left join so a referencing row is kept even when no primary key column is found.
             ' PK_Column is then NULL, hence the IsDBNull check when reading.
             PKBuilder.AddLeftOuterJoin("PK", "TABLE_NAME", PKCommand.CommandText, "TABLE_NAME", False, "PT")
+            PKBuilder.AddAndClause()
+            PKBuilder.AddCompareFieldExpression("PT.ORDINAL_POSITION", "=", "CU.ORDINAL_POSITION")
 
             PKBuilder.AddWhereClause()
             ' Filters on the referenced table, not on the table that owns the foreign key.
@@ -401,7 +405,7 @@ Namespace Root.DAOCore.DDL.Command
                     Return Trim(tablename)
                 End If
 
-                tablename = Left(tablename, tablename.IndexOf("'") - 1)
+                tablename = Left(tablename, tablename.IndexOf("'"))
                 Return Trim(tablename)
             End If
 
@@ -638,7 +642,7 @@ Namespace Root.DAOCore.DDL.Command
             ' Excludes views in schemas whose names start with bcms.
             Builder.AddRawSQLText(" AND TABLE_SCHEMA NOT LIKE 'bcms%'")
 
-            Dim Reader As DbDataReader
+            Dim Reader As DbDataReader = Nothing
             Dim Command As DbCommand = Builder.BuildDbCommand(True)
 
             Try
@@ -659,10 +663,9 @@ Namespace Root.DAOCore.DDL.Command
             Catch ex As Exception
                 Throw New DataException("Failed to load existing views" & vbCrLf & "SQL Text: " & Command.CommandText, ex)
             Finally
+                If Not (Reader Is Nothing) Then Reader.Close()
                 If Not (Command Is Nothing) Then Command.Dispose()
             End Try
-
-            Reader.Close()
 
 
             Return ViewList
