@@ -52,11 +52,11 @@ Namespace Root.DAOCore.DDL.Command
 		Public Function Load(searchText As String) As DataTable
 			Dim sqlIndex As ICommandBuilder = CreateBuilder
 			Dim sb As ICommandBuilder = CreateBuilder
-			Dim dr As Data.Common.DbDataReader
+			Dim dr As Data.Common.DbDataReader = Nothing
 			Dim dt As New DataTable
 			' Quotes are doubled so the text stays inside the literal, but % and _ typed by the
 			' user keep their LIKE meaning. A Nothing searchText throws here.
-			Dim SearchTemplate As String = "'%" & searchText.Replace("'", "''") & "%'"
+			Dim SearchTemplate As String = "'%" & ReplaceBracket(searchText).Replace("'", "''") & "%'"
 
 
 			Dim columns As New List(Of Unique.CoreBase.Root.DAOCore.DAODataCommand.SortItem)
@@ -124,6 +124,9 @@ Namespace Root.DAOCore.DDL.Command
 					Dim searchtypeandtext As Search.SearchTypes.SearchTypeAndText = Unique.Utilities.Search.SearchTypes.SplitSearchTypeAndText(SearchItem)
 
 					' get the column from the SearctTypANdText obj
+					If searchtypeandtext.Text.IndexOf(":") < 0 Then
+						Continue For
+					End If
 					Dim col_part As String = searchtypeandtext.Text.Substring(0, searchtypeandtext.Text.IndexOf(":") - 0)
 
 
@@ -253,6 +256,9 @@ Namespace Root.DAOCore.DDL.Command
 
 			Finally
 				' Runs on success and on failure alike.
+				If dr IsNot Nothing Then
+					dr.Close()
+				End If
 				If cmd IsNot Nothing Then
 					cmd.Dispose()
 				End If
