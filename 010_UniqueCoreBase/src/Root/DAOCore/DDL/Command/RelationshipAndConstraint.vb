@@ -183,7 +183,7 @@ Namespace Root.DAOCore.DDL.Command
       ' The view name replaces "-" with "_" so that it matches the name CreateNoNullView gives the
       ' view.
       sqlBuilder.AddRawSQLText("CREATE UNIQUE CLUSTERED INDEX ")
-      sqlBuilder.AddRawSQLText(cnsUnique.ConstraintName)
+      sqlBuilder.AddRawSQLText(SQLFn(cnsUnique.ConstraintName, "", True))
       sqlBuilder.AddRawSQLText(" ON ")
       sqlBuilder.AddRawSQLText("vw_" & Replace(cnsUnique.ConstraintName, "-", "_"))
 
