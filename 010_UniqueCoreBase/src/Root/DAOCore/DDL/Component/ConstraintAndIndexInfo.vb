@@ -46,6 +46,7 @@ Namespace Root.DAOCore.DDL.Component
         ''' </summary>
         Public Sub New()
             IndexType = EnumIndexType.Foreign_Key
+            MyBase.IndexType = EnumIndexType.Foreign_Key
         End Sub
 
     End Class
