@@ -36,7 +36,7 @@ Namespace Root.DAOCore
 		Public Property DataType As DbType
 
 		Public Overrides Function ToString() As String
-			Return "@" & Me.Name & "<" & Me.Value.ToString & ">"
+			Return "@" & Me.Name & "<" & If(Me.Value Is Nothing, String.Empty, Me.Value.ToString) & ">"
 		End Function
 	End Class
 
