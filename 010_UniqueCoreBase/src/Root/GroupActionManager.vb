@@ -67,12 +67,17 @@ Public Class GroupActionManager : Implements IGroupCommandNotification, IDisposa
         ' An empty queue raises AsyncGroupCompleted straight away, so a group with no commands
         ' reports completion and never reports a start.
         If m_qPendingCommands.Count = 0 Then
+            Me.IsStarted = False
             'Raise Group Completed Event:
             RaiseEvent AsyncGroupCompleted(Me, New EventArgs)
         Else
-            'Raise Group Started Event:
-            RaiseEvent AsyncGroupStarted(Me, New EventArgs)
+            If Not Me.IsStarted Then
+                Me.IsStarted = True
+                'Raise Group Started Event:
+                RaiseEvent AsyncGroupStarted(Me, New EventArgs)
+            End If
 
+            If _cmd IsNot Nothing Then RemoveCommandEventHandlers()
             'Execute next command in the stack:
             _cmd = m_qPendingCommands.Dequeue
             ' Handlers are attached before the command starts, so events it raises at once are not
@@ -108,10 +113,12 @@ Public Class GroupActionManager : Implements IGroupCommandNotification, IDisposa
         If Me.IsCancelled Then
             ' This overwrites any exception the command had already recorded.
             e.TransferCommand.ModelState.Exception = New Exceptions.ActionCancelledException()
+            Me.IsStarted = False
             RaiseEvent AsyncCommandFailed(sender, e)
         ElseIf e.TransferCommand.ModelState.Exception IsNot Nothing Then
             ' A failure stops the group: later commands stay queued and AsyncGroupCompleted is not
             ' raised.
+            Me.IsStarted = False
             RaiseEvent AsyncCommandFailed(sender, e)
         Else
             'add this command to the list of completed commands:
@@ -155,11 +162,14 @@ Public Class GroupActionManager : Implements IGroupCommandNotification, IDisposa
         If Not Me.disposedValue Then
             Me.disposedValue = True
             If disposing Then
-                ' Only the last dequeued command is detached and disposed here.
+                ' The last dequeued command is detached and disposed here, along with the completed ones.
                 If _cmd IsNot Nothing Then
                     RemoveCommandEventHandlers()
                     _cmd.Dispose()
                 End If
+                For Each c As ICommandBase In LstCompletedCommands
+                    If c IsNot _cmd Then c.Dispose()
+                Next
             End If
         End If
     End Sub
