@@ -40,9 +40,11 @@ Namespace Testing
                 ' overwrites each group's own choice.
                 m_testThisGroup = value
                 'Update all groups
-                For Each grp In Groups
-                    grp.Test_This_Group = value
-                Next
+                If Groups IsNot Nothing Then
+                    For Each grp In Groups
+                        grp.Test_This_Group = value
+                    Next
+                End If
                 OnPropertyChanged("Test_This_Category")
             End Set
         End Property
