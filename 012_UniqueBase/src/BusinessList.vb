@@ -239,6 +239,7 @@ Public Class BusinessList(Of BL As {BusinessList(Of BL, BO), IBusinessList(Of BO
         Else
             For i As Integer = DeletedItems.Count - 1 To 0 Step -1
                 DeletedItems.Item(i).Delete()
+                DeletedItems.RemoveAt(i)
             Next
         End If
 
