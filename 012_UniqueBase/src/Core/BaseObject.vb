@@ -99,10 +99,10 @@ Namespace Core
                 Dim sb As New System.Text.StringBuilder
                 For Each kvp In _properties
                     ' Each registered detail must be a BasePropertyDetail, or the cast throws. A
-                    ' line is added per property even when it has no error, so three error-free
-                    ' properties give three newlines rather than an empty string.
-                    sb.Append(CType(kvp.Value, BasePropertyDetail).Error)
-                    sb.Append(vbNewLine)
+                    ' line is added only for a property that has an error, so an error-free
+                    ' object gives an empty string.
+                    Dim propError As String = CType(kvp.Value, BasePropertyDetail).Error
+                    If Not String.IsNullOrEmpty(propError) Then sb.Append(propError).Append(vbNewLine)
                 Next
                 Return sb.ToString
             End Get
@@ -300,15 +300,15 @@ Namespace Core
 #Region " INotifyPropertyChanged "
 
         ''' <summary>
-        ''' Only one handler is held. A new AddHandler replaces the previous one, and any
-        ''' RemoveHandler clears it.
+        ''' Handlers are combined. AddHandler adds to the held handlers, and RemoveHandler
+        ''' removes only the given handler.
         ''' </summary>
         Public Custom Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
             AddHandler(value As PropertyChangedEventHandler)
-                _propChanged = value
+                _propChanged = DirectCast([Delegate].Combine(_propChanged, value), PropertyChangedEventHandler)
             End AddHandler
             RemoveHandler(value As PropertyChangedEventHandler)
-                _propChanged = Nothing
+                _propChanged = DirectCast([Delegate].Remove(_propChanged, value), PropertyChangedEventHandler)
             End RemoveHandler
             RaiseEvent(sender As Object, e As PropertyChangedEventArgs)
                 If _propChanged IsNot Nothing Then _propChanged.Invoke(sender, e)
