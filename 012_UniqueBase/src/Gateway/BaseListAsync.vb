@@ -9,9 +9,11 @@ Friend MustInherit Class BaseListAsync(Of BO As {IBusinessBase}, SoapArgs As Asy
     Protected MustOverride Function GetResult(ByVal asyncCompletedArgs As SoapArgs) As Byte()
     Protected MustOverride Function GetResult(ByVal asyncCompletedArgs As WcfArgs) As Byte()
     Private Function GetSoapAsyncArgs(ByVal e As SoapArgs) As AsyncGatewayEventArgs
-        Dim result() As Byte = GetResult(e)
         Dim args As New AsyncGatewayEventArgs
-        args.ReturnValue = DirectCast(_ser.DeserializeBinary(result), BO)
+        If e.Error Is Nothing Then
+            Dim result() As Byte = GetResult(e)
+            args.ReturnValue = DirectCast(_ser.DeserializeBinary(result), BO)
+        End If
         args.Error = e.Error
         Return args
     End Function
@@ -36,7 +38,7 @@ Friend MustInherit Class BaseListAsync(Of BO As {IBusinessBase}, SoapArgs As Asy
     Protected MustOverride Sub directConnectBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles directConnectBackgroundWorker.DoWork
 
     Private Sub directConnectBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles directConnectBackgroundWorker.RunWorkerCompleted
-        _asyncCompleted(sender, New AsyncGatewayEventArgs With {.ReturnValue = DirectCast(e.Result, BO), .Error = e.Error})
+        _asyncCompleted(sender, New AsyncGatewayEventArgs With {.ReturnValue = If(e.Error Is Nothing, DirectCast(e.Result, BO), Nothing), .Error = e.Error})
     End Sub
 
 End Class
