@@ -120,9 +120,14 @@ Public NotInheritable Class Gateway
         gws.UseDefaultCredentials = True
         gws.CookieContainer = WSCookieContainer
         Dim sysProxy As IWebProxy = WebRequest.GetSystemWebProxy()
-        If sysProxy IsNot Nothing Then
+        Dim bypassSetting As Object = Nothing
+        Dim bypassProxy As Boolean = CoreManager.Value.Memory.Session.TryGetValue(BypassSystemProxySettings, bypassSetting) _
+            AndAlso CBool(bypassSetting)
+        If sysProxy IsNot Nothing AndAlso Not bypassProxy Then
             sysProxy.Credentials = CredentialCache.DefaultCredentials
             gws.Proxy = sysProxy
+        ElseIf bypassProxy Then
+            gws.Proxy = New WebProxy()
         End If
 
         Return gws
