@@ -75,9 +75,8 @@ Public Class IKeyValueConverter
         ' helper exposes none.
         Dim mi As System.Reflection.MethodInfo = generic.Where(Function(m) m.Name = "GetTFromObject" AndAlso m.GetGenericArguments().Any()).First()
 
-        ' The runtime type of the stored value picks the generic argument, so Value must not
-        ' be Nothing here.
-        mi = mi.MakeGenericMethod(pv.[GetType]())
+        ' The requested destination type picks the generic argument.
+        mi = mi.MakeGenericMethod(destinationType)
 
         ' GetTFromObject is static, so the target passed to Invoke is ignored and pv is the
         ' only argument.
