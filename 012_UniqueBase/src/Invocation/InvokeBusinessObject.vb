@@ -13,13 +13,13 @@ Namespace Invocation
         Private Property BOType As Type
 
         Public Function Create() As IBusinessBase
-            Dim staticMethod As MethodInfo = GetStaticMethodInfo(mc_CreateMethodName)
+            Dim staticMethod As MethodInfo = GetStaticMethodInfo(mc_CreateMethodName, Type.EmptyTypes)
             Dim result = staticMethod.Invoke(Nothing, Nothing)
             Return CType(result, IBusinessBase)
         End Function
 
         Public Function Create(ByVal search As Unique.Utilities.Search.ISearchCriteria) As IBusinessBase
-            Dim staticMethod As MethodInfo = GetStaticMethodInfo(mc_CreateMethodName)
+            Dim staticMethod As MethodInfo = GetStaticMethodInfo(mc_CreateMethodName, {GetType(Unique.Utilities.Search.ISearchCriteria)})
             Dim result = staticMethod.Invoke(Nothing, {search})
             Return CType(result, IBusinessBase)
         End Function
@@ -32,6 +32,10 @@ Namespace Invocation
 
         Private Function GetStaticMethodInfo(ByVal methodName As String) As MethodInfo
             Return BOType.GetMethod(methodName, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.FlattenHierarchy)
+        End Function
+
+        Private Function GetStaticMethodInfo(ByVal methodName As String, ByVal parameterTypes As Type()) As MethodInfo
+            Return BOType.GetMethod(methodName, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.FlattenHierarchy, Nothing, parameterTypes, Nothing)
         End Function
 
     End Class
