@@ -29,7 +29,7 @@ Public Class TranslatedPropertyDetail(Of DataType)
             Return MyBase.Value
         End Get
         Set(ByVal value As Object)
-            MyBase.Value = CByte(value)
+            MyBase.Value = CInt(value)
         End Set
     End Property
 
@@ -276,7 +276,7 @@ Public Class TranslatedPropertyDetail(Of DataType, BO As {IBusinessBase}, BL As 
                 srchItem = New SearchItem(searchColumn.ColumnName, Operative.Contains, String.Format("{0}%", srchTxt))
             End If
             If excludeBegins Then
-                srchItem = New SearchItem(searchColumn.ColumnName, Operative.NotContains, String.Format("{0}%", srchTxt))
+                retGrp.AddItemToSearch(New SearchItem(searchColumn.ColumnName, Operative.NotContains, String.Format("{0}%", srchTxt)))
             End If
             retGrp.AddItemToSearch(srchItem)
         End If
