@@ -470,8 +470,9 @@ End Function
             End If
         Catch ex As Exception
             If useEventLog Then
+                m_WSTestErrorMessage = ex.Message
             Else
-                MsgBox("Database Error " + result)
+                MsgBox("Database Error " + ex.Message)
             End If
         End Try
 
@@ -588,7 +589,7 @@ End Function
 
     Private Shared Function ResolveProxySettings(bypassSystemProxySettings As Boolean) As IWebProxy
         If bypassSystemProxySettings Then
-            Return Nothing
+            Return New WebProxy()
         End If
         Return System.Net.WebRequest.GetSystemWebProxy
     End Function
@@ -735,6 +736,7 @@ End Function
             End If
 
             _callBack.Invoke(sender, ms)
+            Dispose()
         Else
 
             ' Deserialize the server result into the modelState.
@@ -1092,10 +1094,27 @@ End Function
             With request
                 .Method = "POST"
                 request.ContentLength = p_SerializedModelState.Length
+            End With
+            ApplyServiceSettings(request)
+
+
+            reqStream = request.GetRequestStream
+            reqStream.Write(p_SerializedModelState, 0, p_SerializedModelState.Length)
+            reqStream.Close()
+
+            Return request
+        End Function
+
+        ''' <summary>
+        ''' Applies this object's credentials, cookies, proxy choice, timeout and certificates to a
+        ''' request for the HTTP service page.
+        ''' </summary>
+        Private Sub ApplyServiceSettings(request As HttpWebRequest)
+            With request
                 .UseDefaultCredentials = UseDefaultCredentials
                 .CookieContainer = CookieContainer
 
-                Dim proxyToUse As IWebProxy = System.Net.WebRequest.GetSystemWebProxy
+                Dim proxyToUse As IWebProxy = ResolveProxySettings(m_lastBypassSystemProxySettings)
                 If proxyToUse IsNot Nothing Then
                     ' The default credentials are stored on this service object itself, so later
                     ' requests treat them as already set.
@@ -1109,7 +1128,7 @@ End Function
                     .Credentials = Credentials
                 End If
 
-                ' The timeout is read from settings on every post; this object's Timeout property
+                ' The timeout is read from settings on every request; this object's Timeout property
                 ' is not used for HTTP requests.
                 .Timeout = GetWebServiceTimeout()
                 If ClientCertificates IsNot Nothing Then
@@ -1118,30 +1137,35 @@ End Function
                     End If
                 End If
             End With
+        End Sub
 
-
-            reqStream = request.GetRequestStream
-            reqStream.Write(p_SerializedModelState, 0, p_SerializedModelState.Length)
-            reqStream.Close()
-
-            Return request
+        Private Function GetFromHttpServicePage(p_URL As String) As String
+            Dim request As HttpWebRequest = DirectCast(HttpWebRequest.Create(p_URL), HttpWebRequest)
+            ApplyServiceSettings(request)
+            Using response As WebResponse = request.GetResponse
+                Using reader As New IO.StreamReader(response.GetResponseStream, System.Text.Encoding.Default, True)
+                    Return reader.ReadToEnd
+                End Using
+            End Using
         End Function
 
         ''' <summary>
         ''' Reads until ReadByte returns -1; an empty body gives an empty array.
         ''' </summary>
         Private Function ReadFromHttpServicePage(response As WebResponse) As Byte()
-            Dim myStream As IO.Stream = response.GetResponseStream
-            Dim bytes As New List(Of Byte)
-            Dim nextByte As Integer
+            Using response
+                Dim myStream As IO.Stream = response.GetResponseStream
+                Dim bytes As New List(Of Byte)
+                Dim nextByte As Integer
 
-            Do
-                nextByte = myStream.ReadByte
-                If nextByte = -1 Then Exit Do
-                bytes.Add(Convert.ToByte(nextByte))
-            Loop
+                Do
+                    nextByte = myStream.ReadByte
+                    If nextByte = -1 Then Exit Do
+                    bytes.Add(Convert.ToByte(nextByte))
+                Loop
 
-            Return bytes.ToArray
+                Return bytes.ToArray
+            End Using
         End Function
 
         Public Overrides Function EndPerformAction(asyncResult As IAsyncResult) As Byte()
@@ -1161,7 +1185,7 @@ End Function
 
 
             request = PostToHttpServicePage(p_SerializedModelState)
-            request.BeginGetResponse(AddressOf PerformActionAsyncCallBack, New PerformActionAsyncStateHolder() With {.Request = request, .UserState = userState})
+            request.BeginGetResponse(AddressOf PerformActionAsyncCallBack, New PerformActionAsyncStateHolder() With {.Request = request, .UserState = userState, .Operation = AsyncOperationManager.CreateOperation(userState)})
         End Sub
 
         Private Sub PerformActionAsyncCallBack(asyncResult As IAsyncResult)
@@ -1178,36 +1202,31 @@ End Function
                 ex = ex2
             End Try
 
-            ' Called straight from the BeginGetResponse callback, not posted through a
-            ' synchronization context, so the completed event may run on a pool thread. Failures
+            ' Posted through the operation captured when the call started, so the completed event
+            ' runs on the caller's synchronization context. Failures
             ' arrive as Error with a Nothing result instead of being thrown.
-            Me.OnPerformActionOperationCompleted(New PerformActionCompletedEventArgs(New Object() {returnBytes}, ex, False, asyncState.UserState))
+            asyncState.Operation.PostOperationCompleted(Sub(args) Me.OnPerformActionOperationCompleted(DirectCast(args, PerformActionCompletedEventArgs)), New PerformActionCompletedEventArgs(New Object() {returnBytes}, ex, False, asyncState.UserState))
 
         End Sub
 
         Public Class PerformActionAsyncStateHolder
             Public Property Request As HttpWebRequest
             Public Property UserState As Object
+            Public Property Operation As AsyncOperation
         End Class
 
         Public Overrides Function TestDatabaseConnection() As String
-            Using httpWebClient As New WebClient
-                Return httpWebClient.DownloadString(TestDatabaseConnectionURL)
-            End Using
+            Return GetFromHttpServicePage(TestDatabaseConnectionURL)
         End Function
 
         Public Overrides Function Respond() As Boolean
-            Using httpWebClient As New WebClient
-                ' CBool accepts "True" or "False" in any case, or a numeric string. Any other
-                ' reply text throws InvalidCastException.
-                Return CBool(httpWebClient.DownloadString(RespondURL))
-            End Using
+            ' CBool accepts "True" or "False" in any case, or a numeric string. Any other
+            ' reply text throws InvalidCastException.
+            Return CBool(GetFromHttpServicePage(RespondURL))
         End Function
 
         Public Overrides Function ViewCurrentUser() As String
-            Using httpWebClient As New WebClient
-                Return httpWebClient.DownloadString(ViewCurrentUserURL)
-            End Using
+            Return GetFromHttpServicePage(ViewCurrentUserURL)
         End Function
 
     End Class
