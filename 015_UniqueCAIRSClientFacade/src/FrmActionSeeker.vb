@@ -68,7 +68,7 @@ Public Class FrmActionSeeker
 
         If model.HasModelList Then
             For Each childModel As ModelState In model.ModelList
-                AddModelToList(childModel, isSend, GetSizeOfModel(model), indentLevel + 1)
+                AddModelToList(childModel, isSend, GetSizeOfModel(childModel), indentLevel + 1)
             Next
         End If
 
@@ -414,6 +414,7 @@ Public Class FrmActionSeeker
                 ClearModelList()
 
                 For Each m As ModelState In l
+                    m_modelList.Add(m)
                     AddModelToTree(m, m.ActionKey)
 
                     If m.ActionKey.Contains("(R)") Then
