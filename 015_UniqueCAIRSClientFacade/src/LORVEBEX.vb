@@ -28,7 +28,7 @@ Partial Public Class LORVEBEX
         Try
 
             If App.CurrentWSSessionInfo Is Nothing Then
-                Call LogOutUSer()
+                blnSessionTimedOut = True
             Else
                 blnSessionTimedOut = Not WS.Service.KeepSessionAlive(App.CurrentWSSessionInfo.SessionHash)
             End If
