@@ -52,7 +52,11 @@ Partial Public Class LORVEBEX
                     ' change only once it is unlocked.
                     Call ClearMessages()
 
-                    Call MainForm.UnLockWindowUpdate()
+                    If Not MainForm.InvokeRequired Then
+                        MainForm.UnLockWindowUpdate()
+                    Else
+                        MainForm.Invoke(New EmptyInvoker(AddressOf MainForm.UnLockWindowUpdate), Nothing)
+                    End If
                 End If
             End If
         End If
@@ -82,7 +86,11 @@ Partial Public Class LORVEBEX
 
                 Call ClearMessages()
 
-                Call MainForm.UnLockWindowUpdate()
+                If Not MainForm.InvokeRequired Then
+                    MainForm.UnLockWindowUpdate()
+                Else
+                    MainForm.Invoke(New EmptyInvoker(AddressOf MainForm.UnLockWindowUpdate), Nothing)
+                End If
             End If
         End If
     End Sub
@@ -112,7 +120,11 @@ Partial Public Class LORVEBEX
 
                 Call ClearMessages()
 
-                Call MainForm.UnLockWindowUpdate()
+                If Not MainForm.InvokeRequired Then
+                    MainForm.UnLockWindowUpdate()
+                Else
+                    MainForm.Invoke(New EmptyInvoker(AddressOf MainForm.UnLockWindowUpdate), Nothing)
+                End If
             End If
         End If
     End Sub
