@@ -10,6 +10,7 @@ Namespace Actions
 		Private Shared m_allActionClassesLoaded As Boolean
 		Private Shared m_hstExecutionFlags As Hashtable
 		Private Shared ObjHashFlagLock As New Object
+		Private Shared ObjHashClassLock As New Object
 
 		Public Shared Function GetActionExecutionFlags(ByVal p_modelState As Unique.Utilities.ModelState) As ExecutionFlags
 			' Components carrying this entry skip the class lookup and get BaseUsers rights for
@@ -35,13 +36,13 @@ Namespace Actions
 		End Function
 
 		Public Shared Function GetActionExecutionClass(ByVal className As String) As CoreBase.ActionBase.IActionClass
-			If m_hstActionClasses Is Nothing Then
-				m_hstActionClasses = New Hashtable
-			End If
 			Dim aClass As CoreBase.ActionBase.IActionClass
 			' The check and the add happen under one lock, so two threads cannot add the same name
 			' and hit a duplicate-key exception.
-			SyncLock m_hstActionClasses
+			SyncLock ObjHashClassLock
+				If m_hstActionClasses Is Nothing Then
+					m_hstActionClasses = New Hashtable
+				End If
 				If m_hstActionClasses.Contains(className) Then
 					aClass = CType(m_hstActionClasses.Item(className), CoreBase.ActionBase.IActionClass)
 				Else
@@ -88,16 +89,20 @@ Namespace Actions
 			Dim alReturn As New ArrayList
 			' The first call loads every action class and replaces the class cache, dropping
 			' entries added earlier by GetActionExecutionClass.
-			If m_allActionClassesLoaded = False Then
-				Dim alTypes As List(Of Type)
-				alTypes = ReturnAllActionSchemaClassTypes()
-				m_hstActionClasses = New Hashtable
-				For Each oType As Type In alTypes
-					m_hstActionClasses.Add(oType.Name, CType(Activator.CreateInstance(oType), CoreBase.ActionBase.IActionClass))
-				Next
-				m_allActionClassesLoaded = True
-			End If
-			For Each aClass As CoreBase.ActionBase.IActionClass In m_hstActionClasses.Values
+			Dim alClasses As ArrayList
+			SyncLock ObjHashClassLock
+				If m_allActionClassesLoaded = False Then
+					Dim alTypes As List(Of Type)
+					alTypes = ReturnAllActionSchemaClassTypes()
+					m_hstActionClasses = New Hashtable
+					For Each oType As Type In alTypes
+						m_hstActionClasses.Add(oType.Name, CType(Activator.CreateInstance(oType), CoreBase.ActionBase.IActionClass))
+					Next
+					m_allActionClassesLoaded = True
+				End If
+				alClasses = New ArrayList(m_hstActionClasses.Values)
+			End SyncLock
+			For Each aClass As CoreBase.ActionBase.IActionClass In alClasses
 				Dim hst As Hashtable
 				' False leaves out sub-actions such as insert-begin and ListExternalFields. A key
 				' defined by two classes is listed twice.
