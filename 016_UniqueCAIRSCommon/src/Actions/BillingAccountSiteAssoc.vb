@@ -63,12 +63,13 @@ Public Class BillingAccountSiteAssoc
     End Property
 
     ''' <summary>
-    ''' Does not call the basic helper. The table holds exactly one entry: InsertBegin when
-    ''' includeSubActions is True, otherwise Insert, and never both.
+    ''' Does not call the basic helper. The table holds Insert, plus InsertBegin when
+    ''' includeSubActions is True.
     ''' </summary>
     Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements CoreBase.ActionBase.IActionClass.GetAllActions
         Dim hstActions As New System.Collections.Hashtable
         If includeSubActions Then
+            AddBasic.AddActionToHashTable(hstActions, Insert, CoreBase.ActionBase.Execute.ObjectParameters, CoreBase.ActionBase.Execute.SqlParameters, CoreBase.ActionBase.Execute.WhereParameters)
             AddBasic.AddActionToHashTable(hstActions, InsertBegin, CoreBase.ActionBase.Execute.ObjectParameters, CoreBase.ActionBase.Execute.SqlParameters, CoreBase.ActionBase.Execute.WhereParameters)
         Else
             AddBasic.AddActionToHashTable(hstActions, Insert, CoreBase.ActionBase.Execute.ObjectParameters, CoreBase.ActionBase.Execute.SqlParameters, CoreBase.ActionBase.Execute.WhereParameters)
