@@ -174,7 +174,7 @@ Public Class Numbers
     End Function
     Public Shared Function GenerateRandomNumberString(ByVal digits As Integer) As String
         Dim stb As System.Text.StringBuilder
-        Dim MyGenerator As New System.Random()
+        Dim MyGenerator As System.Random = m_randomGenerator
         Dim Min As Integer = 0 'If you want to be more creative!
         Dim Max As Integer = 9 'If you want to be more creative!
         Randomize()
@@ -182,7 +182,9 @@ Public Class Numbers
         For k As Integer = 1 To digits
             ' Next(0, 10) gives 0-9 for each position and leading zeros are kept, so digits = 4
             ' can give "0042". A zero or negative digits gives an empty string.
-            stb.Append(MyGenerator.Next(Min, Max + 1).ToString)
+            SyncLock MyGenerator
+                stb.Append(MyGenerator.Next(Min, Max + 1).ToString)
+            End SyncLock
         Next
 
         Return stb.ToString
