@@ -36,7 +36,7 @@ Public Class JuniorScriptCompiling
 
 		' Check that trigger lines have the proper format.
 		For count As Integer = 0 To scriptText.Length - 1
-			If Regex.IsMatch(scriptText(count), "TRIGGER") Then
+			If Regex.IsMatch(scriptText(count), "^\s*::\s*TRIGGER\b") Then
 				' Accepted examples: <<*Status*>>='Open' and <<*Status*>>!'Closed'.
 				If Not Regex.IsMatch(scriptText(count), "<<\*[\w_.\-]+\*>>(=|!)'[\w_.\-]+'") Then
 					Throw New JuniorScriptCompilationException(String.Format("Invalid format on 'TRIGGER' on line {0}.", count))
