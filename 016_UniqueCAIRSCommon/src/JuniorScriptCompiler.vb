@@ -313,14 +313,14 @@ Public Class JuniorScriptCompiler
         Return dt
     End Function
     ''' <summary>
-    ''' Each marker is tested as a substring, in this order, and the first one found decides. A
-    ''' line holding both "END" and "CODE:" anywhere in its text is classed as EndTrigger. A
+    ''' TRIGGER and END count only where they open the line after the "::" prefix; CODE and NOTE
+    ''' are then tested as substrings, in this order, and the first one found decides. A
     ''' line with no marker falls through and returns the default value, Empty.
     ''' </summary>
     Private Function GetLineType(ByVal line As String) As LineType
-        If Regex.IsMatch(line, Trigger) Then
+        If Regex.IsMatch(line, "^\s*" & Prefix & "\s*" & Trigger) Then
             Return LineType.Trigger
-        ElseIf Regex.IsMatch(line, EndTrigger) Then
+        ElseIf Regex.IsMatch(line, "^\s*" & Prefix & "\s*" & EndTrigger) Then
             Return LineType.EndTrigger
         ElseIf Regex.IsMatch(line, Code) Then
             Return LineType.Code
