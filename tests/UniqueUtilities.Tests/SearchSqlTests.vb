@@ -24,6 +24,13 @@ Public Class SearchSqlTests
     End Sub
 
     <Fact>
+    Public Sub GreaterOrEqualPrefixIsSplitFromItsValue()
+        Dim parsed = SearchTypes.SplitSearchTypeAndText(">=5")
+        Assert.Equal(SearchTypes.GreaterThanOrEqual, parsed.SearchType)
+        Assert.Equal("5", parsed.Text)
+    End Sub
+
+    <Fact>
     Public Sub DateTimeTextThatIsNoDateIsReadAsUnixMilliseconds()
         Dim value = CDate(Item.ConvertStringToType("86400000", DbType.DateTime))
         Assert.Equal(New DateTime(1970, 1, 2, 0, 0, 0, DateTimeKind.Utc), value.ToUniversalTime())
