@@ -205,6 +205,7 @@ Const mc_HeaderWidth As Integer = 85
 
         ' These public loads never fill the site dictionaries or the levels, so AllSitesByGUID
         ' still runs its own load on first access.
+        ObjectHelper.DisposeExistingObject(m_treeSiteList)
         m_treeSiteList = New UniqueGridTreeController(Me.grdSite.UltraGrid, Me.SiteListActionSet)
         m_treeSiteList.UseLoadOnDemand = False
         m_treeSiteList.LoadDataAsync()
