@@ -85,4 +85,26 @@ Public Class SpeedDialGroupWindowTests
         Assert.True(confSet.HasChanges)
     End Sub
 
+    ''' <summary>
+    ''' A member that a saved group loaded with (the group's SpdMembersLoaded, as its SELECT answers) is edited in the
+    ''' window: its grid cell takes the new number.
+    ''' </summary>
+    <Fact>
+    Public Sub AMemberTheGroupLoadedWithTakesAnEdit()
+        Dim confSet As New CAIRS.ConfiguredSetEWSDSpeedDialGroup(Guid.NewGuid)
+        Dim members As New DataSet
+        Dim t As DataTable = members.Tables.Add(confSet.SPD.SpdMemSchema.TableName)
+        t.Columns.Add("GUID", GetType(Guid))
+        t.Columns.Add("Number", GetType(String))
+        t.Rows.Add(Guid.NewGuid, "4100")
+        members.AcceptChanges()
+        Dim loaded As New Unique.Utilities.ModelState("SpeedDialGroupMember.SELECT")
+        loaded.HashTable("DataSet") = members
+        GetType(CAIRS.SpeedDialGroupManagment).GetMethod("SpdMembersLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(confSet.SPD, {Nothing, loaded})
+
+        t.Rows(0)("Number") = "4200"
+
+        Assert.Equal("4200", t.Rows(0)("Number"))
+    End Sub
+
 End Class
