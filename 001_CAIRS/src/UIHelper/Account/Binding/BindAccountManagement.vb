@@ -647,8 +647,7 @@ Public Class BindAccountManagement
         Dim schema As BilledAssignmentAccounts = New BilledAssignmentAccounts()
         updateFBCmd.AddFieldAndValue("SchemaName", schema.TableName)
         ' Marked before the query returns, so a second activation during the load does not queue
-        ' another. The flag is not cleared on failure, so this method does not retry a failed
-        ' load.
+        ' another. The flag is cleared again on failure, so a failed load is retried.
         Properties.ColumnDropdownIsPreloaded(targetColumn) = True
         AddHandler updateFBCmd.AsyncCommandEnded, AddressOf UpdateDropdownOtherField_AfterLoad
         CoreExecutionManager.RunCommandWithNotification(updateFBCmd)
@@ -665,7 +664,12 @@ Public Class BindAccountManagement
         RemoveHandler e.TransferCommand.AsyncCommandEnded, AddressOf UpdateDropdownOtherField_AfterLoad
         ' Stops when the control is gone or the query failed. The failure is handed to the target
         ' control rather than shown in a message box.
-        If ManageExceptionAfterLoad(e) Then Exit Sub
+        If ManageExceptionAfterLoad(e) Then
+            Dim failedCommand As General.Dropdown.UpdateStandardDropdownCommand = DirectCast(e.TransferCommand, General.Dropdown.UpdateStandardDropdownCommand)
+            Dim failedColumn As DataColumn = GetDataColumnForRowAndColumn(failedCommand.TargetRow, failedCommand.ModelState.HashTable("Field_Name").ToString())
+            If failedColumn IsNot Nothing Then Properties.ColumnDropdownIsPreloaded(failedColumn) = False
+            Exit Sub
+        End If
 
         Dim transferCommand As General.Dropdown.UpdateStandardDropdownCommand = DirectCast(e.TransferCommand, General.Dropdown.UpdateStandardDropdownCommand)
         Dim fnToUpdate = transferCommand.ModelState.HashTable("Field_Name").ToString()
