@@ -83,6 +83,8 @@ Partial Public Class Frm_911TemplateDetails
 
         ' These handlers are detached in NullifyReferencesOnDispose. Keep the two lists matching
         ' so the form is not held by the grid's events.
+        RemoveHandler amcDetails.TheGrid.DoubleClickCell, AddressOf TemplateCellClicked
+        RemoveHandler amcDetails.TheGrid.AfterCellUpdate, AddressOf TemplateCellUpdated
         AddHandler amcDetails.TheGrid.DoubleClickCell, AddressOf TemplateCellClicked
         AddHandler amcDetails.TheGrid.AfterCellUpdate, AddressOf TemplateCellUpdated
 
