@@ -220,6 +220,7 @@ Public Class FrmRemedyInterfaceDetail
 
         SetUpAccessCodeColumn("Update")
         SetGridDatafilter()
+        RemoveHandler amcDetails.TheGrid.DoubleClickCell, AddressOf TemplateCellClicked
         AddHandler amcDetails.TheGrid.DoubleClickCell, AddressOf TemplateCellClicked
 
     End Sub
