@@ -69,10 +69,10 @@ Public Class NumberPlanSiteAssoc
   Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements CoreBase.ActionBase.IActionClass.GetAllActions
 	  Dim lstReturn As New Hashtable
 
-	  ' The flag picks exactly one key, never both. InsertBegin is used with sub-actions and
-	  ' Insert without them, so the table always lists one action.
+	  ' Insert is always listed, and InsertBegin is added with sub-actions.
 	  If includeSubActions Then
 		  'Must have current only actions
+		  AddBasic.AddActionToHashTable(lstReturn, Insert, New Execute() {Execute.Client, Execute.Server, Execute.Service})
 		  AddBasic.AddActionToHashTable(lstReturn, InsertBegin, New Execute() {Execute.Client, Execute.Server, Execute.Service})
     Else
       'Must have current only actions
