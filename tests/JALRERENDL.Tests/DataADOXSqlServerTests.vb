@@ -42,6 +42,35 @@ Public Class DataADOXSqlServerTests
     End Sub
 
     <Fact>
+    Public Sub ARequiredColumnThatTheSchemaMakesOptionalIsReportedWithItsDatabaseType()
+        Const Db As String = "dbc_optional_column_test"
+        Using master As New SqlConnection(Server & "Database=master")
+            master.Open()
+            Try
+                Execute(master, "DROP DATABASE " & Db)
+            Catch ex As SqlException
+            End Try
+            Execute(master, "CREATE DATABASE " & Db)
+        End Using
+
+        Using cn As New SqlConnection(Server & "Database=" & Db)
+            cn.Open()
+            Execute(cn, "CREATE TABLE OptCol (Num int NOT NULL)")
+
+            Dim ds As New DataSet
+            ds.Tables.Add("OptCol").Columns.Add("Num", GetType(Integer))
+            Dim info As New DataADOXSqlServer.PassSchemaInfo With {.DsToCreate = ds, .LstViewNames = New List(Of String)}
+            Dim changes As DataTable = New DataADOXSqlServer().FindDatabaseChanges(cn, info).Tables(0)
+
+            Dim sch As New DataChange
+            Dim row As DataRow = changes.Select(sch.Fn(DataChange.Fields.Database_Table_Name) & " = 'OptCol'").Single()
+            Assert.Equal(CInt(DataChange.Description.Data_Field_Should_Be_Optional), CInt(row(sch.Fn(DataChange.Fields.Description))))
+            Assert.Equal("Int32", CStr(row(sch.Fn(DataChange.Fields.SQL_Type))))
+            Assert.Equal("Int32", CStr(row(sch.Fn(DataChange.Fields.Schema_Type))))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnUpdateThatRemakesAnIndexInItsFileGroupAddsBackTheForeignKeysItDropped()
         Const Db As String = "dbc_fk_rebuild_test"
         Using master As New SqlConnection(Server & "Database=master")
