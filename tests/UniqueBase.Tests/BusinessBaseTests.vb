@@ -146,6 +146,18 @@ Public Class BusinessBaseTests
     End Sub
 
     <Fact>
+    Public Sub EveryPropertyChangedListenerIsNotified()
+        Dim p = NewPerson()
+        Dim first As New List(Of String)
+        Dim second As New List(Of String)
+        AddHandler p.PropertyChanged, Sub(s, e) first.Add(e.PropertyName)
+        AddHandler p.PropertyChanged, Sub(s, e) second.Add(e.PropertyName)
+        p.Name = "Bob"
+        Assert.Equal({"Name"}, first)
+        Assert.Equal({"Name"}, second)
+    End Sub
+
+    <Fact>
     Public Sub DependantWithoutParentRuleThrows()
         Dim p = NewPerson()
         Assert.Throws(Of InvalidOperationException)(Sub() p.AddChildWithoutRule())
