@@ -101,8 +101,8 @@ Public Class PDFViewerControl
             End Using
             Return tempPDFFilePath
         Catch ex As Exception
-            WebBrowser1.DocumentText = "<font color='red'>Unable to generate preview: <p>" & ex.Message & _
-                  "<p>" & ex.StackTrace & "</font>"
+            WebBrowser1.DocumentText = "<font color='red'>Unable to generate preview: <p>" & System.Net.WebUtility.HtmlEncode(ex.Message) & _
+                  "<p>" & System.Net.WebUtility.HtmlEncode(ex.StackTrace) & "</font>"
             LogException(New Exception("PDF Viewer Control: Unable to generate the temporary PDF file necessary for viewing the instant preview.", ex))
         End Try
         ' Nothing tells the caller to skip navigation. The error has already been shown in the
