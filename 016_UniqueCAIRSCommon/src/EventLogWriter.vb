@@ -29,11 +29,8 @@ Public Class EventLogWriter
             Optional ByVal eventType As EventLogEntryType = EventLogEntryType.Error) As Boolean
 
 
-        ' The core writer's result is discarded.
-        CoreBase.EventLogWriter.WriteExceptionToEventLog(ex, message, eventType)
-
-        ' Nothing converts to False in a Boolean function, so callers always receive False here.
-        Return Nothing
+        ' Returns whatever the shared core writer reports.
+        Return CoreBase.EventLogWriter.WriteExceptionToEventLog(ex, message, eventType)
 
     End Function
 
