@@ -49,12 +49,13 @@ Namespace Root.DAOCore
         Public Shared Property CommandTimeoutExtended As Integer
             Get
                 If m_extendedTimeout Is Nothing Then
+                    Const mc_defaultSQLExtendedTimeout As Integer = 20000
                     Try
-                        ' Here a missing key gives 0, and
-                        ' unconvertible text gives 20000.
-                        m_extendedTimeout = CInt(ConfigurationManager.AppSettings("SQLExtendedTimeout"))
+                        ' The same rules apply: a missing key, or text that CInt cannot convert,
+                        ' falls back to 20000 seconds.
+                        Dim configured = ConfigurationManager.AppSettings("SQLExtendedTimeout")
+                        m_extendedTimeout = If(configured Is Nothing, mc_defaultSQLExtendedTimeout, CInt(configured))
                     Catch ex As System.Exception
-                        Const mc_defaultSQLExtendedTimeout As Integer = 20000
                         m_extendedTimeout = mc_defaultSQLExtendedTimeout
                     End Try
                 End If
