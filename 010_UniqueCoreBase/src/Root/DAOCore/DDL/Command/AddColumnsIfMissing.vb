@@ -50,18 +50,20 @@ Public Class AddColumnsIfMissing
     End Sub
 
     Private Sub InitProperties()
-        ' Both sub-commands are built from this command's arguments. AfterConnectionSet does not
-        ' pass a later connection change on to them.
+        ' Both sub-commands are built from this command's arguments. AfterConnectionSet passes a
+        ' later connection change on to them.
         m_cmdGetColumnsFromTable = New GetColumnsFromTable(Me.BaseDataCommandArgs)
         m_cmdAddMissingColumn = New AddMissingColumn(Me.BaseDataCommandArgs)
     End Sub
 
     Protected Overrides Sub AfterConnectionSet()
-
+        m_cmdGetColumnsFromTable.ConnectionManager = ConnectionManager
+        m_cmdAddMissingColumn.ConnectionManager = ConnectionManager
     End Sub
 
     Protected Overrides Sub DoDispose()
-
+        Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdGetColumnsFromTable)
+        Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdAddMissingColumn)
     End Sub
 
     ' -----------------------------------------------------------------

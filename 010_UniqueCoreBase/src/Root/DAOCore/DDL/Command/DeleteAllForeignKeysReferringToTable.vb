@@ -57,8 +57,7 @@ Public Class DeleteAllForeignKeysReferringToTable
     End Sub
 
     Protected Overrides Sub AfterConnectionSet()
-        ' Unlike AddColumnsIfMissing and DeleteComputedColumnsOnTable, this command forwards the
-        ' connection, so both sub-commands run on its connection.
+        ' This command forwards the connection, so both sub-commands run on its connection.
         m_cmdLoadForeignKeys.ConnectionManager = Me.ConnectionManager
         m_cmdDeleteConstraint.ConnectionManager = Me.ConnectionManager
     End Sub
