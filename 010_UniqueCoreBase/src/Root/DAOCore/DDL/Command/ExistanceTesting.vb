@@ -182,11 +182,11 @@ Namespace Root.DAOCore.DDL.Command
 		End Sub
 
 		Protected Overrides Sub AfterConnectionSet()
-
+			m_cmdGetFileCoutInGroup.ConnectionManager = ConnectionManager
 		End Sub
 
 		Protected Overrides Sub DoDispose()
-
+			Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdGetFileCoutInGroup)
 		End Sub
 
 #End Region
