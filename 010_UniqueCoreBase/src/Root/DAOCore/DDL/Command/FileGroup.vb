@@ -301,11 +301,11 @@ Namespace Root.DAOCore.DDL.Command
 
 
 		Protected Overrides Sub AfterConnectionSet()
-
+			m_cmdAddFileToGroup.ConnectionManager = ConnectionManager
 		End Sub
 
 		Protected Overrides Sub DoDispose()
-
+			ObjectHelper.DisposeExistingObject(m_cmdAddFileToGroup)
 		End Sub
 
 #End Region
@@ -412,11 +412,13 @@ Namespace Root.DAOCore.DDL.Command
 
 
 		Protected Overrides Sub AfterConnectionSet()
-
+			m_cmdGetFileCoutInGroup.ConnectionManager = ConnectionManager
+			m_cmdAddFileToGroup.ConnectionManager = ConnectionManager
 		End Sub
 
 		Protected Overrides Sub DoDispose()
-
+			ObjectHelper.DisposeExistingObject(m_cmdGetFileCoutInGroup)
+			ObjectHelper.DisposeExistingObject(m_cmdAddFileToGroup)
 		End Sub
 
 #End Region
