@@ -204,7 +204,7 @@ Namespace Root.DAOCore.DDL.Command
 
 			Dim lst As New List(Of Component.DatabaseFile)
 			Dim sb As ICommandBuilder = CreateBuilder
-			Dim dr As Data.Common.DbDataReader
+			Dim dr As Data.Common.DbDataReader = Nothing
 			Dim ordFileGroupName, ordFileName, ordFileSize, ordphysicalName As Integer
 
 			' SELECT sys.filegroups.name AS FileGroupName, sys.database_files.name AS FileName, growth, physical_name FROM sys.filegroups
@@ -251,6 +251,9 @@ Namespace Root.DAOCore.DDL.Command
 				Throw New Data.DataException("Failed to retrieve list of files database" & ControlChars.CrLf & "Query String: " & cmd.CommandText, ex)
 
 			Finally
+				If dr IsNot Nothing Then
+					dr.Close()
+				End If
 				If cmd IsNot Nothing Then
 					cmd.Dispose()
 				End If
