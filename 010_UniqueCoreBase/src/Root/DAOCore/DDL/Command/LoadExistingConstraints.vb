@@ -122,7 +122,7 @@ Namespace Root.DAOCore.DDL.Command
             ' no index columns or name worth listing, so it is excluded.
             Me.m_dbCommand.Parameters(2).Value = "HEAP"
 
-            Dim reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Me.m_dbCommand)
+            Using reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Me.m_dbCommand)
 
             Dim constraintNameOrdinal As Integer = reader.GetOrdinal("CONSTRAINT_NAME")
             Dim tableNameOrdinal As Integer = reader.GetOrdinal("TABLE_NAME")
@@ -148,7 +148,7 @@ Namespace Root.DAOCore.DDL.Command
 
             Loop
 
-            reader.Close()
+            End Using
             Return constraintList
 
         End Function
@@ -262,7 +262,7 @@ Namespace Root.DAOCore.DDL.Command
             Try
 
 
-                Dim reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(command)
+                Using reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(command)
                 Dim fwdPrimaryTable As Integer = reader.GetOrdinal("PK_Table")
                 Dim fwdPrimaryColumn As Integer = reader.GetOrdinal("PK_Column")
                 Dim fwdForeignTable As Integer = reader.GetOrdinal("FK_Table")
@@ -279,7 +279,7 @@ Namespace Root.DAOCore.DDL.Command
 
                 Loop
 
-                reader.Close()
+                End Using
 
 
                 ' With no rows the function returns Nothing, not an empty list. Callers must test
@@ -370,7 +370,7 @@ Namespace Root.DAOCore.DDL.Command
             Dim Command As DbCommand = Builder.BuildDbCommand(True)
             Try
 
-                Dim Reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Command)
+                Using Reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Command)
                 Dim fieldOrdinal As Integer = Reader.GetOrdinal("name")
                 While Reader.Read
                     Dim newValue As String = Reader.GetString(fieldOrdinal)
@@ -381,7 +381,7 @@ Namespace Root.DAOCore.DDL.Command
                         result.Add(newValue)
                     End If
                 End While
-                Reader.Close()
+                End Using
             Catch ex As DataException
                 Throw New DataException("Failed to load views schema bound to table: " & tableName & vbCrLf & _
                             "SQL command: " & Command.CommandText, ex)
@@ -530,7 +530,7 @@ Namespace Root.DAOCore.DDL.Command
 
             Using Command As DbCommand = Builder.BuildDbCommand(True)
 
-                Dim Reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Command)
+                Using Reader As DbDataReader = Me.DAOManager.ExecutionManager.ExecuteReader(Command)
                 Dim constOrdinal As Integer = Reader.GetOrdinal("Constraint_Name")
 
                 Do While Reader.Read
@@ -539,7 +539,7 @@ Namespace Root.DAOCore.DDL.Command
 
                 Loop
 
-                Reader.Close()
+                End Using
             End Using
 
             Return returnValue
