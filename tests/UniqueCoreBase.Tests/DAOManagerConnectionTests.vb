@@ -48,6 +48,23 @@ Public Class DAOManagerConnectionTests
     End Sub
 
     <Fact>
+    Public Sub ScalarCommandWithoutConnectionRunsInTheOpenTransaction()
+        Using cnx = DAOFactory.CreateSqlServerConnectionManager(StandIn, ConnectionInitializationBehavior.OpenConnection)
+            cnx.Execute("CREATE TABLE #CoreBaseCount (Id int)")
+            cnx.BeginTransaction()
+            cnx.Execute("INSERT INTO #CoreBaseCount (Id) VALUES (1)")
+
+            Dim query = cnx.DAO.CreateCommandBuilder()
+            query.AddRawSQLText("SELECT COUNT(*) FROM #CoreBaseCount")
+            Using cmd = query.BuildDbCommand(True)
+                Assert.Null(cmd.Connection)
+                Assert.Equal(1, CInt(cnx.ExecutionManager.ExecuteScalar(cmd)))
+            End Using
+            cnx.RollbackTransaction()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SecondTransactionOnOneConnectionIsRefused()
         Using cnx = DAOFactory.CreateSqlServerConnectionManager(StandIn, ConnectionInitializationBehavior.BeginTransaction)
             Assert.NotNull(cnx.Transaction)
