@@ -73,6 +73,7 @@ Public Class Frm_SettingsDataSyncCenter
       l_table = CType(Me.grdPickList.UltraGrid.DataSource, DataTable)
     Else
       Dim l_dataSet As DataSet = CType(Me.grdPickList.UltraGrid.DataSource, DataSet)
+      If l_dataSet Is Nothing Then Return True
       l_table = l_dataSet.Tables(0)
     End If
 
