@@ -112,6 +112,7 @@ Public Class FrmArchiveRestoreMenu
             dtTemp = CType(Me.GridControl1.UltraGrid.DataSource, DataTable)
         Else
             dsTemp = CType(Me.GridControl1.UltraGrid.DataSource, DataSet)
+            If dsTemp Is Nothing Then Return False
             dtTemp = dsTemp.Tables(0)
         End If
 
