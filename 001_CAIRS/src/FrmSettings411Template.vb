@@ -84,6 +84,7 @@ Partial Public Class FrmSettings411Template
             dt = CType(Me.grdPickList.UltraGrid.DataSource, DataTable)
         Else
             Dim DS As DataSet = CType(Me.grdPickList.UltraGrid.DataSource, DataSet)
+            If DS Is Nothing Then Return True
             dt = DS.Tables(0)
         End If
         If Not dt Is Nothing Then
