@@ -82,6 +82,7 @@ Public Class Frm_Settings911Template
         ' If test only return true
 
         If testOnly Then Return True
+        If Me.grdPickList.UltraGrid.DataSource Is Nothing Then Return True
 
         Dim t911template As New Unique.CAIRS.Common.Schema.Interface911
         ' Shows the last change date with a 12-hour clock and AM/PM.
