@@ -55,14 +55,8 @@ Public Class DeleteComputedColumnsOnTable
     End Sub
 
     Protected Overrides Sub DoDispose()
-        DisposeChildCommands()
-    End Sub
-
-    Private Sub DisposeChildCommands()
-        If m_cmdGetComputedColumnNames IsNot Nothing Then m_cmdGetComputedColumnNames.Dispose()
-        If m_cmdDeleteColumn IsNot Nothing Then m_cmdDeleteColumn.Dispose()
-        m_cmdGetComputedColumnNames = Nothing
-        m_cmdDeleteColumn = Nothing
+        ObjectHelper.DisposeExistingObject(m_cmdGetComputedColumnNames)
+        ObjectHelper.DisposeExistingObject(m_cmdDeleteColumn)
     End Sub
 
     Public Sub Delete(tableName As String)
