@@ -89,7 +89,7 @@ Namespace Actions
     End Property
 
     ''' <summary>
-    ''' Returns a new table on every call. Only the basic actions receive includeSubActions.
+    ''' Returns a new table on every call. The two sub-actions are added only with includeSubActions.
     ''' </summary>
     Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements IActionClass.GetAllActions
       ''################################################################################################################################
@@ -103,10 +103,12 @@ Namespace Actions
       AddBasicActionsToHashTable(GetAllActions, Me, includeSubActions)
 
       ''Subaction
+      If includeSubActions Then
       AddActionToHashTable(GetAllActions, [ListManagingSubscribers], New Execute() {Execute.Client, Execute.Server, Execute.WebService})
-      ' These two calls sit outside any includeSubActions check, so both keys are listed even when
+      ' These two calls sit inside the includeSubActions check, so neither key is listed when
       ' the flag is False.
       AddActionToHashTable(GetAllActions, [UpdateManagingSubscribers], New Execute() {Execute.Client, Execute.Server, Execute.WebService})
+      End If
 
     End Function
 
