@@ -300,6 +300,7 @@ Namespace Actions
             AddBasic.AddActionToHashTable(actions, CESRepairManager, New Execute() {Execute.Client, Execute.Server, Execute.Both})
             AddBasic.AddActionToHashTable(actions, RemedyTicketManagement, New Execute() {Execute.Client, Execute.Server, Execute.Both})
             AddBasic.AddActionToHashTable(actions, CleanupOldLogs, New Execute() {Execute.Client, Execute.Server, Execute.Both})
+            AddBasic.AddActionToHashTable(actions, WorkOrderExternalSystemSync, New Execute() {Execute.Client, Execute.Server, Execute.Both})
             AddBasic.AddActionToHashTable(actions, WorkOrderMetrics, New Execute() {Execute.Client, Execute.Server, Execute.Both})
             AddBasic.AddActionToHashTable(actions, CollectRawData, New Execute() {Execute.Client, Execute.Server, Execute.Both})
             AddBasic.AddActionToHashTable(actions, ProcessRawData, New Execute() {Execute.Client, Execute.Server, Execute.Both})
