@@ -46,9 +46,9 @@ Public Class SetDevice
             ' are requested.
             CoreBase.ActionBase.AddBasic.AddActionToHashTable(htToReturn, PickList, CoreBase.ActionBase.Execute.Default, CoreBase.ActionBase.Execute.Add, CoreBase.ActionBase.Execute.Update)
             CoreBase.ActionBase.AddBasic.AddActionToHashTable(htToReturn, SelectFull, CoreBase.ActionBase.Execute.Default, CoreBase.ActionBase.Execute.Add, CoreBase.ActionBase.Execute.Update)
+            CoreBase.ActionBase.AddBasic.AddActionToHashTable(htToReturn, Me.UpdateKey)
         Else
-            ' Update is added only on this branch, through the overload with no access kinds. When
-            ' sub actions are included, Update is not in the table.
+            ' Update is added on both branches, through the overload with no access kinds.
             CoreBase.ActionBase.AddBasic.AddActionToHashTable(htToReturn, Me.UpdateKey)
         End If
 
