@@ -106,7 +106,7 @@ Namespace Global.Unique.CAIRS.Common.Schema
         Function SQLJoin(WhichField As Fields,
                      ByVal [Operator] As String,
                      ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 #End Region
 
