@@ -71,18 +71,25 @@ Public Class CAIRSEncryption
         decryptedDataStream = New MemoryStream
 
         Dim decStream As CryptoStream
-        decStream = New CryptoStream(decryptedDataStream, tdesAlg.CreateDecryptor(encryptionKey, initVector), CryptoStreamMode.Write)
-        decStream.Write(transformedData, 0, transformedData.Length)
-        decStream.FlushFinalBlock()
+        Dim decryptor As ICryptoTransform = tdesAlg.CreateDecryptor(encryptionKey, initVector)
+        decStream = New CryptoStream(decryptedDataStream, decryptor, CryptoStreamMode.Write)
+        Dim decryptedData() As Byte
+        Try
+            decStream.Write(transformedData, 0, transformedData.Length)
+            decStream.FlushFinalBlock()
 
-        decryptedDataStream.Position = 0
-        'read the decrypted data into a store
-        Dim decryptedData(CInt(decryptedDataStream.Length - 1)) As Byte
-        decryptedDataStream.Read(decryptedData, 0, CInt(decryptedDataStream.Length))
+            decryptedDataStream.Position = 0
+            'read the decrypted data into a store
+            ReDim decryptedData(CInt(decryptedDataStream.Length - 1))
+            decryptedDataStream.Read(decryptedData, 0, CInt(decryptedDataStream.Length))
 
-        'close the open streams
-        decStream.Close()
-        decryptedDataStream.Close()
+            'close the open streams
+            decStream.Close()
+        Finally
+            decryptedDataStream.Close()
+            decryptor.Dispose()
+            tdesAlg.Clear()
+        End Try
 
         'convert the decrypted array from UTF8 to a string
         decryptedString = UTF8.GetString(decryptedData)
