@@ -127,7 +127,11 @@ Public Class CompressAndSerializeModelState
             For Each OldColumn As DataColumn In OldTable.Columns
                 If Display.Properties.ColumnIsDropdown(OldColumn) = True Then
                     DisplayValue = GetDisplayValue(OldRow, OldColumn)
-                    Row(OldColumn.ColumnName) = OldRow(OldColumn.ColumnName)
+                    If OldRow.RowState = DataRowState.Deleted Then
+                        Row(OldColumn.ColumnName) = OldRow(OldColumn.ColumnName, DataRowVersion.Original)
+                    Else
+                        Row(OldColumn.ColumnName) = OldRow(OldColumn.ColumnName)
+                    End If
                     Row(OldColumn.ColumnName & "_Display") = DisplayValue
                 Else
                     If OldRow.RowState = DataRowState.Deleted Then
@@ -143,7 +147,12 @@ Public Class CompressAndSerializeModelState
 
     Private Function GetDisplayValue(ByVal dataRow As DataRow, ByVal dataColumn As DataColumn) As String
         Dim DisplayValue As String = ""
-        Dim lookupValue As Object = dataRow(dataColumn)
+        Dim lookupValue As Object
+        If dataRow.RowState = DataRowState.Deleted Then
+            lookupValue = dataRow(dataColumn, DataRowVersion.Original)
+        Else
+            lookupValue = dataRow(dataColumn)
+        End If
         Dim dropdownTableName As String = Display.Properties.DropDownTableName(dataColumn.ColumnName)
 
         If OriginalDataSet.Tables.Contains(dropdownTableName) Then
@@ -168,7 +177,7 @@ Public Class CompressAndSerializeModelState
             For Each dataRow As DataRow In dtLookupTable.Rows
                 Dim KeyOfLookUpTable As Integer = CType(dataRow("ValueKEY"), Integer)
                 If KeyOfLookUpTable = CType(lookupValue, Integer) Then
-                    dataValue = CType(dataRow("DataVALUE"), String)
+                    If Not IsDBNull(dataRow("DataVALUE")) Then dataValue = CType(dataRow("DataVALUE"), String)
                     Exit For
                 End If
             Next
@@ -176,7 +185,7 @@ Public Class CompressAndSerializeModelState
             For Each dataRow As DataRow In dtLookupTable.Rows
                 Dim KeyOfLookUpTable As Byte = CType(dataRow("ValueKEY"), Byte)
                 If KeyOfLookUpTable = CType(lookupValue, Byte) Then
-                    dataValue = CType(dataRow("DataVALUE"), String)
+                    If Not IsDBNull(dataRow("DataVALUE")) Then dataValue = CType(dataRow("DataVALUE"), String)
                     Exit For
                 End If
             Next
@@ -184,7 +193,7 @@ Public Class CompressAndSerializeModelState
             For Each dataRow As DataRow In dtLookupTable.Rows
                 Dim KeyOfLookUpTable As Short = CType(dataRow("ValueKEY"), Short)
                 If KeyOfLookUpTable = CType(lookupValue, Short) Then
-                    dataValue = CType(dataRow("DataVALUE"), String)
+                    If Not IsDBNull(dataRow("DataVALUE")) Then dataValue = CType(dataRow("DataVALUE"), String)
                     Exit For
                 End If
             Next
@@ -194,7 +203,7 @@ Public Class CompressAndSerializeModelState
                 If IsDBNull(lookupValue) Then Exit For
                 'compare as strings
                 If keyOfLLookupTable = lookupValue.ToString() Then
-                    dataValue = CType(dataRow("DataVALUE"), String)
+                    If Not IsDBNull(dataRow("DataVALUE")) Then dataValue = CType(dataRow("DataVALUE"), String)
                     Exit For
                 End If
             Next
