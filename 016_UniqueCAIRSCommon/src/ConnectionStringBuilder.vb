@@ -123,7 +123,7 @@ Public Class ConnectionStringBuilder
 
         Try
             If TestConnection() Then
-                MessageBox.Show("Connection to database succeeded.", "Connection Success!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("Connection to database succeeded.", "Connection Success!", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show("Error connecting to the database." & vbCrLf & vbCrLf & ex.Message, "Connection Failed!", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -203,6 +203,7 @@ Public Class ConnectionStringBuilder
 
     Public Property ConnectionString() As String
         Get
+            If m_ConStr Is Nothing Then Return String.Empty
             Return m_ConStr.ConnectionString
         End Get
         Set(ByVal conStr As String)
