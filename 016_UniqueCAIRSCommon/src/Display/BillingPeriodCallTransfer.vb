@@ -268,6 +268,7 @@ Partial Public Class Keys
                     ' GUID and the image binary data are hidden, as in the List layout.
                     Case tableSchema.Fn(Schema.BillOverlay.Fields.GUID, False), tableSchema.Fn(Schema.BillOverlay.Fields.Image_Binary_Data, False)
                         fieldVisibility = Visibility.FalseValue
+                        fieldReadOnly = IsReadonly.ForExistingRecords
                     Case tableSchema.Fn(Schema.BillOverlay.Fields.Image_File_Name, False), tableSchema.Fn(Schema.BillOverlay.Fields.Font_Name, False), tableSchema.Fn(Schema.BillOverlay.Fields.Font_Size, False), tableSchema.Fn(Schema.BillOverlay.Fields.Font_Style, False)
                         fieldVisibility = Visibility.TrueValue
                         fieldReadOnly = IsReadonly.ForExistingRecords
