@@ -13,7 +13,7 @@ Partial Public Class Keys
         ''' Every key below is built from ClassName, so changing it changes the key string callers
         ''' must match.
         ''' </summary>
-        Friend Const ClassName As String = " ConnectionGroupFillPercentageList"
+        Friend Const ClassName As String = "ConnectionGroupFillPercentageList"
         Public Const List As String = ClassName & ".List"
 
         Public Overrides ReadOnly Property FriendlyName As String
