@@ -205,6 +205,7 @@ Namespace Display
                     Return True
                 ElseIf SourceSchema.DataFields.Contains(orgGUIDNameUS) Then
                     OrgField = SourceSchema.DataFields(orgGUIDNameUS)
+                    LimitByOrganization = True
 
                     Return True
                 Else
