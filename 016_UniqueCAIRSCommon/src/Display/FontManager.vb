@@ -19,7 +19,7 @@ Namespace Display
 
             Dim font = New System.Drawing.Font(STANDARD_FONT_NAME, fontSize, fontStyle)
 
-            Return New Infragistics.Documents.Report.Text.Style(New Infragistics.Documents.Graphics.Font(ApplyStandardFont(fontSize, fontStyle)), Infragistics.Documents.Graphics.Brushes.Black)
+            Return New Infragistics.Documents.Report.Text.Style(New Infragistics.Documents.Graphics.Font(font), Infragistics.Documents.Graphics.Brushes.Black)
         End Function
 
         ''' <summary>
@@ -46,6 +46,7 @@ Namespace Display
         Public Shared Function ApplyStandardFont(ByVal fontStyle As FontStyle) As System.Drawing.Font
             Dim standardFont = ApplyStandardFont()
             Dim font = New System.Drawing.Font(standardFont, fontStyle)
+            standardFont.Dispose()
 
             Return font
         End Function
@@ -60,7 +61,7 @@ Namespace Display
 
             Dim font = New System.Drawing.Font(STANDARD_FONT_NAME, fontSize, fontStyle)
 
-            Return New Infragistics.Documents.Report.Text.Style(New Infragistics.Documents.Graphics.Font(ApplyStandardFont(fontSize, fontStyle)), New Infragistics.Documents.Graphics.SolidColorBrush(New Infragistics.Documents.Graphics.Color(Infragistics.Win.Office2007ColorTable.Colors.ButtonForeColor)))
+            Return New Infragistics.Documents.Report.Text.Style(New Infragistics.Documents.Graphics.Font(font), New Infragistics.Documents.Graphics.SolidColorBrush(New Infragistics.Documents.Graphics.Color(Infragistics.Win.Office2007ColorTable.Colors.ButtonForeColor)))
         End Function
 
 
