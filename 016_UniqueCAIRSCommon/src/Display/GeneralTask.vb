@@ -455,9 +455,9 @@ Namespace Display
 
         Public Overrides ReadOnly Property OrderByFields() As String()
           Get
-            ' The filter and the sort use the same column, so every returned row has the same sort
-            ' value and the base list's date order no longer applies.
-            Return {m_Schema.fn(View.GeneralTaskOrderList.Fields.GUID)}
+            ' Every returned row has the same filter value, so the sort keeps the base list's
+            ' newest open date first.
+            Return {m_Schema.fn(View.GeneralTaskOrderList.Fields.Order_Trouble_Open_Date) & " DESC"}
           End Get
         End Property
         Public Overrides ReadOnly Property SkipFillSchema() As Boolean
