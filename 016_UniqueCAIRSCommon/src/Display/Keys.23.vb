@@ -694,9 +694,9 @@ Namespace Display
 
             Private Sub Fill_ConfigurationPackage(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
 
-                ' The view is set as the source for both keys, including InsertUpdate, whose
-                ' fields and table name come from Schema.ConfigurationPackage.
-                displaySchema.SourceSchema = New Schema.View.ConfigurationPackageWoSiteOrgList
+                ' This source schema is set before any key is handled. The List branch then
+                ' replaces it with the view, so the table schema is used only for InsertUpdate.
+                displaySchema.SourceSchema = New Schema.ConfigurationPackage
 
                 ' Any key other than InsertUpdate or List throws.
                 Select Case displayKey
@@ -718,14 +718,14 @@ Namespace Display
                     Dim isGuid As Boolean = (field.PermName = "GUID")
                     Fill__SingleField(displaySchema.DisplayTable, displayKey, field, FillReadOnlyBooleanToEnum(isGuid), configPkg.TableName, FillVisibleBooleanToEnum(Not isGuid))
                 Next
-                ' The display table takes the table name, while SourceSchema still holds the view
-                ' set in Fill_ConfigurationPackage.
+                ' The display table takes the table name, matching the table schema set in
+                ' Fill_ConfigurationPackage.
                 displaySchema.DisplayTable.TableName = configPkg.TableName
 
             End Sub
             Private Sub Fill_ConfigurationPackage_List(ByVal displaySchema As DisplaySchemaData, ByVal displayKey As String)
-                ' This replaces the view instance set in Fill_ConfigurationPackage with a new one
-                ' of the same type.
+                ' This replaces the table schema set in Fill_ConfigurationPackage, so the List
+                ' screen reads from the view.
                 Dim configPkgList As New Schema.View.ConfigurationPackageWoSiteOrgList
                 displaySchema.SourceSchema = configPkgList
                 For Each field As Unique.Utilities.DBField In configPkgList.ViewFields
