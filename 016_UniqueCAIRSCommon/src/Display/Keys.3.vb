@@ -228,8 +228,8 @@ Partial Public Class Keys
 #Region " Display Keys "
 
         ''' <summary>
-        ''' This prefix is shared with CustomerCodeEnhancedAccountHistory, which uses the same
-        ''' ClassName string.
+        ''' CustomerCodeEnhancedAccountHistory uses its own ClassName string, so its keys do not
+        ''' overlap with this one.
         ''' </summary>
         Friend Const ClassName As String = "CustomerCodeAccountHistory"
         Public Const List As String = ClassName & ".List"
@@ -394,12 +394,11 @@ Partial Public Class Keys
         Inherits DisplayClassBase
 #Region " Display Keys "
         ''' <summary>
-        ''' ClassName here is the same string as in CustomerCodeAccountHistory, so this List key is
-        ''' "CustomerCodeAccountHistory.List" and DisplayClassName and FriendlyName also return
-        ''' "CustomerCodeAccountHistory". Code that looks up a class by either string cannot tell
-        ''' the two apart.
+        ''' The key is "CustomerCodeEnhancedAccountHistory.List", and DisplayClassName and
+        ''' FriendlyName return "CustomerCodeEnhancedAccountHistory", distinct from
+        ''' CustomerCodeAccountHistory.
         ''' </summary>
-        Friend Const ClassName As String = "CustomerCodeAccountHistory"
+        Friend Const ClassName As String = "CustomerCodeEnhancedAccountHistory"
         Public Const List As String = ClassName & ".List"
 #End Region
 #Region " FillDisplaySchema "
