@@ -68,7 +68,6 @@ Namespace Display
                                   Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tbl.ViewName,
                                   Schema.BaseDisplayCustomization.Visibility.TrueValue)
 
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, tbl.ViewFieldItem(Schema.View.SwitchListBySiteName.Fields.Commercial_Trunk_Route), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, Schema.Switch.TblName, Schema.BaseDisplayCustomization.Visibility.TrueValue)
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, tbl.ViewFieldItem(Schema.View.SwitchListBySiteName.Fields.Install_Date), Schema.BaseDisplayCustomization.IsReadonly.ForExistingRecords, tbl.ViewName, Schema.BaseDisplayCustomization.Visibility.TrueValue)
 
                 ' Restricts the list to the user's sites through the SiteGUID field, so removing
