@@ -389,7 +389,7 @@ Partial Public Class Keys
         ''' no instance of this class is needed.
         ''' </summary>
         Public Shared Sub DoFillDisplaySchema(ByVal displaySchema As Defaults.DisplaySchemaData, ByVal displayKey As String)
-            Dim displayClass As New Keys.SwitchClassOfRestriction
+            Dim displayClass As New Keys.SwitchRequestParameterDetailed
             displayClass.FillDisplaySchema(displaySchema, displayKey)
         End Sub
         Public Overloads Overrides Sub FillDisplaySchema(displaySchema As Defaults.DisplaySchemaData, displayKey As String)
