@@ -30,7 +30,7 @@ Partial Public Class Keys
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, New DBField(setButton.TableName, setButton.Fn(Schema.CallPickUpGroupMember.Fields.GUID), True, GetType(Guid)), BaseDisplayCustomization.IsReadonly.Editable, setButton.TableName, BaseDisplayCustomization.Visibility.FalseValue)
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, New DBField(setButton.TableName, setButton.Fn(Schema.CallPickUpGroupMember.Fields.CallPickUpGroupGUID), True, GetType(Guid)), BaseDisplayCustomization.IsReadonly.Editable, setButton.TableName, BaseDisplayCustomization.Visibility.TrueValue)
                 Fill__SingleField(displaySchema.DisplayTable, displayKey, New DBField(setButton.TableName, setButton.Fn(Schema.CallPickUpGroupMember.Fields.SetButtonGUID), True, GetType(Guid)), BaseDisplayCustomization.IsReadonly.Editable, setButton.TableName, BaseDisplayCustomization.Visibility.TrueValue)
-                Fill__SingleField(displaySchema.DisplayTable, displayKey, New DBField(setButton.TableName, setButton.Fn(Schema.CallPickUpGroupMember.Fields.CPU_Options), False, GetType(Guid)), BaseDisplayCustomization.IsReadonly.Editable, setButton.TableName, BaseDisplayCustomization.Visibility.TrueValue)
+                Fill__SingleField(displaySchema.DisplayTable, displayKey, New DBField(setButton.TableName, setButton.Fn(Schema.CallPickUpGroupMember.Fields.CPU_Options), False, GetType(String)), BaseDisplayCustomization.IsReadonly.Editable, setButton.TableName, BaseDisplayCustomization.Visibility.TrueValue)
 
 
             End With
