@@ -956,7 +956,7 @@ Namespace Display
 						displaySchema.SourceSchema = New Schema.TDMToVoipTranslationItems
 						Me.Fill_TdmToVoipConversionAssociations_List(displaySchema, displayKey)
 
-					Case TdmToVoipTranslation.InsertUpdate
+					Case Keys.TdmToVoipTranslationItems.InsertUpdate
 						displaySchema.SourceSchema = New Schema.TDMToVoipTranslationItems
 						Me.Fill_TdmToVoipConversionAssociations_InsertUpdate(displaySchema, displayKey)
 
