@@ -965,12 +965,12 @@ Namespace Display
 #Region "Parent Options"
 
 				''' <summary>
-				''' The list names no parent field, while the insert/update form above names
-				''' UM8700MailboxGUID.
+				''' The list names UM8700MailboxGUID as its parent field, as the insert/update
+				''' form above does.
 				''' </summary>
 				Public Overrides ReadOnly Property ParentGUIDFieldName() As String
 					Get
-						Return String.Empty
+						Return SchemaRef.Fn(Schema.UM8700MailboxDistributionList.Fields.UM8700MailboxGUID, False)
 					End Get
 				End Property
 
