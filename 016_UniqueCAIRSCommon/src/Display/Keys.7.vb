@@ -27,7 +27,7 @@ Namespace Display
         Partial Public Class DisplayTdmToVoipConversion
             Inherits DisplayClassBase
 
-            Friend Const ClassName As String = "ClassName"
+            Friend Const ClassName As String = "DisplayTdmToVoipConversion"
 
             Public Const List As String = ClassName & ".List"
             Public Const InsertUpdate As String = ClassName & ".InsertUpdate"
