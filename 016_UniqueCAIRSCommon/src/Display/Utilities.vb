@@ -313,8 +313,10 @@ Public Class Utilities
                                 indexToStartItem = i + 1
                                 startOfItem = False
                             ElseIf ParseSearchTextFromUser_ColumnNameFound(columnName, lstSearchColumns, hstCaptions) = True Then
-                                'We're here because a column name was FOUND and we will prefix it to the next item only if the following character is a ":"
-                                thisItemFieldName = columnName
+                                'We're here because a column name was FOUND but no ":" followed it, so it is kept as a plain item.
+                                returnList.Add(columnName)
+                                indexToStartItem = i + 1
+                                startOfItem = False
                             Else
                                 thisItemFieldName = String.Empty
                                 'We didn't find the column name as a CAPTION or as a COLUMN NAME ... so just leave it as is.
@@ -334,11 +336,11 @@ Public Class Utilities
                             If ParseSearchTextFromUser_ColumnNameFound(columnName, lstSearchColumns, hstCaptions) = True Then
                                 thisItemFieldName = columnName
                                 indexToStartItem = i + 1
+                                startOfItem = False
                             Else
 
                             End If
                         End If
-                        startOfItem = False
                     End If
                 Case Chr(34)
                     isWithinQuotes = Not isWithinQuotes
