@@ -40,8 +40,8 @@ Public Class DropdownHelper
     ''' </history>
     ''' -----------------------------------------------------------------------------
     Public Function BuildEnumDropdown(ByVal p_colName As String, ByVal enumType As Type, ByVal lstEnumExcludedValues As List(Of Object)) As DataTable
-        ' Rows follow Enum.GetValues order unless sorted. The display text comes from each value's
-        ' ToString, which for an enum member is its name.
+        ' Rows follow Enum.GetValues order unless sorted. The display text comes from the matching
+        ' entry of Enum.GetNames, which for an enum member is its name.
         Return BuildKeyValueDropdown(p_colName, [Enum].GetValues(enumType), [Enum].GetNames(enumType), lstEnumExcludedValues)
     End Function
     ''' -----------------------------------------------------------------------------
@@ -240,7 +240,7 @@ Public Class DropdownHelper
             ' converted key. For an enum the list must hold enum members; a boxed Integer of the
             ' same value does not match.
             Dim einfo = keyValues.GetValue(i)
-            Dim evalue As New EnumKeyValue(einfo, einfo.ToString)
+            Dim evalue As New EnumKeyValue(einfo, dataNames.GetValue(i).ToString)
 
             If lstEnumExcludedValues IsNot Nothing Then
                 If lstEnumExcludedValues.Contains(einfo) = True Then Continue For
