@@ -57,6 +57,7 @@ Public Class DatasetExportObject
     End Sub
     Public Sub New(ByVal dtExport As DataTable, ByVal p_exportCaption As String, p_currencySymbol As String)
         Me.CurrencySymbol = p_currencySymbol
+        Me.ForeignCurrencySymbol = p_currencySymbol
         m_exportCaption = p_exportCaption
 
         m_dtExport = dtExport
@@ -219,7 +220,7 @@ Public Class DatasetExportObject
                 If CObj(sData) Is DBNull.Value Then
                     'do nothing
                 Else
-                    If exCol.DataType Is GetType(Boolean) Then
+                    If exCol.DataType Is GetType(Boolean) AndAlso Not String.IsNullOrEmpty(sData) Then
                         ' Boolean values arrive as strings and are shown as Yes or No.
                         AddTextToPDF(cell.AddText(), If(CBool(sData), "Yes", "No"), textStyle)
                     Else
@@ -475,6 +476,7 @@ Public Class DatasetExportObject
             doc.WorkSheets(sheetNumber).FinishRow()
 
             For Each row As DataRow In m_dtExport.Rows
+                If m_drExport IsNot Nothing AndAlso row IsNot m_drExport Then Continue For
                 doc.WorkSheets(sheetNumber).AddRow(Nothing)
                 For Each c As DataColumn In m_dtExport.Columns
                     If InStr(c.ColumnName, "GUID") Then Continue For
