@@ -34,13 +34,13 @@ Namespace ExportBase
         Public IsCurrency As Boolean
 
         Public Sub AddTextToCell(ByVal textToAdd As String, ByRef row As ITableRow, table As ITable, ByVal thisCellBorder As Borders, _
-                                 stdBorders As PDFStandardBorders, ByVal nextPaddingBorder As Borders, _
+                                 stdBorders As PDFStandardBorders, ByRef nextPaddingBorder As Borders, _
                                  ByRef paddingCell As ITableCell, ByVal textStyle As Style)
 
             AddTextToCell(textToAdd, row, table, thisCellBorder, stdBorders, nextPaddingBorder, paddingCell, textStyle, Nothing)
         End Sub
         Public Sub AddTextToCell(ByVal textToAdd As String, ByRef row As ITableRow, table As ITable, ByVal thisCellBorder As Borders, _
-                         stdBorders As PDFStandardBorders, ByVal nextPaddingBorder As Borders, _
+                         stdBorders As PDFStandardBorders, ByRef nextPaddingBorder As Borders, _
                          ByRef paddingCell As ITableCell, ByVal textStyle As Style, ByVal p_alignment As Alignment?)
 
             AddTextToCell(textToAdd, row, table, thisCellBorder, stdBorders, nextPaddingBorder, paddingCell, textStyle, Nothing, p_alignment)
@@ -48,7 +48,7 @@ Namespace ExportBase
         End Sub
 
         Public Sub AddTextToCell(ByVal textToAdd As String, ByRef row As ITableRow, table As ITable, ByVal thisCellBorder As Borders, _
-                         stdBorders As PDFStandardBorders, ByVal nextPaddingBorder As Borders, _
+                         stdBorders As PDFStandardBorders, ByRef nextPaddingBorder As Borders, _
                          ByRef paddingCell As ITableCell, ByVal textStyle As Style, ByVal cellBackground As Background, ByVal p_alignment As Alignment?)
             ' Marking the finished row KeepWithNext keeps a wrapped record together on one page.
             ' row is passed by reference, so the caller continues on the new row.
