@@ -254,8 +254,6 @@ Public MustInherit Class ExportableBaseObject
             exColumn.BeginNewRow = True
             listProperties.PercentWidth = exColumn.Width.Value
 
-            listProperties.PercentWidth = 5
-
             listProperties.LastPercentWidth = listProperties.PercentWidth
         End If
         listProperties.PreviousColumn = exColumn
@@ -357,6 +355,7 @@ Public MustInherit Class ExportableBaseObject
         ' The number advances only after this sheet's data is written, so the next object names
         ' and fills the next sheet.
         sheetNumber += 1
+        Return True
 
     End Function
 
@@ -378,6 +377,7 @@ Public MustInherit Class ExportableBaseObject
             doc.WorkSheets(sheetnumber).AddCell(hRow.RawText, Unique.DataFile.XLSX.Export.CellStyles.Heading_UserSpecified)
 
             doc.WorkSheets(sheetnumber).FinishRow()
+            exportRowIndex += 1
 
 
         Next
@@ -569,6 +569,7 @@ Public MustInherit Class ExportableBaseObject
             'if not, then do this process outside this DoExport in exportManager.CurrentReport.DataTypeObject.
             'uses File name we specify, and passes custom methods to figuring out the sub-path
         End If
+        Return True
 
     End Function
 
