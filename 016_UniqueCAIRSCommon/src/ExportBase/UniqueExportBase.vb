@@ -317,8 +317,8 @@ Namespace ExportBase
         ''' <remarks></remarks>
         Protected Function CleanFileName(ByVal rawName As String) As String
             ' Maps characters: slashes to "-", commas and colons to spaces, "*" to "~", "?" to
-            ' "!", "." to "_". Because dots are replaced, any extension must be appended after
-            ' cleaning.
+            ' "!", "." to "_", quotes to "'", "<" to "(", ">" to ")", "|" to "-". Because dots are
+            ' replaced, any extension must be appended after cleaning.
             rawName = rawName.Replace("/", "-")
             rawName = rawName.Replace("\", "-")
             rawName = rawName.Replace(",", " ")
@@ -326,6 +326,10 @@ Namespace ExportBase
             rawName = rawName.Replace("*", "~")
             rawName = rawName.Replace("?", "!")
             rawName = rawName.Replace(".", "_")
+            rawName = rawName.Replace("""", "'")
+            rawName = rawName.Replace("<", "(")
+            rawName = rawName.Replace(">", ")")
+            rawName = rawName.Replace("|", "-")
 
             Return rawName
         End Function
