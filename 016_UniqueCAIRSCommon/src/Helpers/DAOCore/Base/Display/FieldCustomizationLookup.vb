@@ -68,7 +68,7 @@ Namespace Helpers.DAOCore.Base.Display
                 Dim lookupFieldName = If(fld.NameAs = String.Empty, fld.FieldExpression, fld.NameAs)
                 Dim finalTableName = fld.Customization.TableNameTranslationSource
                 Dim finalFieldName = fld.Customization.FieldNameTranslationSource
-                fld.Customization.Caption = GetFieldCaptionInternal(finalTableName, finalFieldName, sourceTableName, lookupFieldName)
+                fld.Customization.Caption = GetFieldCaptionInternal(sourceTableName, lookupFieldName, finalTableName, finalFieldName)
             Next
         End Sub
 
