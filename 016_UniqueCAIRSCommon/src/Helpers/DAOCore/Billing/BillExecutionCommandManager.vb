@@ -120,9 +120,9 @@ Partial Public Class BillExecutionCommandManager
     ''' <summary>
     ''' Replaces the last-recurring-date command with the variant for the given account type.
     ''' Official accounts get the fiscal-year variant; every other account type gets the variant
-    ''' named as ignoring the fiscal year. Unlike the
-    ''' CmdGetFirstBilledRecurringChargeByItemAccountAndFY setter, this does not assign
-    ''' Me.ConnectionManager to the new command. Only a later AfterConnectionSet call does that.
+    ''' named as ignoring the fiscal year. Like the
+    ''' CmdGetFirstBilledRecurringChargeByItemAccountAndFY setter, this assigns
+    ''' Me.ConnectionManager to the new command when it is already set; otherwise a later AfterConnectionSet call does that.
     ''' </summary>
     Public Sub SetAccountType(accountType As Schema.BillingAccount.Account_Type)
         ' Disposes any command left by an earlier call, so repeated calls do not pile up open
@@ -135,6 +135,9 @@ Partial Public Class BillExecutionCommandManager
             m_cmdLastRecurringDate = New OfficialAccountGetLastChargeDateForRecurringItemAndFiscalYear(Me.BaseDataCommandArgs)
         Else
             m_cmdLastRecurringDate = New UnOfficialAccountGetLastChargeDateForRecurringItemIgnoreFiscalYear(Me.BaseDataCommandArgs)
+        End If
+        If Me.ConnectionManager IsNot Nothing Then
+            m_cmdLastRecurringDate.ConnectionManager = Me.ConnectionManager
         End If
 
     End Sub
@@ -217,6 +220,8 @@ Partial Public Class BillExecutionCommandManager
         Me.m_cmdGetRecordChargesByBillingAccountGUIDForBilledAssignmentItemCredits = Nothing
         ObjectHelper.DisposeExistingObject(Me.m_cmdGetOrphanedAccountRecurringChargesNeedingRefund)
         Me.m_cmdGetOrphanedAccountRecurringChargesNeedingRefund = Nothing
+        ObjectHelper.DisposeExistingObject(Me.m_cmdManageInvalidAccountRange)
+        Me.m_cmdManageInvalidAccountRange = Nothing
 
         ' Uses the property, whose setter accepts Nothing and skips the connection assignment.
         ObjectHelper.DisposeExistingObject(Me.CmdGetFirstBilledRecurringChargeByItemAccountAndFY)
