@@ -118,7 +118,7 @@ Namespace Helpers.DAOCore.Billing
                                   " THEN " + schAll.SchTypeOfService.Fn(schAll.SchTypeOfService.Fields.Mission_Funded, True) &
                                   " ELSE " + "TypeOfServiceDefault" + "." + schAll.SchTypeOfService.Fn(schAll.SchTypeOfService.Fields.Mission_Funded, False) + " END ", schAll.FnIsChargeReimbursable, Utilities.SQLAggregateFunction.None))
 
-            lst.Add(SelectField.Create("CASE WHEN " + schAll.SchBillableCost.Fn(schAll.SchBillableCost.Fields.VendorGUID, True) + " is not null " &
+            lst.Add(SelectField.Create("CASE WHEN " + schAll.SchItem.Fn(schAll.SchItem.Fields.VendorGUID, True) + " is not null " &
                                   " THEN " + schAll.SchVendor.Fn(schAll.SchVendor.Fields.Vendor_Name, True) &
                                   " ELSE " + "VendorDefault" + "." + schAll.SchVendor.Fn(schAll.SchVendor.Fields.Vendor_Name, False) + " END ", schAll.FnVendorName, Utilities.SQLAggregateFunction.None))
 
@@ -187,7 +187,7 @@ Namespace Helpers.DAOCore.Billing
                 schAll.SchVendor.TableName, schAll.SchVendor.Fn(schAll.SchVendor.Fields.GUID, False), False, "VendorDefault", False)
             'Vendor information for picking up asset vendor
             sqlBuilder.AddLeftOuterJoin(
-               schAll.SchBillableCost.TableName, schAll.SchItem.Fn(schAll.SchItem.Fields.VendorGUID, False),
+               schAll.SchItem.TableName, schAll.SchItem.Fn(schAll.SchItem.Fields.VendorGUID, False),
                schAll.SchVendor.TableName, schAll.SchVendor.Fn(schAll.SchVendor.Fields.GUID, False),
                False, Nothing, False)
 
