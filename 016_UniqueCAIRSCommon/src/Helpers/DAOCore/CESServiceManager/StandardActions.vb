@@ -217,6 +217,7 @@ Public Class StandardActions
         dto.ServiceActionName = serviceActionName
         dto.StartWaitTimeSec = StartWaitTimeSec
         dto.CyclePeriodSec = CyclePeriodSec
+        dto.Disabled = Disabled
         dto.StartupType = StartupType
 
         Return AddService(dto)
