@@ -53,7 +53,7 @@ Namespace Helpers.DAOCore.Log
                 ' into an empty string.
                 m_dbCommand.Parameters(0).Value = Left(message, m_messageLength)
             Else
-                m_dbCommand.Parameters(0).Value = message
+                m_dbCommand.Parameters(0).Value = If(message, String.Empty)
             End If
             ' Parameter 0 is the message and parameter 1 the guid, in builder order.
             m_dbCommand.Parameters(1).Value = serviceLogGuid
