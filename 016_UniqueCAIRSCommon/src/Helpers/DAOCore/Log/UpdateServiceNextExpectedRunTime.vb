@@ -32,7 +32,7 @@ Namespace Helpers.DAOCore.Log
             sqlBuilder.AddSetClause()
             ' The billing configuration script reads this column on rows whose progress counts are
             ' both NULL, and sets Last_Execution_Date one month before it.
-            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Next_Expected_Process_Run_Time), "=", DateTime.Now, DbType.Date).Value
+            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Next_Expected_Process_Run_Time), "=", DateTime.Now, DbType.DateTime).Value
             sqlBuilder.AddWhereClause()
             m_posGuid = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.ServiceManagerGUID), "=", Guid.Empty, DbType.Guid).Value
 
