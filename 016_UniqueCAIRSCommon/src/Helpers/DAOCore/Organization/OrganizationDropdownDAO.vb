@@ -129,7 +129,7 @@ Namespace Helpers.DAOCore.Organization
 			' Returns Nothing for a missing or empty table and for a single row. A single row is
 			' handled by LoadDropdown's filtered path, which reads its account and subscriber
 			' GUIDs.
-			If Not ADOMod.IsDataTableWithRows(translationTable) OrElse translationTable.Rows.Count <= 1 Then Return Nothing
+			If m_schAccountUser Is Nothing OrElse Not ADOMod.IsDataTableWithRows(translationTable) OrElse translationTable.Rows.Count <= 1 Then Return Nothing
 
 			Dim daoManager As IDAOManager = DAOFactory.CreateGeneralDAOManager()
 			Dim sqlBuilder As ICommandBuilder = daoManager.CreateCommandBuilder()
