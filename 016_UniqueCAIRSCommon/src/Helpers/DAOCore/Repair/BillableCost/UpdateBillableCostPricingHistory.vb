@@ -83,7 +83,7 @@ Namespace Helpers.DAOCore.Repair.BillableCost
 					QueryBuilder.AddRawSQLText(GetBillableCostPricingHistoryDataString())
 					' True means the history table is empty, which gets the full copy; any
 					' existing row sends it down the update-and-backfill path instead.
-					bIsConverted = (ConvHelper.TryByte(QueryBuilder.ExecuteScalar(), 0) = 0)
+					bIsConverted = (Convert.ToInt64(QueryBuilder.ExecuteScalar()) = 0)
 					If bIsConverted Then
 						UpdateProgress("Perform conversion of billable cost pricing into pricing history")
 						QueryBuilder.Reset()
