@@ -96,6 +96,9 @@ Namespace Helpers.DAOCore.Repair.Connectivity
 
             DoCrossConnectNode(cnxGeneral, dCmdUpdateCrossTerminal, crossConnectGUID, drCrossConnect, drvCrossTerminalStart, dictCrossTerminalProcessedGUID, 0)
 
+            ' An empty dictionary means a repeated terminal was found and already logged.
+            If dictCrossTerminalProcessedGUID.Count = 0 Then Exit Sub
+
             ' An unreached terminal means the chain is broken, so nothing is written for this
             ' cross connect rather than renumbering only part of it.
             If IsAllCrossTerminalRecordsHit_RemoveUnmodifiedPositionRecords(dictCrossTerminalProcessedGUID, drvCrossTerminalRecordList) Then
@@ -116,6 +119,7 @@ Namespace Helpers.DAOCore.Repair.Connectivity
             ' Stops the walk on a repeated terminal so a cyclic chain cannot recurse forever.
             If dictCrossTerminalProcessedGUID.ContainsKey(crossTerminalGUID) Then
                 LogError(cnxGeneral, "Duplicate or Cyclic Cross Terminal record found in " & GetCrossConnectUserFriendlyString(drCrossConnect))
+                dictCrossTerminalProcessedGUID.Clear()
                 Exit Sub
             End If
 
@@ -351,8 +355,9 @@ Namespace Helpers.DAOCore.Repair.Connectivity
                 .AddField(schLog.Fn(Schema.ServiceExceptionLog.Fields.GUID, False), Guid.NewGuid(), DbType.Guid)
             End With
 
-            Dim dCmd As System.Data.Common.DbCommand = iCmd.BuildDbCommand(True)
-            dCmd.ExecuteNonQuery()
+            Using dCmd As System.Data.Common.DbCommand = iCmd.BuildDbCommand(True)
+                dCmd.ExecuteNonQuery()
+            End Using
         End Sub
 
     End Class
