@@ -41,8 +41,8 @@ Namespace Helpers.DAOCore.Repair.Nena911
             If CheckForRecords(cnxGeneral) = True Then
                'Update the NENA Status values
                Using m_dCMDUpdate As DbCommand = CreateCommandUpdateInitialize(cnxGeneral)
-                  ' Sets the None code on every row that holds neither the Initialize text nor a
-                  ' numeric code. Rows with the Initialize text are left for the next command to
+                  ' Sets the None code on every row that holds neither a status name nor a
+                  ' numeric status code. Rows with a status name are left for the next commands to
                   ' convert.
                   UpdateInitializeOrChange(m_dCMDUpdate)
                End Using
@@ -51,6 +51,13 @@ Namespace Helpers.DAOCore.Repair.Nena911
                Using m_dCMDUpdate As DbCommand = CreateCommandUpdateChange(cnxGeneral)
                   UpdateInitializeOrChange(m_dCMDUpdate)
                End Using
+
+               ' Converts every other status name to its numeric code.
+               For Each eStatus As DTO.Table.Template911.NENAStatus In [Enum].GetValues(GetType(DTO.Table.Template911.NENAStatus))
+                  Using m_dCMDUpdate As DbCommand = CreateCommandUpdateStatus(cnxGeneral, eStatus)
+                     UpdateInitializeOrChange(m_dCMDUpdate)
+                  End Using
+               Next
             End If
          End Using
       End Sub
@@ -106,7 +113,26 @@ Namespace Helpers.DAOCore.Repair.Nena911
             .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(DTO.Table.Template911.NENAStatus.I, Byte), DbType.String)
             .AddRawSQLText(" AND ")
             .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(DTO.Table.Template911.NENAStatus.None, Byte), DbType.String)
+            For Each eStatus As DTO.Table.Template911.NENAStatus In [Enum].GetValues(GetType(DTO.Table.Template911.NENAStatus))
+               .AddRawSQLText(" AND ")
+               .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", eStatus.ToString, DbType.String)
+               .AddRawSQLText(" AND ")
+               .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "<>", CType(eStatus, Byte), DbType.String)
+            Next
 
+         End With
+         Return builder.BuildDbCommand(True)
+      End Function
+
+      Private Function CreateCommandUpdateStatus(ByVal cnx As IConnectionManager, ByVal p_status As DTO.Table.Template911.NENAStatus) As DbCommand
+         Dim builder As ICommandBuilder = cnx.CreateCommandBuilder
+
+         With builder
+            .AddRawSQLText("UPDATE ")
+            .AddRawSQLText(m_dtTemplate911.TableName)
+            .AddSQLSetExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", CType(p_status, Byte), DbType.String)
+            .AddWhereClause()
+            .AddSQLExpression(m_schInterface911.Fn(Interface911.Fields.Initialize_or_Change, False), "=", p_status.ToString, DbType.String)
          End With
          Return builder.BuildDbCommand(True)
       End Function
