@@ -62,7 +62,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.BO
             If m_ShouldTranslate Is Nothing Then
                 m_ShouldTranslate = GetHasAnyAlternateListings()
             End If
-            Return Nothing
+            Return m_ShouldTranslate.Value
         End Function
         ''' <summary>
         ''' Translates any alternate listing directory numbers into the listing's primary directory number.
