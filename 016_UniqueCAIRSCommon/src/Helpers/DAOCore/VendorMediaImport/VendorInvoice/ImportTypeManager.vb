@@ -1261,12 +1261,14 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                     myProcessData.Cost = myProcessData.Cost / myProcessData.Quantity
                     myProcessData.ImportedForeignCurrencyOneTimeCost = myProcessData.ImportedForeignCurrencyOneTimeCost / myProcessData.Quantity
                     myProcessData.ImportedForeignCurrencyRecurringCost = myProcessData.ImportedForeignCurrencyRecurringCost / myProcessData.Quantity
+                    myProcessData.ForeignCurrencyCost = myProcessData.ForeignCurrencyCost / myProcessData.Quantity
                 End If
                 ' Rounding follows the division. For example, 100 over 3 units stores 33.33, and
                 ' the file total then gives 99.99.
                 myProcessData.Cost = Me.InvoiceAndFileInfo.ApplyRounding(myProcessData.Cost)
                 myProcessData.ImportedForeignCurrencyOneTimeCost = Me.InvoiceAndFileInfo.ApplyRounding(myProcessData.ImportedForeignCurrencyOneTimeCost)
                 myProcessData.ImportedForeignCurrencyRecurringCost = Me.InvoiceAndFileInfo.ApplyRounding(myProcessData.ImportedForeignCurrencyRecurringCost)
+                myProcessData.ForeignCurrencyCost = Me.InvoiceAndFileInfo.ApplyRounding(myProcessData.ForeignCurrencyCost)
                 ' m_localCost gets the cost before NewRecord may convert rowData.Cost to system
                 ' currency.
                 Me.InvoiceAndFileInfo.m_localCost = myProcessData.Cost
@@ -1281,6 +1283,8 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                 ElseIf myProcessData.ImportedForeignCurrencyRecurringCost IsNot Nothing Then
                     Me.InvoiceAndFileInfo.m_foreignCost = myProcessData.ImportedForeignCurrencyRecurringCost
                     Me.InvoiceAndFileInfo.m_importedForeignRecurringCost = myProcessData.ImportedForeignCurrencyRecurringCost
+                ElseIf myProcessData.ForeignCurrencyCost IsNot Nothing Then
+                    Me.InvoiceAndFileInfo.m_foreignCost = myProcessData.ForeignCurrencyCost
                 End If
 
 
@@ -1408,8 +1412,8 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
                     billingAssignSiteGUID = Me.CmdSiteFromBilledAssignmentAccount.LoadSite(billedAssnGUID)
                     Me.BillingAssignSiteGUIDDict.Add(billedAssnGUID, billingAssignSiteGUID)
                 End If
-                ' m_siteGUIDofWOTT is only refreshed when a row goes through the order or ticket
-                ' lookup, so the value here comes from the latest such row.
+                ' m_siteGUIDofWOTT is cleared for each row and only set when this row goes through
+                ' the order or ticket lookup.
                 If billingAssignSiteGUID = Guid.Empty AndAlso Me.m_siteGUIDofWOTT <> Guid.Empty Then billingAssignSiteGUID = Me.m_siteGUIDofWOTT
 
 
@@ -1561,6 +1565,7 @@ Namespace Helpers.DAOCore.VendorMediaImport.VendorInvoice
             Private Function GetBilledAssnGuid(ByVal rowData As ProcessData) As Guid
                 Dim allBilledAssn As List(Of Unique.DTO.Table.BilledAssignment.DTOBasic)
                 Dim billedAssnGuid As Guid?
+                Me.m_siteGUIDofWOTT = Guid.Empty
                 If Not String.IsNullOrEmpty(rowData.DirectoryNumber) Then
                     If LstBilledAssignmentDict.Keys.Contains(rowData.DirectoryNumber) Then
                         allBilledAssn = LstBilledAssignmentDict(rowData.DirectoryNumber)
