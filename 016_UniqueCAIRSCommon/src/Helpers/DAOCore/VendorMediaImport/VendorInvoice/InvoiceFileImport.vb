@@ -290,8 +290,9 @@ Public Class InvoiceFileImport
                 ' This removes the unbilled vendor call rows for this file and clears this file's
                 ' link on unbilled call records. It does this before the rethrow, so a failed
                 ' active-call import leaves none of its unbilled rows behind.
-                Dim mardath As New InvoiceFileImport
-                mardath.DoRollback_RemoveUnbilledCallRecordToVendorImportedCallRecord(fileinfo)
+                Using mardath As New InvoiceFileImport
+                    mardath.DoRollback_RemoveUnbilledCallRecordToVendorImportedCallRecord(fileinfo)
+                End Using
                 Throw New Exception(ex.Message & ", cannot import active call records.", ex)
 
             Finally
