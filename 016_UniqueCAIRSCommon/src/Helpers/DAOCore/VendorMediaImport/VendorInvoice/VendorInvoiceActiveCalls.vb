@@ -1,4 +1,5 @@
 Imports System.Data.Common
+Imports System.Globalization
 Imports Unique.CoreBase.Root.DAOCore
 Imports Unique.DTO.Table
 Imports Unique.Utilities
@@ -104,9 +105,9 @@ Public Class VendorInvoiceActiveCalls
                                                  schemaCallTypes.FnDoNotBill(True),
                                                  schemaCallTypes.FnDoNotBill(True),
                                                  schemaCallRecord.FnCallDate(True),
-                                                 startDate,
+                                                 startDate.ToString("s", CultureInfo.InvariantCulture),
                                                  schemaCallRecord.FnCallDate(True),
-                                                 endDate,
+                                                 endDate.ToString("s", CultureInfo.InvariantCulture),
                                                  schemaCallRecord.FnVendorMediaImportProjectGUID(True),
                                                  schemaCallRecord.FnVendorMediaImportPrjGroupGUID(True),
                                                  schemaCallRecord.FnVendorMediaImportPrjFileGUID(True),
@@ -228,13 +229,13 @@ Public Class VendorInvoiceActiveCalls
         If useRounding Then
             selectClause = String.Format("SET {0} = ROUND({1} * {2},2),  
                     {3} = ROUND({4} * {5},2)",
-                                         schemaVendorImportedCallRecord.FnCost(False), schemaVendorImportedCallRecord.FnDurationInSeconds(False), costPerSec, schemaVendorImportedCallRecord.FnForeignCurrency(False),
-                                         schemaVendorImportedCallRecord.FnDurationInSeconds(False), foreignCostPerSec)
+                                         schemaVendorImportedCallRecord.FnCost(False), schemaVendorImportedCallRecord.FnDurationInSeconds(False), costPerSec.ToString(CultureInfo.InvariantCulture), schemaVendorImportedCallRecord.FnForeignCurrency(False),
+                                         schemaVendorImportedCallRecord.FnDurationInSeconds(False), foreignCostPerSec.ToString(CultureInfo.InvariantCulture))
         Else
             selectClause = String.Format("SET {0} = {1} * {2},  
                     {3} = {4} * {5}",
-                                         schemaVendorImportedCallRecord.FnCost(False), schemaVendorImportedCallRecord.FnDurationInSeconds(False), costPerSec, schemaVendorImportedCallRecord.FnForeignCurrency(False),
-                                         schemaVendorImportedCallRecord.FnDurationInSeconds(False), foreignCostPerSec)
+                                         schemaVendorImportedCallRecord.FnCost(False), schemaVendorImportedCallRecord.FnDurationInSeconds(False), costPerSec.ToString(CultureInfo.InvariantCulture), schemaVendorImportedCallRecord.FnForeignCurrency(False),
+                                         schemaVendorImportedCallRecord.FnDurationInSeconds(False), foreignCostPerSec.ToString(CultureInfo.InvariantCulture))
         End If
 
         cmdBuilder.Append(String.Format("UPDATE {0} {1}                     
