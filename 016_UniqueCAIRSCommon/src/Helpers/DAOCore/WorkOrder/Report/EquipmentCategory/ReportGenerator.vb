@@ -493,7 +493,7 @@ Namespace Helpers.DAOCore.WorkOrder.Report.EquipmentCategory
 			For Each a In myCharArray
 				If Char.IsLetter(a) Then
 				ElseIf Char.IsNumber(a) Then
-					If Not LastLetterWasUnderscore Then a = "_"c
+					If Not LastLetterWasUnderscore Then myBuilder.Append("_"c)
 				Else
 					a = "_"c
 				End If
