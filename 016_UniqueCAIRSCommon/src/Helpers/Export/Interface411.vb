@@ -232,7 +232,7 @@ Public Class Interface411
     ''' <summary>
     ''' With no saved file name, the name is today's date as day, month and four-digit year plus an
     ''' extension, e.g. eight digits followed by .FIX for fixed width. Any format other than fixed
-    ''' width and tab falls through to the .XML default.
+    ''' width, tab and CSV falls through to the .XML default.
     ''' </summary>
     Private Function Create411Interface_Prevalidate_GetFileName(ByVal runUnattended As Boolean) As String
         If Format411 Is Nothing Then Throw New ApplicationException("No value specified for Format 411.")
@@ -244,6 +244,8 @@ Public Class Interface411
                 fileNm = If(FileName = String.Empty, Format(Now, "ddMMyyyy") & ".FIX", FileName)
             Case Schema.Interface411.Format411.TAB
                 fileNm = If(FileName = String.Empty, Format(Now, "ddMMyyyy") & ".TXT", FileName)
+            Case Schema.Interface411.Format411.CSV
+                fileNm = If(FileName = String.Empty, Format(Now, "ddMMyyyy") & ".CSV", FileName)
             Case Else
                 fileNm = If(FileName = String.Empty, Format(Now, "ddMMyyyy") & ".XML", FileName)
         End Select
@@ -493,14 +495,21 @@ Public Class Interface411
         Else
             For Each dr As DataRow In dtColMap.Rows
                 If sb.Length = 0 Then
-                    sb.Append(drIncludedCairsData(dr(fldFieldName).ToString()).ToString())
+                    sb.Append(QuoteCsvValue(drIncludedCairsData(dr(fldFieldName).ToString()).ToString()))
                 Else
-                    sb.Append("," & drIncludedCairsData(dr(fldFieldName).ToString()).ToString())
+                    sb.Append("," & QuoteCsvValue(drIncludedCairsData(dr(fldFieldName).ToString()).ToString()))
                 End If
             Next
         End If
 
         Return sb.ToString()
+    End Function
+
+    Private Function QuoteCsvValue(value As String) As String
+        If value.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & value.Replace("""", """""") & """"
+        End If
+        Return value
     End Function
 
     Private Function Create411Interface_Execute_TAB_GetDataFromRow(drIncludedCairsData As DataRow, dtColMap As DataTable, Optional isHeader As Boolean = False) As String
