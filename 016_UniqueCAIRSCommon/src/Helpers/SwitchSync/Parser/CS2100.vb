@@ -333,7 +333,7 @@ Namespace Helpers.SwitchSync.Parser
                 runCFW = False
 
                 Return True
-            ElseIf Regex.IsMatch(line, " ^ ([\s\w>]+) Then?TABLE:\sCFW") Then
+            ElseIf Regex.IsMatch(line, "^([\s\w>]+)?TABLE:\sCFW") Then
                 runDNINV = False
                 runQCust = False
                 runCFW = True
@@ -1009,6 +1009,7 @@ Namespace Helpers.SwitchSync.Parser
                             record.Item("ACD") = acdgrp.Groups("ACDGRP").Value.Trim
                             record.Item("ACD_OPTIONS") = acdgrp.Groups("ACDOPTS").Value.Trim
                             Dim remainingdata As String = Regex.Replace(CurrOpts, pattern, "")
+                            CurrOpts = remainingdata
                         End If
 
                         DoMiscOptionFunctionality(CurrOpts, record)
@@ -1126,6 +1127,7 @@ Namespace Helpers.SwitchSync.Parser
             ' must be header words; otherwise each line's assignment throws and is logged. Rows
             ' from the header pass stay in the table.
             Dim returnTable As DataTable = ParseCS2100Table(memStream)
+            If returnTable Is Nothing Then Return Nothing
 
             ' ParseCS2100Table read the stream to its end, so the position must be reset before
             ' reading it again.
