@@ -241,7 +241,7 @@ Namespace Helpers.Table.Settings
           If Value.HasValue Then
             m_drCurrent(m_pos.PosDisabled) = Value.Value
           Else
-            m_drCurrent(m_pos.PosDisabled) = False
+            m_drCurrent(m_pos.PosDisabled) = DBNull.Value
           End If
         End Set
       End Property
