@@ -165,7 +165,7 @@ Public Class Main
             m_posSystemOpenDate = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.System_Open_Date, False))
             m_posSystemCloseDate = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.System_Close_Date, False))
             m_posCurrentStatus = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.Current_Status, False))
-            m_posCurrentTimeFrame = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.Current_Status, False))
+            m_posCurrentTimeFrame = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.Current_Time_Frame, False))
             m_posBuildingGUID = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.BuildingGUID, False))
             m_posSwitchGUID = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.SwitchGUID, False))
             m_posOrganizationGUID = Me.GetColumnPosition(Me.Parent.SchemaRef.Fn(Schema.WorkOrderMain.Fields.OrganizationGUID, False))
