@@ -133,7 +133,7 @@ Namespace Helpers
             Dim doWeHaveData As Boolean = IsDataTableWithRows(Me.m_dtData)
             If Not doWeHaveData Then
                 'throw an error 
-                If throwErrorIfFailed Then Throw New ApplicationException("There are no rows available in table, " & Me.m_dtData.TableName)
+                If throwErrorIfFailed Then Throw New ApplicationException("There are no rows available in table, " & If(Me.m_dtData Is Nothing, String.Empty, Me.m_dtData.TableName))
                 Return False
             End If
 
