@@ -16,11 +16,12 @@ Public MustInherit Class IsolatedStorage
 
         m_strFilePath = p_FilePath
 
-        ' A missing or unreadable file is ignored, leaving an empty data set.
+        ' A missing file is ignored, leaving an empty data set.
         Try
             m_dsStorage = New DataSet
             m_dsStorage.ReadXml(m_strFilePath)
-        Catch ex As Exception
+        Catch ex As System.IO.FileNotFoundException
+        Catch ex As System.IO.DirectoryNotFoundException
         End Try
 
         ' This runs the subclass override before the subclass constructor body, so the override
@@ -53,10 +54,15 @@ Public MustInherit Class IsolatedStorage
     Public Sub Append(ByVal dr As DataRow, ByVal p_Commit As Boolean)
 
         Try
-            ' The row lives only in memory until CommitStorage. Add errors are ignored.
+            ' The row lives only in memory until CommitStorage, unless p_Commit is set.
             m_dsStorage.Tables(m_TableName).Rows.Add(dr)
         Catch ex As Exception
+            Throw
         End Try
+
+        If p_Commit Then
+            CommitStorage()
+        End If
 
 
     End Sub
