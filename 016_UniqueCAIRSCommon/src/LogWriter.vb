@@ -128,8 +128,8 @@ Public Class LogWriter
             If disposing Then
                 Try
                     ' Any remaining text is flushed, and write errors are ignored. An empty buffer
-                    ' still opens the file, which truncates it when append is False.
-                    If m_logBuffer IsNot Nothing Then WriteFile() ' if possible save log file
+                    ' does not open the file, so it is left as it is.
+                    If m_logBuffer IsNot Nothing AndAlso m_logBuffer.Length > 0 Then WriteFile() ' if possible save log file
                 Catch ex As Exception
                 End Try
             End If
