@@ -111,7 +111,7 @@ Imports Unique.Utilities
         ElseIf SecurityType.ServerUseWindows Then
             Return LoginPortalWindows()
         ElseIf SecurityType.ServerUseForms Then
-            Return LoginPortalWindows()
+            Return Nothing
         End If
 
         '
