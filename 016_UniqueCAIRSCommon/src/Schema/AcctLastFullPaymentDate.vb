@@ -42,7 +42,7 @@ Namespace Schema
 
           selectQuery.Append(WHERE)
           selectQuery.Append("(")
-          selectQuery.Append(SQLExpr(ConsolidatedSchemaRef.Fn(Schema.View.PortalConsolidatedCharges.Fields.Previous_Balance, False), " IS ", DBNull.Value, GetType(Decimal)))
+          selectQuery.Append(SQLExpr(ConsolidatedSchemaRef.Fn(Schema.View.PortalConsolidatedCharges.Fields.Previous_Balance, False), " IS NOT ", DBNull.Value, GetType(Decimal)))
           selectQuery.Append(")")
 
           selectQuery.Append([AND])
