@@ -88,8 +88,8 @@ Public Class AssignmentListData
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' The left side is always the view-qualified column. Value is appended as given, e.g.
-        ' "AssignmentListData.<PermName>=" & Value.
-        Return Fn(WhichField, True) & "=" & Value
+        ' "AssignmentListData.<PermName>" & [Operator] & Value.
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 End Class
