@@ -85,7 +85,7 @@ Partial Public Class AttachFileType
     End Property
 
     Public Function SQLJoin(ByVal WhichField As AttachFileType.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #Region "UI"
