@@ -170,7 +170,7 @@ Namespace Schema
         End Property
 
         Public Overridable Function SQLJoin(ByVal WhichField As AuthorizationCode.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 #End Region
 
