@@ -104,8 +104,8 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended as given, so it must already be a column name or a quoted literal.
-            ' Fn(Fields.GUID, True) with Value "x.GUID" gives TblName & ".GUID=x.GUID".
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            ' Fn(Fields.GUID, True) with Operator "=" and Value "x.GUID" gives TblName & ".GUID=x.GUID".
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String
