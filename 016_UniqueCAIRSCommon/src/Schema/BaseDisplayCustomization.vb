@@ -130,8 +130,8 @@ Public MustInherit Class BaseDisplayCustomization
     ''' Returns the string for joining two tables for the action field on the left and the specified field on the right.  This uses the Fn property.
     ''' </summary>
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Produces "T.Field=Value". Value is inserted as given, so callers supply any quoting.
-        Return Me.Fn(WhichField, True) & "=" & Value
+        ' Produces "T.Field<Operator>Value". Value is inserted as given, so callers supply any quoting.
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
     Public MustOverride ReadOnly Property TableName() As String
     Public MustOverride ReadOnly Property DBFields() As DBFieldCollection
