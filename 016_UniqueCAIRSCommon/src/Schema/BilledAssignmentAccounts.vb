@@ -139,7 +139,7 @@ Namespace Schema
     ''' <returns>String fully qualifed field name.. example:  TableName.Fieldname</returns>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal [Value] As String) As String
       ' For example, SQLJoin(Fields.GUID, "=", "B.X") gives TableName & ".GUID=B.X".
-      Return Fn(WhichField, True) + "=" + [Value]
+      Return Fn(WhichField, True) + [Operator] + [Value]
     End Function
 
 
