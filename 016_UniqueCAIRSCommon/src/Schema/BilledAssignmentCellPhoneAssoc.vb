@@ -78,7 +78,7 @@ Partial Public Class BilledAssignmentCellPhoneAssoc
 	End Property
 
 	Public Function SQLJoin(ByVal WhichField As BilledAssignmentCellPhoneAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public ReadOnly Property BilledAssignmentGUIDFieldName As String Implements IClsBilledAssignmentAssociationSchema.BilledAssignmentGUIDFieldName
