@@ -21,7 +21,7 @@ Namespace Schema
 					.Add(New DBField(cBilledAssignment.TableName, cBilledAssignment.Fn(cBilledAssignment.Fields.Item_Type), Fields.Item_Type.ToString, GetType(Byte)))
 					.Add(New DBField(cBuilding.TableName, cBuilding.Fn(cBuilding.Fields.Building_Name), Fields.Building_Name.ToString, GetType(String)))
 					.Add(New DBField(cSite.TableName, cSite.Fn(cSite.Fields.Site), Fields.Site.ToString, GetType(String)))
-					.Add(New DBField(cPortDetail.TableName, cPortDetail.Fn(cPortDetail.Fields.Port_Name), Fields.Port_Name.ToString, GetType(Byte)))
+					.Add(New DBField(cPortDetail.TableName, cPortDetail.Fn(cPortDetail.Fields.Port_Name), Fields.Port_Name.ToString, GetType(String)))
 					.Add(New DBField(cSetMain.TableName, cSetMain.Fn(cSetMain.Fields.PortDescription), Fields.PortDescription.ToString, GetType(String)))
 					' IsParent is 1 when ParentGUID is null and 0 otherwise. A null ParentGUID
 					' makes LEN null, so ISNULL returns 1. A GUID gives LEN 36, and 36 * 0 = 0.
