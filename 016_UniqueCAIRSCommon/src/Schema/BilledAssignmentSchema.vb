@@ -117,10 +117,10 @@ Partial Public Class BilledAssignmentSetMainAssoc
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As BilledAssignmentSetMainAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Value is appended after "=" exactly as given. For example, SQLJoin(Fields.SetMainGUID,
+        ' Value is appended after Operator exactly as given. For example, SQLJoin(Fields.SetMainGUID,
         ' "=", "s.SetMainGUID") gives TableName & ".SetMainGUID=s.SetMainGUID" when PermName
         ' equals the enum name.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
@@ -275,7 +275,7 @@ Partial Public Class BilledAssignmentSetButtonAssoc
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As BilledAssignmentSetButtonAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
@@ -416,7 +416,7 @@ Partial Public Class BilledAssignmentCircuitAssoc
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As BilledAssignmentCircuitAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
@@ -558,7 +558,7 @@ Partial Public Class BilledAssignmentSegmentAssoc
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As BilledAssignmentSegmentAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
@@ -695,7 +695,7 @@ Partial Public Class BilledAssignmentOrgAssoc
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As BilledAssignmentOrgAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
