@@ -109,7 +109,7 @@ Partial Public Class BillingAccountCategory
 #End Region
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return String.Concat(Me.Fn(WhichField, True), "=", Value)
+        Return String.Concat(Me.Fn(WhichField, True), [Operator], Value)
     End Function
 
     Friend Shared Sub RelateToAccountCategoryGUID(ByVal p_dsNew As System.Data.DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String)
