@@ -110,10 +110,10 @@ Public Class BillingAccountFundingLocation
     End Property
 
     ''' <summary>
-    ''' Returns the qualified field name, "=", and Value taken as given.
+    ''' Returns the qualified field name, the given Operator, and Value taken as given.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>
