@@ -110,11 +110,11 @@ Public Class BillingAccountFundingType
     End Property
 
     ''' <summary>
-    ''' The result is the table-qualified field name, then "=", then Value appended exactly as
+    ''' The result is the table-qualified field name, then Operator, then Value appended exactly as
     ''' passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>
