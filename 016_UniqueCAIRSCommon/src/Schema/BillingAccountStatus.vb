@@ -60,7 +60,8 @@ Partial Public Class View
                 ' latest requested date for that account.
                 str.Append("= MAX(")
                 str.Append(fm.Fn(AccountStatusManagement.Fields.Date_Requested, True))
-                str.Append(")))")
+                str.Append(")")
+                str.Append([AND] & fm.Fn(AccountStatusManagement.Fields.Date_Applied) & " IS NOT NULL ))")
 
                 str.Append(" AS GUID1 ")
                 str.Append(FROM & fm.TableName)
