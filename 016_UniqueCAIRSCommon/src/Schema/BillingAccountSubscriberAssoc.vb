@@ -101,7 +101,7 @@ Partial Public Class BillingAccountSubscriberAssoc
 #End Region
 
     Public Function SQLJoin(ByVal WhichField As BillingAccountSubscriberAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return String.Concat(Me.Fn(WhichField, True), "=", Value)
+        Return String.Concat(Me.Fn(WhichField, True), [Operator], Value)
     End Function
 #End Region
 
