@@ -110,7 +110,7 @@ Public Class BillingCycleHistoryFailedAccount
     ''' Helper to build a join statement.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 
