@@ -119,10 +119,10 @@ Public Class BillingPaymenetAssoc
     End Property
 
     ''' <summary>
-    ''' The result is the qualified field name, "=", then Value as passed.
+    ''' The result is the qualified field name, Operator, then Value as passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser() As Boolean
