@@ -102,9 +102,9 @@ Partial Public Class BillingPeriodEmail
     ''' <param name="Operator">Operator {=, &gt;, &lt;, &gt;=, &lt;=}</param>
     ''' <param name="Value">Table Name</param>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Value is appended as given after "=". For example, Value "X.GUID" gives
+        ' Value is appended as given after Operator. For example, Operator "=" and Value "X.GUID" give
         ' TableName.PermName=X.GUID.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' Get the database schema description for this collection
