@@ -115,7 +115,6 @@ Partial Public Class BillingPeriodImportedTransfer
         ' records share the original GUID, per that field's description, so duplicates are
         ' expected.
         indexArgs.SetFieldsToIndex(New String() {Fn(Fields.OriginalChargeGUID), Fn(Fields.Item_Number_or_Name)})
-        indexArgs.SetFieldsToIndex(New String() {Fn(Fields.Item_Number_or_Name)})
         indexArgs.FileGroup = "Billing"
         ADOMod.CreateIndexNonUnique(indexArgs)
 
