@@ -91,12 +91,12 @@ Namespace Schema
       End Property
 
       ''' <summary>
-      ''' Returns TableName &amp; ".Field=" followed by Value exactly as passed. For example,
+      ''' Returns TableName &amp; ".Field" followed by Operator and Value exactly as passed. For example,
       ''' SQLJoin(Fields.AssociatedGUID, "=", "X.GUID") gives TableName &amp;
       ''' ".AssociatedGUID=X.GUID".
       ''' </summary>
       Public Function SQLJoin(ByVal WhichField As BillingPeriodInvoiceImportFileAssociatedFilters.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-         Return String.Concat(Fn(WhichField, True), "=", Value)
+         Return String.Concat(Fn(WhichField, True), [Operator], Value)
       End Function
 
       Public ReadOnly Property Description() As String
