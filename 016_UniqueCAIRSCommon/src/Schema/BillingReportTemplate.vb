@@ -166,7 +166,7 @@ Partial Public Class BillingReportTemplate
 
 	Public Function SQLJoinAdditional(ByVal WhichField As AdditionalFields, ByVal [Operator] As String, ByVal Value As String) As String
 
-		Return (FnAdditional(WhichField, True) & "=" & Value)
+		Return (FnAdditional(WhichField, True) & [Operator] & Value)
 
 	End Function
 
