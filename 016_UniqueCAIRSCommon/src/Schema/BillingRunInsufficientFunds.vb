@@ -103,8 +103,8 @@ Partial Public Class BillingRunInsufficientFunds
     ''' <param name="Operator">Operator {=, &gt;, &lt;, &gt;=, &lt;=}</param>
     ''' <param name="Value">Table Name</param>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' The result has the form TableName.PermName=Value, and Value is not quoted or checked.
-        Return Fn(WhichField, True) & "=" & Value
+        ' The result has the form TableName.PermName, Operator, Value, and Value is not quoted or checked.
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' Get the database schema description for this collection
