@@ -126,9 +126,9 @@ Partial Public Class BillingGlobalInfo
 
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Builds the qualified field name, an equals sign, then Value exactly as passed. Any
+        ' Builds the qualified field name, the given operator, then Value exactly as passed. Any
         ' quoting or formatting of Value is up to the caller.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region
@@ -252,7 +252,7 @@ Partial Public Class BillingCertifiedBills
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 
