@@ -39,11 +39,12 @@ Namespace Schema
                     ' from two address parts.
                     HFields.Remove(HFields.Item(Fn(Fields.Zip_Code)))
                     strSql.Append(CreateSelectClause(HFields, databaseType))
+                    m_DbFields = Nothing
 
                     'create the zip code on the billing account
                     'USE THIS STRING {0} = the zip,  {1} = the plus 4
 
-                    strSql.Append(String.Format(", case when {0} is null then '' when {1} is null then {0} + '-' else {0} + '-' + {1} end as {2}", _
+                    strSql.Append(String.Format(", case when {0} is null then '' when {1} is null then {0} else {0} + '-' + {1} end as {2}", _
                                                 adAddress.Fn(Address.Fields.Zip_Postal, True), _
                                                  adAddress.Fn(Address.Fields.ZipPlus4, True), _
                                                  Fn(Fields.Zip_Code)))
