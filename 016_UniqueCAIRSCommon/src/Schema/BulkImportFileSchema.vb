@@ -373,8 +373,8 @@ BulkImportFile.Fields.Import_Project_File_Name.ToString
             m_DbFields.Add(New DBField(Me.TableName, Fields.Email_Address.ToString, True, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The email address that this process was sent to."))
             m_DbFields.Add(New DBField(Me.TableName, Fields.Send_Date_and_Time.ToString, True, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The date ane time that the system sent or attempted to send the email."))
             m_DbFields.Add(New DBField(Me.TableName, Fields.Email_Send_Status.ToString, True, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The status of the email being sent. Indicates whether or not the message was sent successfully."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Error_Message.ToString, True, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The error message, if the email failed to send."))
-            m_DbFields.Add(New DBField(Me.TableName, Fields.Error_Detail.ToString, True, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The details related to the error message, if the email failed to send."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Error_Message.ToString, False, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The error message, if the email failed to send."))
+            m_DbFields.Add(New DBField(Me.TableName, Fields.Error_Detail.ToString, False, GetType(String), 500, DbFieldDefault.ValueGiven, , , , "The details related to the error message, if the email failed to send."))
 
             Return m_DbFields
 
