@@ -140,7 +140,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as passed, so string values must already carry their
             ' quotes, as in the 'Admin' example.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -414,7 +414,7 @@ Namespace Schema
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) + "=" + Value
+            Return Me.Fn(WhichField, True) + [Operator] + Value
         End Function
 
         ''' <summary>
@@ -558,7 +558,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As SwitchSyncCommonFields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) + "=" + Value
+            Return Me.Fn(WhichField, True) + [Operator] + Value
         End Function
 #End Region
         ''' <summary>
