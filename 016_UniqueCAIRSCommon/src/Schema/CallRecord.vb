@@ -422,7 +422,7 @@ Partial Public Class CallRecord
     End Sub
 
     Public Function SQLJoin(ByVal WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser() As Boolean
