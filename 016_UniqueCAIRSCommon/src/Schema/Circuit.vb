@@ -51,6 +51,7 @@ Namespace Schema
             ' update these strings.
             SegmentMainAssociation.ChildTable = "Assignment"
             SegmentMainAssociation.ChildField = Schema.Assignment.Fields.SegmentGUID.ToString
+            CircuitAssociation.ChildAssociation = SegmentMainAssociation
 
             Dim SegmentCircuitAssociation As New UniqueMeta.CustomControlAssociation
             ' The link is attached before the child's fields are filled in. The fields set on the
