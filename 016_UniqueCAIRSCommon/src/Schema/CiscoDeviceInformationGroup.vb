@@ -103,6 +103,9 @@ Partial Public Class CiscoDeviceInformationGroup
         '--Services provisioning guid.
         CiscoServicesProvisioning.RelateToGUID(dsNew, TableName, Fn(Fields.ServicesProvisioningGuid), Rule.None, Rule.None)
 
+        '--Single button barge guid.
+        CiscoSingleButtonBarge.RelateToGUID(dsNew, TableName, Fn(Fields.SingleButtonBargeGuid), Rule.None, Rule.None)
+
         '--Geolocation guid.
         CiscoGeolocation.RelateToGUID(dsNew, TableName, Fn(Fields.GeolocationGuid), Rule.None, Rule.None)
 
