@@ -59,7 +59,7 @@ Namespace Schema
                 ' stores the same collection.
                 m_DbFields = New DBFieldCollection()
                 ' phone and gateway can be joined by phone cisco phone guid
-                m_DbFields.Add(New DBField(sqlCiscoPhone.TableOrViewName, sqlCiscoPhone.FnCUCMGUID(), Fields.CiscoPhoneGuid.ToString, GetType(System.Guid)))
+                m_DbFields.Add(New DBField(sqlCiscoPhone.TableOrViewName, sqlCiscoPhone.FnGUID(), Fields.CiscoPhoneGuid.ToString, GetType(System.Guid)))
                 ' join to find other fields
                 ' endpoint name
                 m_DbFields.Add(New DBField(sqlCiscoPhone.TableOrViewName, sqlCiscoPhone.FnDeviceName, Fields.Endpoint_Name.ToString, GetType(String)))
