@@ -150,6 +150,7 @@ Namespace Schema
 			CiscoPhone.RelateToGUID(dsNew, TableName, Fn(Fields.CiscoPhoneGuid), Rule.Cascade, Rule.Cascade)
 			' The lookup tables are related with Rule.None, so deleting or updating a lookup row
 			' takes no action on rows here.
+			CiscoMlppDomain.RelateToGUID(dsNew, TableName, Fn(Fields.MlppDomainGuid), Rule.None, Rule.None)
 			CiscoMlppIndication.RelateToGUID(dsNew, TableName, Fn(Fields.MlppIndicationGuid), Rule.None, Rule.None)
 			CiscoMlppPreemption.RelateToGUID(dsNew, TableName, Fn(Fields.MlppPreemptionGuid), Rule.None, Rule.None)
 			CiscoConfidentialAccessLevel.RelateToGUID(dsNew, TableName, Fn(Fields.ConfidentialAccessLevelGuid), Rule.None, Rule.None)
