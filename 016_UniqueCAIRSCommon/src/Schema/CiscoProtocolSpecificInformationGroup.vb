@@ -52,6 +52,7 @@ Namespace Schema
             ' table.
             CiscoPacketCaptureMode.RelateToGUID(dsNew, TableName, Fn(Fields.PacketCaptureModeGuid), System.Data.Rule.None, System.Data.Rule.None)
             CiscoPresenceGroup.RelateToGUID(dsNew, TableName, Fn(Fields.PresenceGroupGuid), System.Data.Rule.None, System.Data.Rule.None)
+            CiscoDeviceSecurityProfile.RelateToGUID(dsNew, TableName, Fn(Fields.DeviceSecurityProfileGuid), System.Data.Rule.None, System.Data.Rule.None)
             ' The same lookup table is related twice, through two different columns. The labels
             ' passed to GUIDRelationship in GetFields tell the two roles apart.
             CiscoCallingSearchSpace.RelateToGUID(dsNew, TableName, Fn(Fields.ReroutingCallingSearchSpaceGuid), System.Data.Rule.None, System.Data.Rule.None)
