@@ -162,9 +162,9 @@ Namespace Schema
    Dim SQLString As String
 
    ' Value is appended exactly as given, so any quoting or formatting must already be in it. For
-   ' example, passing "'x'" for PortGUID yields TableName.PortName='x', where PortName is the
+   ' example, passing "=" and "'x'" for PortGUID yields TableName.PortName='x', where PortName is the
    ' field's PermName.
-   SQLString = Fn(WhichField, True) & "=" & Value
+   SQLString = Fn(WhichField, True) & [Operator] & Value
 
    Return SQLString
   End Function
