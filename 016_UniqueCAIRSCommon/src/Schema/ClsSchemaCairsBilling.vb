@@ -162,9 +162,9 @@ Namespace Schema
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function SQLJoin(WhichField As BillingAccountFolderAssoc.Fields, [Operator] As String, Value As String) As String
-            ' Builds "Table.Column=Value". Value is appended exactly as given, so the caller must
+            ' Builds "Table.Column", then Operator, then Value. Value is appended exactly as given, so the caller must
             ' pass it already in SQL form, such as a quoted literal or another qualified column.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property Description As String
             Get
@@ -341,7 +341,7 @@ Namespace Schema
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function SQLJoin(WhichField As BilledHistoryFolderAssoc.Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property Description As String
             Get
@@ -554,7 +554,7 @@ Namespace Schema
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function SQLJoin(WhichField As BillingAccountFunding.Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
