@@ -259,12 +259,12 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Value is placed after "=" exactly as passed, so the caller has to supply it already
+        ''' Value is placed after the operator exactly as passed, so the caller has to supply it already
         ''' formatted for SQL.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As SwitchSyncCommonFields, ByVal [Operator] As String, ByVal Value As String) As String
             'always include table name with a value
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
 #End Region
