@@ -35,13 +35,13 @@ Namespace Schema
                 Dim setMainTB = New SetMain
                 Dim numberListing = New NumberPlanListing
                 Dim dirLineProperties = New DirectoryLineProperties
-                m_DbFields = New DBFieldCollection
-                m_DbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
-                m_DbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(Guid), Switch.GUIDRelationship(Nothing)))
-                m_DbFields.Add(New DBField(dirLineProperties.TableName, dirLineProperties.Fn(DirectoryLineProperties.Fields.Switch_Hunt_Group), Fields.Switch_Hunt_Group.ToString, GetType(System.String)))
-                m_DbFields.Add(New DBField(numberListing.TableName, numberListing.Fn(NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(System.String)))
+                Dim dbFields = New DBFieldCollection
+                dbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
+                dbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(Guid), Switch.GUIDRelationship(Nothing)))
+                dbFields.Add(New DBField(dirLineProperties.TableName, dirLineProperties.Fn(DirectoryLineProperties.Fields.Switch_Hunt_Group), Fields.Switch_Hunt_Group.ToString, GetType(System.String)))
+                dbFields.Add(New DBField(numberListing.TableName, numberListing.Fn(NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(System.String)))
 
-                Return m_DbFields
+                Return dbFields
             End Function
 
             Public Enum Fields
