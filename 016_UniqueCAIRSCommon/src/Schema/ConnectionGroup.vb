@@ -169,9 +169,9 @@ Partial Public Class ConnectionGroup
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' The result is table-qualified through Fn, giving "Table.Column=Value" with Value
+        ' The result is table-qualified through Fn, giving "Table.Column", the Operator, then Value
         ' inserted exactly as passed.
-        Return String.Concat(Fn(WhichField, True), "=", Value)
+        Return String.Concat(Fn(WhichField, True), [Operator], Value)
     End Function
 
     Friend Shared Sub RelateToConnectionGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, ByVal DeleteRule As Rule, ByVal UpdateRule As Rule)
