@@ -144,7 +144,7 @@ Partial Public Class View
 
       m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Connectivity_Misc_1), Fields.Connectivity_Misc_1.ToString, GetType(String)))
       m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Connectivity_Misc_2), Fields.Connectivity_Misc_2.ToString, GetType(String)))
-      m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Connectivity_Misc_2), Fields.Connectivity_Misc_3.ToString, GetType(String)))
+      m_DbFields.Add(New DBField(CrossConnect.TableName, CrossConnect.Fn(Schema.CrossConnect.Fields.Connectivity_Misc_3), Fields.Connectivity_Misc_3.ToString, GetType(String)))
       ' Taken straight from CrossConnect with no default, unlike ConnectionPathWithAssignment,
       ' which turns a missing value into No_.
       m_DbFields.Add(CrossConnect.DBFieldItem(Schema.CrossConnect.Fields.Dedicated_Plant), Fields.Dedicated_Plant.ToString)
