@@ -576,12 +576,10 @@ Partial Public Class View
         sb.Append(minimumPositionView.Fn(ConnectivityMinimumPosition.Fields.FirstTerminalPosition, True))
         sb.Append("=")
         sb.Append(crossterminalTest.Fn(CrossTerminal.Fields.Position, True))
-        ' The path is matched against the cross connect's overall lowest path position. Per the
-        ' example above, a cross connect whose lowest path sits on a later terminal gets no row
-        ' here.
+        ' The path is matched against the lowest path position on the selected terminal.
         sb.Append(ADOMod.SQLInnerJoin(crossterminalTest.TableName, crossterminalTest.Fn(CrossTerminal.Fields.GUID, False), crosspathTest.TableName, crosspathTest.Fn(CrossPath.Fields.CrossTerminalGUID, False), False, Nothing, False))
         sb.Append([AND])
-        sb.Append(minimumPositionView.Fn(ConnectivityMinimumPosition.Fields.FirstPathPosition, True))
+        sb.Append("(SELECT MIN(" & crosspathTest.Fn(CrossPath.Fields.Position, True) & ") FROM " & crosspathTest.TableName & " WHERE " & crosspathTest.Fn(CrossPath.Fields.CrossTerminalGUID, True) & "=" & crossterminalTest.Fn(CrossTerminal.Fields.GUID, True) & ")")
         sb.Append("=")
         sb.Append(crosspathTest.Fn(CrossPath.Fields.Position, True))
         sb.Append(ADOMod.SQLInnerJoin(crosspathTest.TableName, crosspathTest.Fn(CrossPath.Fields.ConnectionPathGUID, False), connectionPathTest.TableName, connectionPathTest.Fn(ConnectionPath.Fields.GUID, False), False, Nothing, False))
