@@ -72,78 +72,78 @@ Partial Public Class Conversions
             strSQL = "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            ' Dates are month/day/year strings, which SQL Server parses by the session's
-            ' DATEFORMAT setting. Each period is a calendar month of 2010, billed on the 5th and
+            ' Dates are unseparated year-month-day strings, which SQL Server reads the same way
+            ' under any DATEFORMAT setting. Each period is a calendar month of 2010, billed on the 5th and
             ' due on the 20th of the following month. For example, January 2010 bills on 2/5/2010
             ' and is due on 2/20/2010.
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 1 & ", '1/1/2010', '1/31/2010', '2/5/2010', '2/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 1 & ", '20100101', '20100131', '20100205', '20100220'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 2 & ", '2/1/2010', '2/28/2010', '3/5/2010', '3/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 2 & ", '20100201', '20100228', '20100305', '20100320'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 3 & ", '3/1/2010', '3/31/2010', '4/5/2010', '4/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 3 & ", '20100301', '20100331', '20100405', '20100420'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 4 & ", '4/1/2010', '4/30/2010', '5/5/2010', '5/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 4 & ", '20100401', '20100430', '20100505', '20100520'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 5 & ", '5/1/2010', '5/31/2010', '6/5/2010', '6/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 5 & ", '20100501', '20100531', '20100605', '20100620'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 6 & ", '6/1/2010', '6/30/2010', '7/5/2010', '7/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 6 & ", '20100601', '20100630', '20100705', '20100720'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 7 & ", '7/1/2010', '7/31/2010', '8/5/2010', '8/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 7 & ", '20100701', '20100731', '20100805', '20100820'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 8 & ", '8/1/2010', '8/31/2010', '9/5/2010', '9/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 8 & ", '20100801', '20100831', '20100905', '20100920'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 9 & ", '9/1/2010', '9/30/2010', '10/5/2010', '10/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 9 & ", '20100901', '20100930', '20101005', '20101020'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 10 & ", '10/1/2010', '10/31/2010', '11/5/2010', '11/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 10 & ", '20101001', '20101031', '20101105', '20101120'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 11 & ", '11/1/2010', '11/30/2010', '12/5/2010', '12/20/2010'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 11 & ", '20101101', '20101130', '20101205', '20101220'," & accountType
             strSQL &= "); "
 
             strSQL = strSQL & "Insert into " & schBCPlan.TableName
             strSQL &= " ([GUID],[Sequence],[From_Date],[To_Date],[Billing_Date],[Due_Date],[Account_Type])"
             strSQL &= " VALUES ("
             ' December's billing and due dates fall in January 2011.
-            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 12 & ", '12/1/2010', '12/31/2010', '1/5/2011', '1/20/2011'," & accountType
+            strSQL &= "'" & System.Guid.NewGuid.ToString() & "'," & 12 & ", '20101201', '20101231', '20110105', '20110120'," & accountType
             strSQL &= "); "
 
             cmd.Connection = dbConn
@@ -453,11 +453,17 @@ Partial Public Class Conversions
 
                 Next
             Catch ex As Exception
+                If haveOpenTransaction Then
+                    haveOpenTransaction = False
+                    Try
+                        m_convertTransaction.Rollback()
+                    Catch
+                    End Try
+                End If
                 Throw New Exception("Failed to convert", ex)
             Finally
-                ' This also runs when the Try body throws, so changes made since the last batch
-                ' commit are committed before the exception reaches the caller rather than rolled
-                ' back.
+                ' When the Try body throws, the Catch has already rolled back changes made since
+                ' the last batch commit and cleared the flag, so nothing is committed here.
                 If haveOpenTransaction Then m_convertTransaction.Commit()
                 Utilities.dbCreatorMessages.EndTime = Now
             End Try
