@@ -168,6 +168,7 @@ Namespace Schema
                     ' This undoes every statement issued under the transaction, so the step is
                     ' applied entirely or not at all.
                     m_convertTransaction.Rollback()
+                    Throw
                 Finally
                     ' Dispose runs after either the commit or the rollback.
                     m_convertTransaction.Dispose()
@@ -258,6 +259,7 @@ Namespace Schema
 
                 Catch ex As Exception
                     m_convertTransaction.Rollback()
+                    Throw
                 Finally
                     m_convertTransaction.Dispose()
                 End Try
@@ -336,6 +338,7 @@ Namespace Schema
                 Catch ex As Exception
 
                     m_convertTransaction.Rollback()
+                    Throw
 
                 Finally
                     m_convertTransaction.Dispose()
@@ -362,6 +365,7 @@ Namespace Schema
                 ' row looks only at its own children. If it has no children, the subquery yields
                 ' NULL and the name stays NULL.
                 sql.Append("=").Append(basTable.Fn(BilledAssignment.Fields.GUID, True))
+                sql.Append(" AND ").Append("ChildBASTable").Append(".").Append(relatedColName).Append(" IS NOT NULL")
                 ' The sort is ascending, and SQL Server sorts NULL Install_Date values first. A
                 ' child without an install date is therefore picked ahead of dated ones.
                 sql.Append(" ORDER BY ").Append("ChildBASTable").Append(".").Append(basTable.Fn(BilledAssignment.Fields.Install_Date)) ' need child that has AssignmentName
@@ -437,6 +441,7 @@ Namespace Schema
                 Catch ex As Exception
 
                     m_convertTransaction.Rollback()
+                    Throw
 
                 Finally
                     m_convertTransaction.Dispose()
@@ -583,6 +588,7 @@ Namespace Schema
                 Catch ex As Exception
 
                     m_convertTransaction.Rollback()
+                    Throw
 
                 Finally
                     m_convertTransaction.Dispose()
@@ -676,6 +682,7 @@ Namespace Schema
                 Catch ex As Exception
 
                     m_convertTransaction.Rollback()
+                    Throw
 
                 Finally
                     m_convertTransaction.Dispose()
