@@ -721,6 +721,8 @@ Namespace Schema
 
                     'put a stop here in case you encounter some unforseen issue because of this conversion.
 
+                    Throw
+
                 End Try
 
             End Sub
