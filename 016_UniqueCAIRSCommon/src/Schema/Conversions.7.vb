@@ -268,6 +268,22 @@ Namespace Schema
                             ' zero.
                             r.Item(cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.Total_Created, False)) = 0
                             r.Item(cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.Total_Expired, False)) = 0
+                            dtblCNACLogTable.Rows.Add(r)
+                            Dim seedCols As String() = {cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.GUID, False), _
+                                                        cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.Process_Start_Date, False), _
+                                                        cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.Total_Created, False), _
+                                                        cnacLogSch.Fn(ControlNumberAutomaticCreationLog.Fields.Total_Expired, False)}
+                            Dim insBuilder As ICommandBuilder = args.DAOManager.CreateCommandBuilder
+                            insBuilder.AddRawSQLText("insert into " & cnacLogSch.TableName & " (" & String.Join(", ", seedCols) & ") values (@p0, @p1, @p2, @p3)")
+                            Using insCmd As DbCommand = insBuilder.BuildDbCommand(True)
+                                For i As Integer = 0 To seedCols.Length - 1
+                                    Dim p As DbParameter = insCmd.CreateParameter()
+                                    p.ParameterName = "@p" & i.ToString()
+                                    p.Value = r.Item(seedCols(i))
+                                    insCmd.Parameters.Add(p)
+                                Next
+                                args.DAOManager.ExecutionManager.ExecuteNonQuery(insCmd)
+                            End Using
                         End If
                     End Using
                 End If
