@@ -75,6 +75,7 @@ Namespace Schema
                     Catch ex As Exception
                         'rollback
                         m_convertTransaction.Rollback()
+                        Throw
                     End Try
                 Finally
                     Me.m_convertTransaction.Dispose()
@@ -84,8 +85,8 @@ Namespace Schema
             End Sub
 
             Private Sub UpdateAssignmentName(ByVal dbConn As SqlConnection, ByVal assignGUID As Guid, ByVal assignName As String)
-                Dim sqlUpdateCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand
-                Dim sqlUpdateAdapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
+                Using sqlUpdateCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand
+                Using sqlUpdateAdapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter
                 Dim sqlstring As String
                 Dim maskdropdown As Framework.DataMask.MaskDropdown = New Framework.DataMask.MaskDropdown
 
@@ -104,6 +105,8 @@ Namespace Schema
                 sqlUpdateCommand.Parameters.AddWithValue("@assignGUID", assignGUID)
                 sqlUpdateCommand.Transaction = m_convertTransaction
                 sqlUpdateCommand.ExecuteNonQuery()
+                End Using
+                End Using
             End Sub
             Private Function GetListOfBilledAssignment(ByVal dbConn As SqlConnection) As DataTable
                 Dim sqlSelectAdapter As SqlClient.SqlDataAdapter = New SqlClient.SqlDataAdapter()
@@ -672,6 +675,7 @@ Namespace Schema
                     queryResult = queryResult1 + queryResult2
 
                 Catch objException As Exception
+                    Throw
                 End Try
             End Sub
 
