@@ -72,7 +72,7 @@ Partial Public Class AccountStatusChangeType
 #End Region
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return String.Concat(Me.Fn(WhichField, True), "=", Value)
+        Return String.Concat(Me.Fn(WhichField, True), [Operator], Value)
     End Function
 
 #Region "Schema Vars"

@@ -67,7 +67,7 @@ Public Class ActionCustomization
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         '// The optional Value field is placed here solely to match the formats of the SQLJoin definitions that exist in other files.  These maybe fixed up later.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Private Function GetFields() As DBFieldCollection

@@ -103,7 +103,7 @@ Namespace Schema
 		End Property
 
 		Public Shadows Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		Default Public Overloads ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField

@@ -64,9 +64,9 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As WorkOrderAssetReservation.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Value is appended unchanged after "=", so it must already be a valid SQL expression,
+            ' Value is appended unchanged after Operator, so it must already be a valid SQL expression,
             ' such as a qualified column or a quoted literal.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
         ''' <summary>
         ''' This is the only table in this file that returns True here.
@@ -136,7 +136,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As WorkOrderOrgAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property VisibleToUser() As Boolean
             Get
@@ -247,7 +247,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As WorkOrderWorkCenterAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
         ''' <summary>
         ''' Lets another table point one of its columns at this table's GUID. The caller chooses the
@@ -336,7 +336,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As OrderTroubleActivity.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property VisibleToUser() As Boolean
             Get

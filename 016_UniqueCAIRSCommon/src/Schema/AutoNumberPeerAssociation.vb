@@ -62,7 +62,7 @@ Public Class AutoNumberPeerAssociation
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim strFn As String = Fn(WhichField, True)
-        SQLJoin = strFn & "=" & Value
+        SQLJoin = strFn & [Operator] & Value
     End Function
     Private Function GetFields() As Unique.Utilities.DBFieldCollection
         m_DbFields = New Unique.Utilities.DBFieldCollection

@@ -74,9 +74,9 @@ Namespace Schema
 		End Property
 		Public Function SQLJoin(ByVal WhichField As Table.BaseReportTemplate.Fields, [Operator] As String, Value As String) As String
 			' Value is appended as given with no quoting, so it must already be a valid SQL
-			' expression. With table "X" and Value "T.Id", the result is
+			' expression. With table "X", Operator "=" and Value "T.Id", the result is
 			' "X.GUID=T.Id".
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 		Protected Function DropDownReportDetails() As DropdownManagerClass
 			Return New DropdownManagerClass(GetType(Table.BaseReportTemplate.ReportDetail))
@@ -160,7 +160,7 @@ Namespace Schema
 			End Get
 		End Property
 		Public Function SQLJoin(ByVal WhichField As Unique.DTO.Table.BaseReportSummary.Fields, [Operator] As String, Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 	End Class

@@ -256,11 +256,11 @@ Partial Public Class BillOverlay
     End Property
 
     ''' <summary>
-    ''' Value is appended unchanged after "=", so it must already be valid SQL text, such as a
+    ''' Value is appended unchanged after Operator, so it must already be valid SQL text, such as a
     ''' quoted literal or a qualified column.
     ''' </summary>
     Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ReadOnly Property Description As String

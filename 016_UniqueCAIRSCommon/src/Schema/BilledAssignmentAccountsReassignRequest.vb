@@ -136,7 +136,7 @@ Namespace Schema
     ''' <param name="Value">Value</param>
     ''' <returns>String fully qualifed field name.. example:  TableName.Fieldname</returns>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal [Value] As String) As String
-      Return Fn(WhichField, True) + "=" + [Value]
+      Return Fn(WhichField, True) + [Operator] + [Value]
     End Function
 
     Public ReadOnly Property Description As String

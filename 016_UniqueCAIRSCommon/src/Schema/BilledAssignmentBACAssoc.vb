@@ -107,9 +107,9 @@ Public Class BilledAssignmentBACAssoc
 
     'SQL Join clause based on the passed in info
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Value is appended as given, so it must already be SQL text. For example, Value "x.Guid"
-        ' gives "<TableName>.<PermName>=x.Guid".
-        Return Fn(WhichField, True) & "=" & Value
+        ' Value is appended as given, so it must already be SQL text. For example, Operator "=" and
+        ' Value "x.Guid" give "<TableName>.<PermName>=x.Guid".
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region

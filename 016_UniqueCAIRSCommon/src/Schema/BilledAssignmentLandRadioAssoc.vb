@@ -75,10 +75,10 @@ Partial Public Class BilledAssignmentLandRadioAssoc
 		End Get
 	End Property
 	''' <summary>
-	''' Returns the table-qualified column, then "=", then Value as given, with no quoting.
+	''' Returns the table-qualified column, then Operator, then Value as given, with no quoting.
 	''' </summary>
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 
 	End Function
 	Public ReadOnly Property BilledAssignmentGUIDFieldName() As String Implements IClsBilledAssignmentAssociationSchema.BilledAssignmentGUIDFieldName

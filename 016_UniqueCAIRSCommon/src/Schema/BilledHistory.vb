@@ -536,7 +536,7 @@ Partial Public Class BilledHistoryCertifyAssoc
     ''' <param name="Value">The value to operate on.</param>
     ''' <returns>A SQL WHERE clause</returns>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints

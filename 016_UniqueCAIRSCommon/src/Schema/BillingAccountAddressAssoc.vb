@@ -82,7 +82,7 @@ Partial Public Class BillingAccountAddressAssoc
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser As Boolean

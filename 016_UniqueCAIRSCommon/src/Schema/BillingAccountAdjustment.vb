@@ -157,10 +157,10 @@ Partial Public Class BillingAccountAdjustment
     End Property
 
     ''' <summary>
-    ''' Yields "Table.Field=" followed by Value exactly as passed, e.g. "T.GUID=X.GUID".
+    ''' Yields "Table.Field" followed by Operator and Value exactly as passed, e.g. "T.GUID=X.GUID" for "=".
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

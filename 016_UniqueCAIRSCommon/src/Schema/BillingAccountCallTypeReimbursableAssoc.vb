@@ -133,10 +133,10 @@ Public Class BillingAccountCallTypeReimbursableAssoc
     End Property
 
     ''' <summary>
-    ''' The result is the qualified field name, "=", then Value appended unchanged.
+    ''' The result is the qualified field name, Operator, then Value appended unchanged.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description() As String

@@ -110,10 +110,10 @@ Public Class BillingAccountFundingMethod
     End Property
 
     ''' <summary>
-    ''' Builds the qualified field name, "=", then Value appended unchanged.
+    ''' Builds the qualified field name, Operator, then Value appended unchanged.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

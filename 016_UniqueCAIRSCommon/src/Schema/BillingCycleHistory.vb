@@ -178,9 +178,9 @@ Public Class BillingCycleHistory
     ''' Helper to build a join statement.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Example: the result has the form "BillingCycleHistory.<PermName>=" followed by Value
+        ' Example: the result has the form "BillingCycleHistory.<PermName>" followed by Operator and Value
         ' exactly as passed.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

@@ -105,7 +105,7 @@ Partial Public Class BillingRollbackRequest
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return String.Concat(Fn(WhichField, True), "=", Value)
+        Return String.Concat(Fn(WhichField, True), [Operator], Value)
     End Function
 
     ReadOnly Property Description As String

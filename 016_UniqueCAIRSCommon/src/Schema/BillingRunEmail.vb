@@ -98,8 +98,8 @@ Partial Public Class BillingRunEmail
     ''' <param name="Operator">Operator {=, &gt;, &lt;, &gt;=, &lt;=}</param>
     ''' <param name="Value">Table Name</param>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Produces TableName.PermName=Value, with Value inserted exactly as passed.
-        Return Fn(WhichField, True) & "=" & Value
+        ' Produces TableName.PermName<Operator>Value, with Value inserted exactly as passed.
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' Get the database schema description for this collection

@@ -393,7 +393,7 @@ Namespace Schema
             'Description: Returns a formated string for the WHERE clause of a SQL Statement
             '
             '#############################################################################################################################
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 #End Region
 
@@ -606,7 +606,7 @@ Namespace Schema
             '
             '#############################################################################################################################
 
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 #End Region
 

@@ -125,9 +125,9 @@ Namespace Schema
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      ' Value is appended unchanged, so it must already be valid SQL. For example, "@p1" yields
+      ' Value is appended unchanged, so it must already be valid SQL. For example, "=" and "@p1" yield
       ' "BusinessHours.<PermName>=@p1".
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

@@ -133,7 +133,7 @@ Partial Public Class SetTypeBySwitchType
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
     ' Value is concatenated as given, so the caller must pass a ready SQL operand such as a
     ' qualified field name.
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
    Friend Shared Sub RelateToSetTypeBySwitchTypeGuid(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_SetTypeBySwitchTypeGUIDFieldToRelate As String, Optional ByVal deleteRule As Rule = Rule.None, Optional ByVal updateRule As Rule = Rule.None)
       ' Temporary instances are created only to read the table name and the unqualified GUID field
@@ -280,7 +280,7 @@ Partial Public Class SetTypeGroupAllowedHardFeature
    End Property
 
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
 
   End Function
 
@@ -397,7 +397,7 @@ Partial Public Class SetTypeGroupAllowedSoftFeature
    End Property
 
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
 
   End Function
 

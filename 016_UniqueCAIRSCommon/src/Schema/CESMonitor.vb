@@ -105,7 +105,7 @@ Public Class CESMonitor
   End Property
 
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
 #Region "Description of Table"

@@ -100,7 +100,7 @@ Partial Public Class CESRepairQueue : Implements IClsDatabaseSchema, IClsDataDef
   End Property
 
   Function SQLJoin(ByVal WhichField As Fields, [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
 #End Region

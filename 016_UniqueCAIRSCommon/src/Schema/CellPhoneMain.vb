@@ -264,11 +264,11 @@ Namespace Schema
         ''' <returns>A SQL snippet for a WHERE clause.</returns>
         '''***************************************************************
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Value is appended unchanged after "=", so it must already be a valid SQL operand
-            ' such as a qualified column name or a quoted literal. For example, passing GUID and
+            ' Value is appended unchanged after Operator, so it must already be a valid SQL operand
+            ' such as a qualified column name or a quoted literal. For example, passing GUID, "=" and
             ' "X.CellGUID" yields "CellPhoneMain.GUID=X.CellGUID" when PermName matches the enum
             ' name.
-            Return Me.FN(WhichField, True) & "=" & Value
+            Return Me.FN(WhichField, True) & [Operator] & Value
         End Function
 
 #End Region

@@ -116,7 +116,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(WhichField As SwitchSyncCommonFields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String
@@ -217,7 +217,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String
@@ -359,7 +359,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

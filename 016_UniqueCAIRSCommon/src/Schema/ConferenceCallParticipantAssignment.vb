@@ -113,11 +113,11 @@ Partial Public Class ConferenceCallParticipantAssignment
     End Property
 
     ''' <summary>
-    ''' Appends Value exactly as given after "=". The caller must therefore pass a ready-made SQL
+    ''' Appends Value exactly as given after Operator. The caller must therefore pass a ready-made SQL
     ''' literal or a qualified column name.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

@@ -119,7 +119,7 @@ Partial Public Class ConferenceCallTicketDetail
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' The left side is always table-qualified, and Value is appended unchanged.
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

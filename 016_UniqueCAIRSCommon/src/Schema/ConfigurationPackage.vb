@@ -131,11 +131,11 @@ Partial Public Class ConfigurationPackage
     End Property
 
     ''' <summary>
-    ''' Always emits an equality between the table-qualified column and Value. Value is inserted
+    ''' Emits Operator between the table-qualified column and Value. Value is inserted
     ''' verbatim, so it must already be valid SQL, such as another qualified column.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As ConfigurationPackage.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

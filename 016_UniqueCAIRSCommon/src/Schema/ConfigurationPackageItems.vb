@@ -111,10 +111,10 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Gives "TableName.ColumnName=Value", with Value placed exactly as passed.
+        ''' Gives "TableName.ColumnName&lt;Operator&gt;Value", with Value placed exactly as passed.
         ''' </summary>
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public Function GetChanges() As System.Collections.Generic.List(Of Utility.ChangeSchemaItem) Implements IClsChangedSchema.GetChanges

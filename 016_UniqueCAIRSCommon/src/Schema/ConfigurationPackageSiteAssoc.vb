@@ -85,7 +85,7 @@ Partial Public Class ConfigurationPackageSiteAssoc
     End Property
 
     Public Function SQLJoin(ByVal WhichField As ConfigurationPackageSiteAssoc.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

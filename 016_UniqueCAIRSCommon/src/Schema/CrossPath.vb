@@ -240,7 +240,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return fn(WhichField, True) & "=" & Value
+            Return fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

@@ -129,11 +129,11 @@ Namespace Schema
       End Get
     End Property
     ''' <summary>
-    ''' Value is appended unquoted after "=", so the caller must pass a ready SQL expression such as
+    ''' Value is appended unquoted after Operator, so the caller must pass a ready SQL expression such as
     ''' another qualified column name.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

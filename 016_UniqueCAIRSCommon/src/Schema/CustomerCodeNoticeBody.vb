@@ -99,7 +99,7 @@ Namespace Schema
 		End Property
 
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			SQLJoin = Fn(WhichField, True) & "=" & Value
+			SQLJoin = Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		Public ReadOnly Property Description() As String

@@ -85,7 +85,7 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as passed, with no quoting.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
     End Class

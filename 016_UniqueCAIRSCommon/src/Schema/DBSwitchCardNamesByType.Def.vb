@@ -81,7 +81,7 @@ Public Class SwitchCardNamesByType
 		End Get
 	End Property
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-		SQLJoin = Fn(WhichField, True) & "=" & Value
+		SQLJoin = Fn(WhichField, True) & [Operator] & Value
 		End Function
 
     ReadOnly Property VisibleToUser As Boolean

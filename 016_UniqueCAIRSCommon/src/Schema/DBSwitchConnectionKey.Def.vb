@@ -84,9 +84,9 @@ Public Class SwitchConnectionKeyDefinition
         End Get
 	End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' The join is always an equality. Value is appended as given, so it must already be a
+        ' The join uses Operator. Value is appended as given, so it must already be a
         ' column name or a formatted literal.
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
 		End Function
     Public Shared Sub RelateToConnectionKeyGUID(ByVal p_dsNew As System.Data.DataSet,
                                           ByVal p_TableToRelate As String,

@@ -193,7 +193,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended as given, with no spaces or quoting, so pass a qualified column
             ' name such as another table's Fn result with IncludeTableInName set.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String
@@ -364,7 +364,7 @@ Namespace Schema
         ''' <remarks></remarks>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended as given, with no spaces or quoting.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Fn(ByVal WhichField As Fields, Optional ByVal IncludeTableInName As Boolean = False) As String

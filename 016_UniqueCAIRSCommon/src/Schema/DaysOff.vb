@@ -119,9 +119,9 @@ Namespace Schema
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      ' Value goes in unchanged. For example, "@p1" gives "DaysOff.<PermName>=@p1", so callers
+      ' Value goes in unchanged. For example, "=" and "@p1" give "DaysOff.<PermName>=@p1", so callers
       ' must pass a parameter name or an already quoted literal.
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

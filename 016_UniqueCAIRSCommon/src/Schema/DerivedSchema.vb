@@ -114,9 +114,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The result is a plain equality using table-qualified names, for example
-            ' SwitchRefreshDerived.Switch_Name=value.
-            Return (Fn(WhichField, True) & "=" & Value)
+            ' The result is a comparison using table-qualified names, for example
+            ' SwitchRefreshDerived.Switch_Name<Operator>value.
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
 #End Region
@@ -337,9 +337,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' This produces a table-qualified equality such as
-            ' WorkFlowWorkCenterAssociation.WorkFlowGUID=value.
-            Return Fn(WhichField, True) & "=" & Value
+            ' This produces a table-qualified comparison such as
+            ' WorkFlowWorkCenterAssociation.WorkFlowGUID<Operator>value.
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public Shared Sub RelateToWorkFlowGUIDAndTimeFrameAndWorkCenterGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_WorkFlowGUIDFieldToRelate As String, ByVal p_TimeFrameFieldToRelate As String, ByVal p_WorkCenterGUIDToRelate As String, DeleteRule As Rule, UpdateRule As Rule)

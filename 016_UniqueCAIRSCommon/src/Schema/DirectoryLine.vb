@@ -288,7 +288,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(WhichField As DirectoryLine.Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         ''' <summary>
         ''' This creates a foreign key from the given table's field to this table's GUID. Delete and

@@ -352,7 +352,7 @@ Partial Public Class DirectoryLineProperties
     End Property
 
     ''' <summary>
-    ''' Produces "Table.Field=Value". Value is appended exactly as passed, so it must already be a
+    ''' Produces "Table.Field&lt;Operator&gt;Value". Value is appended exactly as passed, so it must already be a
     ''' column reference or a quoted literal.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, _
@@ -360,7 +360,7 @@ Partial Public Class DirectoryLineProperties
                                    ByVal Value As String) As String
 
         SQLJoin = Fn(WhichField, True) & _
-            "=" & Value
+            [Operator] & Value
 
     End Function
 

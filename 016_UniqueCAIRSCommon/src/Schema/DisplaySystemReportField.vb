@@ -97,7 +97,7 @@ Namespace Schema
         End Function
 
         Public Function SQLJoin(ByVal WhichField As DisplaySystemReportField.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

@@ -76,11 +76,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' The result is the qualified column, "=", then Value exactly as passed, so the caller
+        ''' The result is the qualified column, Operator, then Value exactly as passed, so the caller
         ''' supplies any quoting.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

@@ -203,7 +203,7 @@ Partial Public Class EquipmentServiceAssignedItem
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' Value is added exactly as given, so it must already be a SQL expression, such as another
         ' qualified column.
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

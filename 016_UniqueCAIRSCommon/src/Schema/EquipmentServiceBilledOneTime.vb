@@ -729,7 +729,7 @@ Partial Public Class EquipmentServiceBilledOneTime
         ByVal [Operator] As String, ByVal Value As String) As String
         ' Always table-qualified. Value is appended exactly as given, so any quoting or parameter
         ' text must come from the caller.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     <Browsable(False)> _

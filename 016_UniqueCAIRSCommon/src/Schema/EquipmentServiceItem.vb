@@ -113,7 +113,7 @@ Partial Public Class EquipmentServiceItem
     End Get
   End Property
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-		SQLJoin = Me.Fn(WhichField, True) & "=" & Value
+		SQLJoin = Me.Fn(WhichField, True) & [Operator] & Value
 	End Function
 #End Region
 

@@ -207,11 +207,11 @@ Partial Public Class EquipmentServiceMain
     End Property
 
     ''' <summary>
-    ''' Produces "&lt;table&gt;.&lt;column&gt;=" followed by Value exactly as passed, so Value must
+    ''' Produces "&lt;table&gt;.&lt;column&gt;" followed by Operator and Value exactly as passed, so Value must
     ''' already be a valid SQL expression or quoted literal.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

@@ -74,12 +74,12 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Builds a join condition from the table-qualified column, and always uses "=". For
-        ''' example, Value "X.GUID" yields
+        ''' Builds a join condition from the table-qualified column, and uses Operator. For
+        ''' example, Operator "=" and Value "X.GUID" yield
         ''' "Equipment_Service_Set_Type_Assoc.&lt;PermName&gt;=X.GUID".
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ReadOnly Property VisibleToUser As Boolean

@@ -127,7 +127,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         ''' <summary>
         ''' Other tables store this GUID and display Equipment_Or_Service_Type. A non-empty

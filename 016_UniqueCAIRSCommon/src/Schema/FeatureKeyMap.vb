@@ -122,10 +122,10 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields,
                                 ByVal [Operator] As String,
                                 ByVal Value As String) As String
-            ' Builds "Table.Field=Value". Value goes in as given, so the caller supplies a column
+            ' Builds "Table.Field<Operator>Value". Value goes in as given, so the caller supplies a column
             ' name or a formatted literal.
             Return _
-                Me.Fn(WhichField, True) & "=" & Value
+                Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

@@ -122,7 +122,7 @@ Namespace Schema
                                 ByVal [Operator] As String,
                                 ByVal Value As String) As String
             Return _
-                Fn(WhichField, True) & "=" & Value
+                Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

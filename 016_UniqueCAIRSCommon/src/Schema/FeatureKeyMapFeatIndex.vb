@@ -167,7 +167,7 @@ Namespace Schema
                                 ByVal [Operator] As String,
                                 ByVal Value As String) As String
             Return _
-                Me.Fn(WhichField, True) & "=" & Value
+                Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

@@ -111,7 +111,7 @@ Namespace Schema
                                 ByVal [Operator] As String,
                                 ByVal Value As String) As String
             Return _
-                Me.Fn(WhichField, True) & "=" & Value
+                Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

@@ -82,7 +82,7 @@ Namespace Schema
 		End Property
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 			Dim sqlWhere As String = ""
-			sqlWhere &= Fn(WhichField, True) & "=" & Value
+			sqlWhere &= Fn(WhichField, True) & [Operator] & Value
 			Return sqlWhere
 		End Function
 #Region "Table Description"

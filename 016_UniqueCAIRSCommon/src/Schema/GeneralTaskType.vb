@@ -77,11 +77,11 @@ Public Class GeneralTaskType
         End Get
     End Property
     ''' <summary>
-    ''' Returns the table-qualified column name joined to Value by "=", with Value inserted as
+    ''' Returns the table-qualified column name joined to Value by Operator, with Value inserted as
     ''' given.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property Description() As String
         Get

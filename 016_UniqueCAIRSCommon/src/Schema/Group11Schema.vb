@@ -127,7 +127,7 @@ Namespace Schema
 
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
 
     End Function
 
@@ -320,7 +320,7 @@ Namespace Schema
 
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
 
     End Function
 
@@ -448,7 +448,7 @@ Namespace Schema
 
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
 
     End Function
 
@@ -541,7 +541,7 @@ Namespace Schema
 
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
 
     End Function
 
@@ -636,7 +636,7 @@ Namespace Schema
 
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
 
     End Function
 

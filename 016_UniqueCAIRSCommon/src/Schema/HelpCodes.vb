@@ -79,9 +79,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces a table-qualified equality, for example TableName & ".Custom_Name=" &
-            ' Value.
-            Return (Fn(WhichField, True) & "=" & Value)
+            ' Produces a table-qualified comparison, for example TableName & ".Custom_Name" &
+            ' Operator & Value.
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Public ReadOnly Property Description() As String
@@ -318,9 +318,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces a table-qualified equality built from the PermName, for example TableName &
-            ' ".GUID=" & Value.
-            Return (Fn(WhichField, True) & "=" & Value)
+            ' Produces a table-qualified comparison built from the PermName, for example TableName &
+            ' ".GUID" & Operator & Value.
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Public ReadOnly Property Description() As String
@@ -469,9 +469,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces a table-qualified equality built from the PermName, for example TableName &
-            ' ".GUID=" & Value.
-            Return (Fn(WhichField, True) & "=" & Value)
+            ' Produces a table-qualified comparison built from the PermName, for example TableName &
+            ' ".GUID" & Operator & Value.
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Public ReadOnly Property Description() As String

@@ -73,9 +73,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Builds Table.Column=Value with Value inserted as written, so a string literal must
-            ' arrive already quoted, and the condition is always "=".
-            Return Me.Fn(WhichField, True) & "=" & Value
+            ' Builds Table.Column<Operator>Value with Value inserted as written, so a string literal must
+            ' arrive already quoted.
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public Enum Fields

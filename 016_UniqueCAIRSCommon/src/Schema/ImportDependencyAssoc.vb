@@ -78,10 +78,10 @@ Partial Public Class ImportDependencyAssoc
     End Property
 
     Overloads Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        ' This builds "ImportDependencyAssoc.Column=Value", for example
+        ' This builds "ImportDependencyAssoc.Column<Operator>Value", for example with "="
         ' "ImportDependencyAssoc.DestField='x'". Value is inserted exactly as passed, with no
         ' quoting.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportDependencyAssoc"

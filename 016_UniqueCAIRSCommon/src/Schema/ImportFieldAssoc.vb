@@ -76,8 +76,8 @@ Partial Public Class ImportFieldAssoc
     End Property
 
     Overloads Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        ' This builds "ImportFieldAssoc.Column=Value", with Value inserted as given.
-        Return Fn(WhichField, True) & "=" & Value
+        ' This builds "ImportFieldAssoc.Column<Operator>Value", with Value inserted as given.
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportFieldAssoc"

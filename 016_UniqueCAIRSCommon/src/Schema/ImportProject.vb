@@ -75,7 +75,7 @@ Partial Public Class ImportProject
     End Property
 
     Overloads Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Shared ReadOnly Property TblName As String = "ImportProject"

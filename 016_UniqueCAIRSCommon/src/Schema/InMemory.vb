@@ -470,14 +470,14 @@ Public Class InMemory
         End Property
         ''' <summary>
         ''' Value is appended exactly as given, so a string literal must already carry its own
-        ''' quotes. The result is the table-qualified column name, "=", then Value, e.g.
-        ''' "SwitchTypes." plus the field's PermName, "=", Value. The comparison is always equality.
+        ''' quotes. The result is the table-qualified column name, Operator, then Value, e.g.
+        ''' "SwitchTypes." plus the field's PermName, Operator, Value.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' This function returns the SQL used to join something to this table.
             Dim strReturn As String
 
-            strReturn = Fn(WhichField, True) & "=" & Value
+            strReturn = Fn(WhichField, True) & [Operator] & Value
             Return strReturn
         End Function
     End Class 'SwitchTypes 
@@ -542,14 +542,14 @@ Public Class InMemory
             End Get
         End Property
         ''' <summary>
-        ''' Same form as SwitchTypes.SQLJoin: the table-qualified column name, "=", then Value as
+        ''' Same form as SwitchTypes.SQLJoin: the table-qualified column name, Operator, then Value as
         ''' given.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' This function returns the SQL used to join something to this table.
             Dim strReturn As String
 
-            strReturn = Fn(WhichField, True) & "=" & Value
+            strReturn = Fn(WhichField, True) & [Operator] & Value
             Return strReturn
         End Function
     End Class 'SetKeyMapDiscrepancy
@@ -636,14 +636,14 @@ Public Class InMemory
             End Get
         End Property
         ''' <summary>
-        ''' Same form as SwitchTypes.SQLJoin: the table-qualified column name, "=", then Value as
+        ''' Same form as SwitchTypes.SQLJoin: the table-qualified column name, Operator, then Value as
         ''' given.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' This function returns the SQL used to join something to this table.
             Dim strReturn As String
 
-            strReturn = Fn(WhichField, True) & "=" & Value
+            strReturn = Fn(WhichField, True) & [Operator] & Value
             Return strReturn
         End Function
         ''' <summary>

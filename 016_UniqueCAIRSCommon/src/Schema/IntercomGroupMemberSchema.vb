@@ -135,7 +135,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as passed, so string values must already carry their
             ' quotes.
-            Return Me.Fn(WhichField, True) + "=" + Value
+            Return Me.Fn(WhichField, True) + [Operator] + Value
         End Function
 
         ''' <summary>

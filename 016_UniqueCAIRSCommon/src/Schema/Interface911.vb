@@ -227,7 +227,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as given, so the caller must do any quoting or formatting
             ' of a string value.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
 

@@ -164,10 +164,10 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The result is the table-qualified field name, then "=", then Value exactly as
+            ' The result is the table-qualified field name, then Operator, then Value exactly as
             ' passed. No quoting is added, so Value must already be a valid SQL expression. For
-            ' example, GUID with Value "X.ID" gives "<table>.<GUID name>=X.ID".
-            Return Fn(WhichField, True) & "=" & Value
+            ' example, GUID with "=" and Value "X.ID" gives "<table>.<GUID name>=X.ID".
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

@@ -133,9 +133,9 @@ Namespace Schema
 		End Property
 
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			' Always qualifies the column with the table name, then appends "=" and Value as
+			' Always qualifies the column with the table name, then appends Operator and Value as
 			' given. Value is placed in the SQL text unchanged.
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		Public ReadOnly Property Description() As String

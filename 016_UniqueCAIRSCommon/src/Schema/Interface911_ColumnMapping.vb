@@ -131,10 +131,10 @@ Namespace Schema
     End Property
 
     ''' <summary>
-    ''' Produces TableName.PermName=Value, with Value appended exactly as passed.
+    ''' Produces TableName.PermName&lt;Operator&gt;Value, with Value appended exactly as passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser As Boolean

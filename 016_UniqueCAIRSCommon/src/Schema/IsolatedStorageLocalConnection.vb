@@ -74,8 +74,8 @@ Public Class IsolatedStorageLocalConnection
     ''' Returns the string for joining two tables for the action field on the left and the specified field on the right.
     ''' </summary>
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Produces "IsolatedStorageLocalConnection.Field=Value", with Value inserted unchanged.
-        Return Me.Fn(WhichField, True) & "=" & Value
+        ' Produces "IsolatedStorageLocalConnection.Field<Operator>Value", with Value inserted unchanged.
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 End Class
 End Namespace

@@ -95,11 +95,11 @@ Partial Public Class Last911Directory
     End Property
 
     ''' <summary>
-    ''' Produces "&lt;TableName&gt;.&lt;PermName&gt;=" followed by Value exactly as given. Value is
+    ''' Produces "&lt;TableName&gt;.&lt;PermName&gt;" followed by Operator and Value exactly as given. Value is
     ''' not quoted, so callers pass a column name or an already formatted literal.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region

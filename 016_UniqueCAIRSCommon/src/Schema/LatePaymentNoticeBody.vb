@@ -106,11 +106,11 @@ Partial Public Class LatePaymentNoticeBody
         End Get
     End Property
     ''' <summary>
-    ''' Result is the qualified field, "=", then Value exactly as passed, so Value must already be a
+    ''' Result is the qualified field, Operator, then Value exactly as passed, so Value must already be a
     ''' valid SQL expression.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property Description() As String
         Get

@@ -86,7 +86,7 @@ Namespace Schema
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
       ' Value is appended as given, so the caller must pass text that is already valid in the SQL.
-      Return Me.Fn(WhichField, True) & "=" & Value
+      Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description() As String

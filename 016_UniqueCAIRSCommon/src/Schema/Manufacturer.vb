@@ -141,11 +141,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Builds TableName.Column=Value with Value appended as given, so Value must already be
+        ''' Builds TableName.Column&lt;Operator&gt;Value with Value appended as given, so Value must already be
         ''' valid SQL text, such as a quoted literal or another qualified column.
         ''' </summary>
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
 #End Region

@@ -105,7 +105,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Schema.SwitchSyncCommonFields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description() As String

@@ -118,9 +118,9 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces "<table>.<field>=<value>". Value is inserted exactly as given, so the
+            ' Produces "<table>.<field><Operator><value>". Value is inserted exactly as given, so the
             ' caller must supply any quoting.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         'Sub called to create foreign key constraint
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints

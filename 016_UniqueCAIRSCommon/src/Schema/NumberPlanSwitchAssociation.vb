@@ -67,11 +67,11 @@ Namespace Schema
 
 
         ''' <summary>
-        ''' The field side is always table-qualified. Value is appended exactly as given after "=",
+        ''' The field side is always table-qualified. Value is appended exactly as given after Operator,
         ''' so the caller must pass it already quoted or as another qualified column.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection
@@ -614,7 +614,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection

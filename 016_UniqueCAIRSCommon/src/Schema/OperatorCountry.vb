@@ -116,7 +116,7 @@ Partial Public Class OperatorCountry : Implements IClsDatabaseSchema : Implement
     ''' <param name="Operator"> Must be "=", "!=" or "LIKE".</param>
     ''' <param name="Value">Must be expressed as an SQL constant, a variable or another field.</param>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

@@ -115,11 +115,11 @@ Partial Public Class OperatorDSN
         End Get
     End Property
     ''' <summary>
-    ''' Produces the qualified column, an equals sign and Value exactly as passed, so any quoting
+    ''' Produces the qualified column, Operator and Value exactly as passed, so any quoting
     ''' Value needs is the caller's responsibility.
     ''' </summary>
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

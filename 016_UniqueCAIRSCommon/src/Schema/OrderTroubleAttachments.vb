@@ -115,7 +115,7 @@ Namespace Schema
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
       ' Value is concatenated as given, so it must already be SQL, such as a parameter name.
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

@@ -101,7 +101,7 @@ Public Class OrderTroubleWorkCenterAssoc
 	End Property
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 		' Qualifies the field with the table name and appends Value exactly as passed.
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 	Public ReadOnly Property VisibleToUser() As Boolean
 		Get

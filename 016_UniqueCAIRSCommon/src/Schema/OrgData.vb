@@ -74,7 +74,7 @@ Partial Public Class OrgData
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #Region "Public Overloads Function GetFields() As DBFieldCollection"

@@ -111,7 +111,7 @@ Namespace Schema
    End Property
 
    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & [Value]
+      Return Fn(WhichField, True) & [Operator] & [Value]
    End Function
 
 #End Region
@@ -239,7 +239,7 @@ End Class
    End Property
 
    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & [Value]
+      Return Fn(WhichField, True) & [Operator] & [Value]
    End Function
 
 #End Region
@@ -384,7 +384,7 @@ End Class
    End Property
 
    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & [Value]
+      Return Fn(WhichField, True) & [Operator] & [Value]
    End Function
 
 #End Region
@@ -543,7 +543,7 @@ End Class
    End Property
 
    Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & [Value]
+      Return Fn(WhichField, True) & [Operator] & [Value]
    End Function
 
 #End Region

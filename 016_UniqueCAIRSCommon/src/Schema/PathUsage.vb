@@ -98,10 +98,10 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Always joins with "="; Value is appended unchanged.
+        ''' Joins with Operator; Value is appended unchanged.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return fn(WhichField, True) & "=" & Value
+            Return fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description() As String

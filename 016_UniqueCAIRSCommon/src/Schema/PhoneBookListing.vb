@@ -235,7 +235,7 @@ Partial Public Class PhoneBookListing
 	Public Function SQLJoin(ByVal WhichField As PhoneBookListing.Fields, ByVal [Operator] As String, ByVal Value As String) As String
 		' Fn is called with True, so the field comes out table-qualified, e.g. "PhoneBookListing."
 		' followed by its PermName. Value is appended exactly as given, with no quoting.
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public ReadOnly Property Description() As String

@@ -133,7 +133,7 @@ Partial Public Class PhoneBookModifyRequest
     ''' literal or a column name.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser As Boolean

@@ -113,11 +113,11 @@ Partial Public Class PhoneBookSection
         End Get
     End Property
     ''' <summary>
-    ''' Value is appended exactly as passed after the equals sign, so callers supply any quoting it
+    ''' Value is appended exactly as passed after Operator, so callers supply any quoting it
     ''' needs.
     ''' </summary>
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

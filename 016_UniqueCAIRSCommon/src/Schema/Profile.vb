@@ -284,12 +284,12 @@ Namespace Schema
 		End Property
 
 		''' <summary>
-		''' This returns Fn(WhichField, True) &amp; "=" &amp; Value, with Value appended exactly as
-		''' given. For example, a Value of "X.GUID" yields
+		''' This returns Fn(WhichField, True) &amp; Operator &amp; Value, with Value appended exactly as
+		''' given. For example, "=" and a Value of "X.GUID" yield
 		''' "&lt;TableName&gt;.&lt;PermName&gt;=X.GUID".
 		''' </summary>
 		Public Function SQLJoin(ByVal WhichField As ProfileMenuAssociation.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return (Fn(WhichField, True) & "=" & Value)
+			Return (Fn(WhichField, True) & [Operator] & Value)
 		End Function
 #End Region
 
@@ -406,11 +406,11 @@ Namespace Schema
 		End Property
 
 		''' <summary>
-		''' This returns Fn(WhichField, True) &amp; "=" &amp; FieldToJoin, with FieldToJoin inserted
+		''' This returns Fn(WhichField, True) &amp; Operator &amp; FieldToJoin, with FieldToJoin inserted
 		''' as given.
 		''' </summary>
 		Public Function SQLJoin(ByVal WhichField As ProfileActionAssociation.Fields, ByVal [Operator] As String, ByVal FieldToJoin As String) As String
-			Return (Fn(WhichField, True) & "=" & FieldToJoin)
+			Return (Fn(WhichField, True) & [Operator] & FieldToJoin)
 		End Function
 #End Region
 

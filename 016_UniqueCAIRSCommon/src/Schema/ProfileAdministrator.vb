@@ -67,7 +67,7 @@ Partial Public Class ProfileAdministrator
 	''' literal.
 	''' </summary>
 	Public Function SQLJoin(WhichField As ProfileAdministrator.Fields, [Operator] As String, Value As String) As String
-		Return Me.Fn(WhichField, True) & "=" & Value
+		Return Me.Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Private Function GetFields() As DBFieldCollection

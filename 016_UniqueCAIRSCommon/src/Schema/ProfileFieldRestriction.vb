@@ -76,7 +76,7 @@ Partial Public Class ProfileFieldRestriction
 	''' literal.
 	''' </summary>
 	Public Function SQLJoin(WhichField As ProfileFieldRestriction.Fields, [Operator] As String, Value As String) As String
-		Return Me.Fn(WhichField, True) & "=" & Value
+		Return Me.Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Private Function GetFields() As DBFieldCollection

@@ -80,7 +80,7 @@ Partial Public Class ProfileNumberPlanAssoc
 	''' literal.
 	''' </summary>
 	Public Function SQLJoin(WhichField As ProfileNumberPlanAssoc.Fields, [Operator] As String, Value As String) As String
-		Return Me.Fn(WhichField, True) & "=" & Value
+		Return Me.Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	''' <summary>

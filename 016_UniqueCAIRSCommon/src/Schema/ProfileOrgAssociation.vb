@@ -74,7 +74,7 @@ Partial Public Class ProfileOrgAssociation
 	''' literal.
 	''' </summary>
 	Public Function SQLJoin(WhichField As ProfileOrgAssociation.Fields, [Operator] As String, Value As String) As String
-		Return Me.Fn(WhichField, True) & "=" & Value
+		Return Me.Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Private Function GetFields() As DBFieldCollection

@@ -111,7 +111,7 @@ Public Class QueryBuilderSearch
     End Property
 
     Public Function SQLJoin(ByVal WhichField As QueryBuilderSearch.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

@@ -118,7 +118,7 @@ Namespace Schema
 
             ' The field is qualified with the table name so it can be used in statements that join
             ' other tables.
-            Return String.Concat(Fn(WhichField, True), "=", Value)
+            Return String.Concat(Fn(WhichField, True), [Operator], Value)
         End Function
 
         Friend Shared Function GUIDRelationship() As Unique.Utilities.DBField.SchemaRelationship

@@ -196,7 +196,7 @@ Partial Public Class ReportConfigurationMain
     End Property
 
     Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ReadOnly Property Description As String

@@ -133,7 +133,7 @@ Namespace Schema
 			End Get
 		End Property
 		Public Function SQLJoinAdditional(ByVal WhichField As AdditionalFields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return FnAdditional(WhichField, True) & "=" & Value
+			Return FnAdditional(WhichField, True) & [Operator] & Value
 		End Function
 		Public ReadOnly Property Description() As String
 			Get

@@ -97,7 +97,7 @@ Partial Public Class SPMenuManagement
     ''' Value is appended unchanged, so it must already be valid SQL text.
     ''' </summary>
     Public Shadows Function SQLJoin(ByVal WhichField As SPMenuManagement.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

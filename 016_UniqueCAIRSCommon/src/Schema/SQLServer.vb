@@ -74,7 +74,7 @@ Namespace Schema
             Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
                 ' For example, SQLJoin(Fields.Table_Name, "=", "t.Name") returns
                 ' "SuggestedIndexes.Table_Name=t.Name".
-                Return Me.Fn(WhichField, True) & "=" & Value
+                Return Me.Fn(WhichField, True) & [Operator] & Value
             End Function
 
             ''' <summary>

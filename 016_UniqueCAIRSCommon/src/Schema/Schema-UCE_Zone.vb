@@ -157,9 +157,9 @@ End Sub
 #End Region
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' The result is the qualified field, then "=", then Value exactly as given. Value must
+        ' The result is the qualified field, then Operator, then Value exactly as given. Value must
         ' already be a complete SQL operand.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser() As Boolean
@@ -305,7 +305,7 @@ Public Class UCE_ZoneTimes : Implements IClsDatabaseSchema
 #End Region
 
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public ReadOnly Property VisibleToUser() As Boolean
@@ -448,7 +448,7 @@ Public Class UCE_RateGroups : Implements IClsDatabaseSchema
 #End Region
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser() As Boolean
@@ -585,7 +585,7 @@ Public Class UCE_Rates : Implements IClsDatabaseSchema
 #End Region
 
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property VisibleToUser() As Boolean

@@ -211,11 +211,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Value is appended verbatim after "=", so it must already be a valid SQL expression or
+        ''' Value is appended verbatim after Operator, so it must already be a valid SQL expression or
         ''' quoted literal.
         ''' </summary>
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private m_DbFields As Utilities.DBFieldCollection
@@ -319,11 +319,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Produces "SubscriberDirectoryAssoc.&lt;field&gt;=" followed by Value as given, so Value
+        ''' Produces "SubscriberDirectoryAssoc.&lt;field&gt;" followed by Operator and Value as given, so Value
         ''' must already be a valid SQL expression.
         ''' </summary>
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private m_DbFields As Utilities.DBFieldCollection

@@ -100,11 +100,11 @@ Namespace Schema
             End Get
         End Property
         ''' <summary>
-        ''' Always joins with "=" and the table-qualified field name. Value is appended exactly as
+        ''' Joins with Operator and the table-qualified field name. Value is appended exactly as
         ''' passed.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
 #Region "IClsDatasetDefinition Members"
@@ -172,7 +172,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection
@@ -329,7 +329,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection

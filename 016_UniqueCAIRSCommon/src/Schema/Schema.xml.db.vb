@@ -251,12 +251,12 @@ Public Class XML
 		End Property
 
 		''' <summary>
-		''' The result is the table-qualified field name, then "=", then Value exactly as given.
+		''' The result is the table-qualified field name, then Operator, then Value exactly as given.
 		''' Value must therefore already be a complete SQL operand, such as another qualified column
 		''' name.
 		''' </summary>
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		#End Region

@@ -111,7 +111,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Friend Shared Sub RelateToConnectionPathGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)
@@ -269,7 +269,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Friend Shared Sub RelateToMultipleGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, ByVal DeleteRule As System.Data.Rule, ByVal UpdateRule As System.Data.Rule)

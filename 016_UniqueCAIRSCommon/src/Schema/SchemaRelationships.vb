@@ -81,12 +81,12 @@ Public Class ProfileSwitchAssociation
     End Property
 
     ''' <summary>
-    ''' Value is appended after "=" unchanged, so it must already be a column name or a literal in
+    ''' Value is appended after Operator unchanged, so it must already be a column name or a literal in
     ''' SQL form. The left side is always table-qualified.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         '// The optional Value field is placed here solely to match the formats of the SQLJoin definitions that exist in other files.  These maybe fixed up later.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>
@@ -275,7 +275,7 @@ Public Class ProfileSwitchScriptAssociation
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         '// The optional Value field is placed here solely to match the formats of the SQLJoin definitions that exist in other files.  These maybe fixed up later.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Private Function GetFields() As DBFieldCollection
@@ -399,7 +399,7 @@ Public Class ProfileWorkCenterAssociation
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         '// The optional Value field is placed here solely to match the formats of the SQLJoin definitions that exist in other files.  These maybe fixed up later.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Private Function GetFields() As DBFieldCollection

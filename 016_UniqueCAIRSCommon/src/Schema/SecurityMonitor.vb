@@ -111,12 +111,12 @@ Public Class SecurityMonitor
 	End Property
 
 	''' <summary>
-	''' This builds the table-qualified column, then "=", then Value exactly as given. For example,
+	''' This builds the table-qualified column, then Operator, then Value exactly as given. For example,
 	''' SQLJoin(Fields.User_Guid, "=", "U.GUID") gives TableName &amp; "." &amp; the User_Guid
 	''' column name &amp; "=U.GUID". Value is not quoted or escaped.
 	''' </summary>
 	Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-		SQLJoin = Fn(WhichField, True) & "=" & Value
+		SQLJoin = Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public ReadOnly Property Description() As String

@@ -108,7 +108,7 @@ Public Class ServiceManagerLoggingDetail
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim strFn As String = Fn(WhichField, True)
-        Return strFn & "=" & Value
+        Return strFn & [Operator] & Value
     End Function
 #End Region
 

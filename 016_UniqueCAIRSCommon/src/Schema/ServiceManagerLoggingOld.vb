@@ -131,7 +131,7 @@ Public Class ServiceManagerLoggingOld
     ''' Returns the string for joining two tables for the action field on the left and the specified field on the right.
     ''' </summary>
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
     Friend Shared Function GUIDRelationship() As Utilities.DBField.SchemaRelationship
         ' A new instance is created because SchemaRelationship takes a definition object. The

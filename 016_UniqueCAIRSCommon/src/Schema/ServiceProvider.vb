@@ -125,9 +125,9 @@ Namespace Schema
         End Property
 
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The result has the form "<table>.<column>=" followed by Value. Value is appended
+            ' The result has the form "<table>.<column>" followed by Operator and Value. Value is appended
             ' exactly as given, so it must already be a valid SQL expression or column reference.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Friend Shared Sub RelateToServiceProviderGUID(p_dsNew As DataSet, p_TableToRelate As String, p_ServiceProviderGUIDFieldToRelate As String, Optional DeleteRule As System.Data.Rule = System.Data.Rule.None, Optional UpdateRule As System.Data.Rule = System.Data.Rule.None)

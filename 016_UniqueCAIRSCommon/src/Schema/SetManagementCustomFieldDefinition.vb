@@ -121,7 +121,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended verbatim with no quoting, so the caller must pass a column name or
             ' an already formatted literal.
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description() As String

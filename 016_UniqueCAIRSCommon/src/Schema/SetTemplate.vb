@@ -146,7 +146,7 @@ Partial Public Class SetTemplate
     End Property
 
     Public Function SQLJoin(ByVal WhichField As SetTemplate.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
 
     End Function
 

@@ -107,7 +107,7 @@ Partial Public Class SetTemplateBtnFeatureDecision
     End Property
 
     Public Function SQLJoin(ByVal WhichField As SetTemplateBtnFeatureDecision.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
 
     End Function
 

@@ -133,7 +133,7 @@ Partial Public Class SetTemplateButtonFeature
     End Property
 
     Public Function SQLJoin(ByVal WhichField As SetTemplateButtonFeature.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
 
     End Function
 

@@ -137,7 +137,7 @@ Public Class SetTypeButton
         ' Revisions:    Date            By      Reason
         '               July 16,2004
         '-----------------------------------------------------------------------------------------------
-        Return fn(WhichField, True) & "=" & Value
+        Return fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

@@ -111,9 +111,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Builds TableName.PermName=Value, with Value appended exactly as passed and no
+            ' Builds TableName.PermName<Operator>Value, with Value appended exactly as passed and no
             ' quoting.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

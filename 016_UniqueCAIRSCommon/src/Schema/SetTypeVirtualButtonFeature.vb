@@ -93,7 +93,7 @@ Namespace Schema
 		End Property
 
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Me.Fn(WhichField, True) + "=" + Value
+			Return Me.Fn(WhichField, True) + [Operator] + Value
 		End Function
 #End Region
 #End Region

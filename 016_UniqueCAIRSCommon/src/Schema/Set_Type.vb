@@ -162,7 +162,7 @@ Partial Public Class SetType
         End Get
     End Property
     ''' <summary>
-    ''' Value is appended as given after the qualified field and "=". For example,
+    ''' Value is appended as given after the qualified field and Operator. For example,
     ''' SQLJoin(Fields.GUID, "=", "SetTypeButton.SetTypeGUID") yields
     ''' "SetType.GUID=SetTypeButton.SetTypeGUID" when PermName is GUID.
     ''' </summary>
@@ -173,7 +173,7 @@ Partial Public Class SetType
         ' Revisions:    Date            By      Reason
         '               July 16,2004
         '-----------------------------------------------------------------------------------------------
-        Return fn(WhichField, True) & "=" & Value
+        Return fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

@@ -66,7 +66,7 @@ Partial Public Class Site
     ''' SQL literal. Example: Fn(Fields.GUID, True) &amp; "=" &amp; "Other.SiteGUID".
     ''' </summary>
     Public Shadows Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

@@ -99,9 +99,9 @@ Namespace Schema
 
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Always joins with "=". Value is appended as given, so the caller must supply any
+            ' Joins with Operator. Value is appended as given, so the caller must supply any
             ' quoting.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

@@ -95,8 +95,8 @@ Namespace Schema
 
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Always builds an equality, with Value appended as given.
-            Return Fn(WhichField, True) & "=" & Value
+            ' Builds a comparison with Operator, with Value appended as given.
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser() As Boolean

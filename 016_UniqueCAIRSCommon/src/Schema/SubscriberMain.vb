@@ -500,7 +500,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Dim string1 As String = Me.Fn(WhichField, True)
 
-            Return String.Concat(string1, "=", Value)
+            Return String.Concat(string1, [Operator], Value)
         End Function
 
 #End Region

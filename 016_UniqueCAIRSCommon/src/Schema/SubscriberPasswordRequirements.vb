@@ -108,7 +108,7 @@ Public Class SubscriberPasswordRequirements : Implements IClsDatabaseSchema
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
    

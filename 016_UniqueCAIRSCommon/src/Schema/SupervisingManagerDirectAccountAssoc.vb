@@ -114,7 +114,7 @@ Partial Public Class SupervisingManagerDirectAccountAssoc
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
         ' Value is appended exactly as given, so it must already be a qualified field name or a
         ' quoted literal.
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

@@ -196,9 +196,9 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Switch.Fields, ByVal [Operator] As String, ByVal Value As String) As String
             Dim retStr As String
 
-            ' Gives the table-qualified name, an equals sign, then Value exactly as passed, for
-            ' example "Switch.GUID=" followed by Value when the permanent name is GUID.
-            retStr = Fn(WhichField, True) & "=" & Value
+            ' Gives the table-qualified name, Operator, then Value exactly as passed, for
+            ' example "Switch.GUID" followed by Operator and Value when the permanent name is GUID.
+            retStr = Fn(WhichField, True) & [Operator] & Value
 
             Return retStr
         End Function

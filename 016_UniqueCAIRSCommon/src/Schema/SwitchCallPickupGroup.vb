@@ -101,11 +101,11 @@ Partial Public MustInherit Class SwitchCallPickupGroupBase
   End Property
 
   ''' <summary>
-  ''' The join always uses "=". Value is appended as given, so it must already be SQL text such as a
+  ''' The join uses Operator. Value is appended as given, so it must already be SQL text such as a
   ''' qualified column or a quoted literal.
   ''' </summary>
   Public Function SQLJoin(WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property VisibleToUser As Boolean

@@ -101,10 +101,10 @@ Partial Public MustInherit Class SwitchCallPickupGroupMemberBase
   End Property
 
   ''' <summary>
-  ''' The join is always built with "=". Value goes in unchanged and must already be valid SQL text.
+  ''' The join is built with Operator. Value goes in unchanged and must already be valid SQL text.
   ''' </summary>
   Public Function SQLJoin(WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property VisibleToUser As Boolean

@@ -109,7 +109,7 @@ Namespace Schema
         ''' Value is appended exactly as given, so the caller supplies any quoting.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

@@ -173,9 +173,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces "table.field=value". Value is appended as given, so the caller supplies the
+            ' Produces "table.field<Operator>value". Value is appended as given, so the caller supplies the
             ' column name or literal exactly as it must appear in SQL.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -513,7 +513,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description() As String

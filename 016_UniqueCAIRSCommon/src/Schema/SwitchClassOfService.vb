@@ -73,7 +73,7 @@ Namespace Schema
 		End Property
 
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		Friend Shared Sub RelateToCOSGuid(p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_COSGuidFieldToRelate As String, ByVal p_switchGUIDFieldToRelate As String, Optional ByVal deleteRule As Rule = Rule.None,

@@ -154,7 +154,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As SwitchConnection.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Only the switch link cascades. Deleting or rekeying a switch carries through to its

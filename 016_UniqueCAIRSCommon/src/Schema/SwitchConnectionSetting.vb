@@ -144,11 +144,11 @@ Partial Public Class SwitchConnectionSetting
         End Get
     End Property
     ''' <summary>
-    ''' Value is appended unchanged after "=", so it must already be valid SQL, such as a quoted
+    ''' Value is appended unchanged after Operator, so it must already be valid SQL, such as a quoted
     ''' literal or a qualified column.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' Each call returns a new manager built from the ConnectionType enum.

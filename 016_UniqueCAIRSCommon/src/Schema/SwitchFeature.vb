@@ -97,7 +97,7 @@ Partial Public Class SwitchFeature
 		' Value is appended as given, so the caller supplies a fully qualified column or literal.
 		' Example: SQLJoin(Fields.GUID, "=", "X.Feature_GUID") gives TableName & "." & the GUID
 		' PermName & "=X.Feature_GUID".
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	''' <summary>

@@ -75,7 +75,7 @@ Partial Public Class SwitchFeatureCode
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
         SwitchFeature.RelateToFeatureGUID(dsNew, TableName, Fn(Fields.Feature_GUID), Data.Rule.None, Data.Rule.Cascade)
@@ -263,7 +263,7 @@ Partial Public Class SwitchFeatureCodeCustomField
     ''' Returns a join expression for a given Field.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' This function will craete a one to many relationship on a field

@@ -122,7 +122,7 @@ Partial Public Class SwitchFeatureCodeCustomFieldList
 
 
         ' Value is appended exactly as given, so the caller supplies any quoting it needs.
-        strResult = Fn(WhichField, True) & "=" & Value
+        strResult = Fn(WhichField, True) & [Operator] & Value
 
         Return strResult
     End Function

@@ -130,7 +130,7 @@ Partial Public Class SwitchFeatureDependency
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 		' Value is appended as given. Example: SQLJoin(Fields.CodeGuid, "=", "X.Code_GUID") gives
 		' TableName & "." & the CodeGuid PermName & "=X.Code_GUID".
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public ReadOnly Property VisibleToUser As Boolean

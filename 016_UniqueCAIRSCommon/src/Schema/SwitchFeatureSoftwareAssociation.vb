@@ -82,7 +82,7 @@ Partial Public Class SwitchFeatureSoftwareAssociation
 	''' </summary>
 	Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 		' Value is appended as given, so the caller supplies a fully qualified column or literal.
-		Return Fn(WhichField, True) & "=" & Value
+		Return Fn(WhichField, True) & [Operator] & Value
 	End Function
 
 	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints

@@ -82,10 +82,10 @@ Partial Public Class SwitchHiPathCOSFeatureAssociation
         End Get
     End Property
     ''' <summary>
-    ''' Value follows "=" unchanged, so the caller supplies any quoting.
+    ''' Value follows Operator unchanged, so the caller supplies any quoting.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

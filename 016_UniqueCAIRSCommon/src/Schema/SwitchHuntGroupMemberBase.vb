@@ -116,7 +116,7 @@ Partial Public MustInherit Class SwitchHuntGroupMemberBase
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region

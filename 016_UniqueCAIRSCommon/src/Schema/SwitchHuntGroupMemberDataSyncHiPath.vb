@@ -114,7 +114,7 @@ Namespace Schema
     End Property
 
     Public Function SQLJoin(ByVal WhichField As SwitchSyncCommonFields, ByVal [Operator] As String, ByVal Value As String) As String
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property Description() As String
       Get

@@ -80,11 +80,11 @@ Namespace Schema
             End Get
         End Property
         ''' <summary>
-        ''' Yields e.g. "&lt;table&gt;.SwitchHuntGroupGUID=" &amp; Value. Value is appended as
+        ''' Yields e.g. "&lt;table&gt;.SwitchHuntGroupGUID" &amp; Operator &amp; Value. Value is appended as
         ''' given, so it must already be valid SQL text.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property VisibleToUser As Boolean
             Get

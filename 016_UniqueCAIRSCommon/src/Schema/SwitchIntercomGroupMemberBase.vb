@@ -117,11 +117,11 @@ Partial Public MustInherit Class SwitchIntercomGroupMemberBase
     End Property
 
     ''' <summary>
-    ''' This always produces a table-qualified equality of the form
-    ''' "&lt;TableName&gt;.&lt;field&gt;=&lt;Value&gt;".
+    ''' This produces a table-qualified comparison of the form
+    ''' "&lt;TableName&gt;.&lt;field&gt;&lt;Operator&gt;&lt;Value&gt;".
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser As Boolean

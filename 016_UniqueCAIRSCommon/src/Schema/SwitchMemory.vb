@@ -85,11 +85,11 @@ Namespace Schema
             End Get
         End Property
         ''' <summary>
-        ''' The result is always an equality. For example, Data with Value "x" gives
+        ''' The result compares with Operator. For example, Data with "=" and Value "x" gives
         ''' "SwitchMemory.Data=x", with Value inserted as given.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As SwitchMemory.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
             ' Both rules cascade, so changes to or deletion of a switch carry through to its

@@ -95,11 +95,11 @@ Partial Public Class SwitchPortCaptureMain
     End Property
 
     ''' <summary>
-    ''' This always builds "Table.Field=Value". Value is appended as given, so it must already be a
+    ''' This builds "Table.Field&lt;Operator&gt;Value". Value is appended as given, so it must already be a
     ''' valid SQL operand such as another qualified column.
     ''' </summary>
     Public Overloads Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

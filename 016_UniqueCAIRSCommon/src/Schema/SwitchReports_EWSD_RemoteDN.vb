@@ -77,9 +77,9 @@ Partial Public Class SwitchReports_EWSD_RemoteDN
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Returns the table-qualified column, then "=", then Value unchanged. Value must already
+        ' Returns the table-qualified column, then Operator, then Value unchanged. Value must already
         ' be a valid SQL operand.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property VisibleToUser As Boolean
         Get

@@ -125,11 +125,11 @@ Partial Public Class SwitchReports_EWSD_SetDevice
         End Get
     End Property
     ''' <summary>
-    ''' The result has the form "TableName.Column=Value", and Value is appended exactly as given, so
+    ''' The result has the form "TableName.Column&lt;Operator&gt;Value", and Value is appended exactly as given, so
     ''' the caller must supply any quoting or formatting it needs.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 #End Region

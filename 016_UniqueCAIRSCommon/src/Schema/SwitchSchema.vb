@@ -74,9 +74,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Always emits "=" between the qualified column and Value. Value is inserted as given,
+            ' Emits Operator between the qualified column and Value. Value is inserted as given,
             ' so the caller supplies any quoting.
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
         Private Function GetFields() As DBFieldCollection
             m_DbFields = New DBFieldCollection
@@ -228,7 +228,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Public ReadOnly Property VisibleToUser() As Boolean
@@ -324,7 +324,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
 
         Public ReadOnly Property VisibleToUser() As Boolean
@@ -431,7 +431,7 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return (Fn(WhichField, True) & "=" & Value)
+            Return (Fn(WhichField, True) & [Operator] & Value)
         End Function
         ''' <summary>
         ''' Shared helper for other tables whose column points at PortGroup.GUID. A throwaway

@@ -92,7 +92,7 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As SwitchScriptParameter.Fields, _
                                 ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -281,7 +281,7 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As SwitchScriptWorkFlowAssociation.Fields, _
                                 ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -392,7 +392,7 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As SwitchScriptWorkFlowAssociationFld.Fields, _
                                 ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser() As Boolean

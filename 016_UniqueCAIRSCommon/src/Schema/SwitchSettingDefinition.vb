@@ -92,7 +92,7 @@ Partial Public Class SwitchSettingDefinition
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Overloads Shared Sub RelateToSettingGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, Optional ByVal DeleteRule As System.Data.Rule = Rule.None, Optional ByVal UpdateRule As System.Data.Rule = Rule.None)

@@ -115,10 +115,10 @@ Partial Public MustInherit Class SwitchSpeedDialGroupBase
   End Property
 
   ''' <summary>
-  ''' Always joins with "="; Value is inserted unchanged and must already be SQL text.
+  ''' Joins with Operator; Value is inserted unchanged and must already be SQL text.
   ''' </summary>
   Public Function SQLJoin(WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Fn(WhichField, True) & "=" & Value
+    Return Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property VisibleToUser As Boolean

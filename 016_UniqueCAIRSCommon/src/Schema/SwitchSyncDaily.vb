@@ -87,9 +87,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Gives the qualified column, "=", then Value unchanged, e.g. "'abc'" gives the table
+            ' Gives the qualified column, Operator, then Value unchanged, e.g. "=" and "'abc'" give the table
             ' name followed by ".RequestMainGUID='abc'". The caller adds any quoting.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
             Get

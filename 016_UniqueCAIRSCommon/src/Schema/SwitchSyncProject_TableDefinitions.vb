@@ -154,13 +154,13 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Builds an equality test in the form "Table.Column=Value", for example
-        ''' "&lt;TableName&gt;.&lt;PermName&gt;=5". The comparison is always "=". Value is inserted
+        ''' Builds a test in the form "Table.Column&lt;Operator&gt;Value", for example
+        ''' "&lt;TableName&gt;.&lt;PermName&gt;=5" for "=". Value is inserted
         ''' as it is, so the caller must pass text that is already a valid SQL literal or column
         ''' reference.
         ''' </summary>
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -312,7 +312,7 @@ Namespace Schema
         End Property
 
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ReadOnly Property VisibleToUser As Boolean
@@ -433,7 +433,7 @@ Namespace Schema
         End Property
 
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ReadOnly Property VisibleToUser As Boolean

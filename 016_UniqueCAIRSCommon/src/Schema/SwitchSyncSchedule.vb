@@ -127,11 +127,11 @@ Partial Public Class SwitchSyncSchedule
         End Get
     End Property
     ''' <summary>
-    ''' Returns the table-qualified column, then "=", then Value unchanged. Value must already be a
+    ''' Returns the table-qualified column, then Operator, then Value unchanged. Value must already be a
     ''' valid SQL operand, such as another qualified column.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property VisibleToUser As Boolean
         Get

@@ -102,9 +102,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Gives the qualified column, "=", then Value unchanged, e.g. "5" gives the table name
+            ' Gives the qualified column, Operator, then Value unchanged, e.g. "=" and "5" give the table name
             ' followed by ".NumberOfWeeks=5". The caller adds any quoting.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
             Get

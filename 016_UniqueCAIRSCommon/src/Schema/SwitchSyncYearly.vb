@@ -89,7 +89,7 @@ Partial Public Class SwitchSyncYearly
     ''' Provides A basic Join where Field = Value
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

@@ -99,10 +99,10 @@ Namespace Schema
             End Get
         End Property
         ''' <summary>
-        ''' Appends Value unchanged after "=", so callers quote it themselves.
+        ''' Appends Value unchanged after Operator, so callers quote it themselves.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As SwitchSync_EWSD_Port.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

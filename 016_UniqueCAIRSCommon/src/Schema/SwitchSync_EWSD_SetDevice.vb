@@ -204,11 +204,11 @@ Namespace Schema
             End Get
         End Property
         ''' <summary>
-        ''' Builds the qualified column name, then "=", then Value exactly as given, so callers
+        ''' Builds the qualified column name, then Operator, then Value exactly as given, so callers
         ''' supply any quoting Value needs.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As SwitchSync_EWSD_SetDevice.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property VisibleToUser As Boolean

@@ -94,11 +94,11 @@ Partial Public Class SwitchHotLineIndex : Implements IClsDatabaseSchema, IClsDat
         End Get
     End Property
     ''' <summary>
-    ''' The left side is always table-qualified. Value is appended after "=" unchanged, so it must
+    ''' The left side is always table-qualified. Value is appended after Operator unchanged, so it must
     ''' already be valid SQL, such as a quoted literal or another qualified column.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description() As String
@@ -188,7 +188,7 @@ Partial Public Class SwitchWarmLineIndex : Implements IClsDatabaseSchema, IClsDa
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description() As String

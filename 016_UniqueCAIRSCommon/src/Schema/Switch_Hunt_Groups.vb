@@ -131,7 +131,7 @@ Partial Public Class SwitchHuntGroup : Implements IClsDatabaseSchema, IClsDataDe
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>
@@ -257,7 +257,7 @@ Partial Public Class SwitchHuntGroupMember : Implements IClsDatabaseSchema, ICls
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property VisibleToUser() As Boolean

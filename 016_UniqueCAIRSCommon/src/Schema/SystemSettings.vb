@@ -80,7 +80,7 @@ Partial Public Class SystemSettings
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As SystemSettings.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Me.Fn(WhichField, True) & "=" & Value
+        Return Me.Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

@@ -65,7 +65,7 @@ Namespace Schema
             End Get
         End Property
         Function SQLJoin(ByVal WhichField As SystemTaskListGroups.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property Description() As String
             Get

@@ -109,9 +109,9 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-            ' Builds the qualified field name, an equals sign and Value exactly as passed. For a
-            ' qualified name "T.GUID" and Value "@id" the result is "T.GUID=@id".
-            Return Fn(WhichField, True) & "=" & Value
+            ' Builds the qualified field name, Operator and Value exactly as passed. For a
+            ' qualified name "T.GUID", "=" and Value "@id" the result is "T.GUID=@id".
+            Return Fn(WhichField, True) & [Operator] & Value
 
         End Function
 

@@ -70,7 +70,7 @@ Partial Public Class TDMToVoipProjectErrors
 
 
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Me.Fn(WhichField, True) & "=" & Value
+    Return Me.Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property Description() As String

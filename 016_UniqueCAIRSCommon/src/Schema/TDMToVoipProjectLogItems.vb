@@ -90,9 +90,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Builds "Table.Field=Value" with Value inserted as given, so the caller must supply
+            ' Builds "Table.Field<Operator>Value" with Value inserted as given, so the caller must supply
             ' any quoting.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

@@ -79,11 +79,11 @@ Partial Public Class TDMToVoipProjectMain
 
 
   ''' <summary>
-  ''' Produces "&lt;table&gt;.&lt;field&gt;=" followed by Value exactly as passed. Value must
+  ''' Produces "&lt;table&gt;.&lt;field&gt;" followed by Operator and Value exactly as passed. Value must
   ''' therefore already be a valid SQL operand, such as a column name or a quoted literal.
   ''' </summary>
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    Return Me.Fn(WhichField, True) & "=" & Value
+    Return Me.Fn(WhichField, True) & [Operator] & Value
   End Function
 
   Public ReadOnly Property Description() As String

@@ -103,9 +103,9 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-            ' Returns the qualified field name, an equals sign and Value as passed. For
-            ' "T.OriginalValue" and "@v" the result is "T.OriginalValue=@v".
-            Return Fn(WhichField, True) & "=" & Value
+            ' Returns the qualified field name, Operator and Value as passed. For
+            ' "T.OriginalValue", "=" and "@v" the result is "T.OriginalValue=@v".
+            Return Fn(WhichField, True) & [Operator] & Value
 
         End Function
 

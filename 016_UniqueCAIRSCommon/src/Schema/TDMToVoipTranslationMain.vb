@@ -106,9 +106,9 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-            ' Returns the qualified field name, an equals sign and Value unchanged. For "T.GUID"
-            ' and "@id" the result is "T.GUID=@id".
-            Return Fn(WhichField, True) & "=" & Value
+            ' Returns the qualified field name, Operator and Value unchanged. For "T.GUID"
+            ' "=" and "@id" the result is "T.GUID=@id".
+            Return Fn(WhichField, True) & [Operator] & Value
 
         End Function
 

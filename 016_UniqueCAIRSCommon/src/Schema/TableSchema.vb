@@ -446,10 +446,10 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The result is the qualified column, an equals sign and Value appended as given. For
+            ' The result is the qualified column, Operator and Value appended as given. For
             ' example, SQLJoin(Fields.GUID, "=", "x.GUID") gives TableName & ".GUID=x.GUID", where
             ' the column text is the PermName.
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
@@ -634,10 +634,10 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The result is the qualified column, an equals sign and Value appended as given. For
+            ' The result is the qualified column, Operator and Value appended as given. For
             ' example, SQLJoin(Fields.To_Switch_Field, "=", "x.F") gives TableName & "." &
             ' PermName & "=x.F".
-            Return Me.Fn(WhichField, True) & "=" & Value
+            Return Me.Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

@@ -133,7 +133,7 @@ Namespace Schema
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 			' Value is appended verbatim, so it must already be a valid SQL operand such as a
 			' qualified column or a quoted literal.
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 		Public ReadOnly Property VisibleToUser As Boolean
 			Get

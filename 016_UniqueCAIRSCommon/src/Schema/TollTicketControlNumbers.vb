@@ -100,7 +100,7 @@ Partial Public Class TollTicketControlNumbers
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
         ' Value is appended exactly as given, so it must already be a qualified field name or a
         ' quoted literal.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String

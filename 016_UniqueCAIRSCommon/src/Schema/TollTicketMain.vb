@@ -97,7 +97,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, _
                                 ByVal [Operator] As String, _
                                 ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property Description() As String
             Get

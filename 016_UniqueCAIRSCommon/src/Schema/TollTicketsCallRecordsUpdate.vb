@@ -83,13 +83,13 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Produces "&lt;table&gt;.&lt;field&gt;=&lt;Value&gt;". Value is inserted exactly as
+        ''' Produces "&lt;table&gt;.&lt;field&gt;&lt;Operator&gt;&lt;Value&gt;". Value is inserted exactly as
         ''' given, so the caller supplies any quoting.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, _
                                 ByVal [Operator] As String, _
                                 ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
         Public ReadOnly Property Description() As String
             Get

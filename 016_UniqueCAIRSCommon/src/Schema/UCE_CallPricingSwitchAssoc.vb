@@ -101,10 +101,10 @@ Partial Public Class UCE_CallPricingSwitchAssoc : Implements Unique.Utilities.IC
     End Property
 
     ''' <summary>
-    ''' Always produces a table-qualified TableName.PermName=Value, with Value inserted as given.
+    ''' Produces a table-qualified TableName.PermName&lt;Operator&gt;Value, with Value inserted as given.
     ''' </summary>
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties

@@ -95,7 +95,7 @@ Partial Public Class UCE_CallTypes : Implements Unique.Utilities.IClsDataDefinit
     End Property
 
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties

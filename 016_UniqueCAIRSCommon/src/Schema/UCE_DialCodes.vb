@@ -124,11 +124,11 @@ Partial Public Class UCE_DialCodes
 #End If
 
     ''' <summary>
-    ''' Always builds "&lt;table&gt;.&lt;column&gt;=" followed by Value exactly as passed.
+    ''' Builds "&lt;table&gt;.&lt;column&gt;" followed by Operator and Value exactly as passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim sJoin As String = ""
-        sJoin = Fn(WhichField, True) + "=" + Value
+        sJoin = Fn(WhichField, True) + [Operator] + Value
         Return sJoin
     End Function
 

@@ -117,12 +117,12 @@ Partial Public Class UCE_DialCodesGroup
 #End If
 
     ''' <summary>
-    ''' Always builds an equality on the table-qualified column, for example
-    ''' "&lt;table&gt;.&lt;column&gt;=" &amp; Value. Value is appended exactly as passed.
+    ''' Builds a comparison on the table-qualified column, for example
+    ''' "&lt;table&gt;.&lt;column&gt;" &amp; Operator &amp; Value. Value is appended exactly as passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim sJoin As String = ""
-        sJoin = Fn(WhichField, True) + "=" + Value
+        sJoin = Fn(WhichField, True) + [Operator] + Value
         Return sJoin
     End Function
 

@@ -108,7 +108,7 @@ Partial Public Class UCE_ExchangeRate : Implements Unique.Utilities.IClsDataDefi
     End Property
 
     Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public Function GetMetaProperties() As Meta.DBSchema.MetaSchemaProperties Implements Unique.Utilities.IClsDataDefinition.GetMetaProperties

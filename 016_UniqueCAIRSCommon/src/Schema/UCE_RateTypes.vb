@@ -111,11 +111,11 @@ Partial Public Class UCE_RateTypes
 #End If
 
     ''' <summary>
-    ''' Always an equality on the table-qualified column. Value is appended exactly as passed.
+    ''' Compares the table-qualified column with Operator. Value is appended exactly as passed.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim sJoin As String = ""
-        sJoin = Fn(WhichField, True) + "=" + Value
+        sJoin = Fn(WhichField, True) + [Operator] + Value
         Return sJoin
     End Function
 

@@ -113,8 +113,8 @@ Partial Public Class UFSummaryProject
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim JoinString As String
-        ' Value is appended unquoted after "=", so it must already be valid SQL text.
-        JoinString = Fn(WhichField, True) & "=" & Value
+        ' Value is appended unquoted after Operator, so it must already be valid SQL text.
+        JoinString = Fn(WhichField, True) & [Operator] & Value
 
         Return JoinString
     End Function

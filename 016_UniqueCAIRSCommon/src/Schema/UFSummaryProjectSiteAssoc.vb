@@ -105,7 +105,7 @@ Partial Public Class UFSummaryProjectSiteAssoc
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         Dim JoinString As String
-        JoinString = Fn(WhichField, True) & "=" & Value
+        JoinString = Fn(WhichField, True) & [Operator] & Value
 
         Return JoinString
     End Function

@@ -82,9 +82,9 @@ Namespace Schema
             End Get
         End Property
         Public Function SQLJoin(ByVal WhichField As Schema.User.Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' Produces "Table.Column=Value". Value is appended exactly as passed, so any quoting
+            ' Produces "Table.Column<Operator>Value". Value is appended exactly as passed, so any quoting
             ' of literals is up to the caller.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection

@@ -76,10 +76,10 @@ Namespace Schema
 			End Get
 		End Property
 		''' <summary>
-		''' The result is the table-qualified column, then "=", then Value exactly as passed.
+		''' The result is the table-qualified column, then Operator, then Value exactly as passed.
 		''' </summary>
 		Public Shadows Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 		Private Function GetFields() As DBFieldCollection
 			' GetFields assigns m_DbFields itself, so calling it again replaces any cached

@@ -124,7 +124,7 @@ Partial Public Class UserActivityLogConversionTaskDetail
     ''' <summary>Used to join a field from the current table with another table in a SQL Statement.</summary>
     Public Function SQLJoin(ByVal WhichField As UserActivityLogConversionTaskDetail.Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' Example: SQLJoin(Fields.GUID, "=", "T.TaskGUID") returns TableName & ".GUID=T.TaskGUID".
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property [Description]() As String

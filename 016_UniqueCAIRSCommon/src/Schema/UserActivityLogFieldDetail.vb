@@ -112,7 +112,7 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
 
         End Function
 

@@ -86,7 +86,7 @@ Partial Public Class UserReservedItems
     Public Function SQLJoin(ByVal WhichField As UserReservedItems.Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' Example: SQLJoin(Fields.UserGUID, "=", "U.GUID") returns TableName & ".UserGUID=U.GUID"
         ' when PermName equals the enum name.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property [VisibleToUser]() As Boolean

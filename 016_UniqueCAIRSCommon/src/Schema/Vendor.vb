@@ -146,7 +146,7 @@ Namespace Schema
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended exactly as given, so the caller must pass a ready SQL operand such
             ' as another qualified column name from Fn(..., True).
-            Return (Me.Fn(WhichField, True) & "=" & Value)
+            Return (Me.Fn(WhichField, True) & [Operator] & Value)
         End Function
 
 

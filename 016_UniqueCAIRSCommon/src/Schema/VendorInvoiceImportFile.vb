@@ -97,7 +97,7 @@ Namespace Schema
       End Property
 
       Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-         Return Me.Fn(WhichField, True) & "=" & Value
+         Return Me.Fn(WhichField, True) & [Operator] & Value
       End Function
 
       Public ReadOnly Property Description() As String
@@ -280,7 +280,7 @@ Namespace Schema
       End Property
 
       Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-         Return Me.Fn(WhichField, True) & "=" & Value
+         Return Me.Fn(WhichField, True) & [Operator] & Value
       End Function
 
       Public ReadOnly Property Description() As String
@@ -393,7 +393,7 @@ Namespace Schema
       End Property
 
       Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-         Return Me.Fn(WhichField, True) & "=" & Value
+         Return Me.Fn(WhichField, True) & [Operator] & Value
       End Function
 
       Public ReadOnly Property Description() As String

@@ -75,7 +75,7 @@ Namespace Schema
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 			' The field is always qualified with the table name, and Value is appended unchanged,
 			' so it must already be valid SQL text, such as another qualified column.
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
     Public ReadOnly Property Description As String

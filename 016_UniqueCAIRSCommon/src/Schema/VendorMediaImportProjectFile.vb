@@ -119,7 +119,7 @@ Namespace Schema
         ' This is used in cases where the two Joined tables refer to the field by different names.  If they 
         ' have the same name, then the JOINFIELD1 form should be used.
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         'Returns an English language description of the Schema Class.

@@ -108,7 +108,7 @@ Namespace Schema
         ' have the same name, then the JOINFIELD1 form should be used.
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
             ' Value is appended as given, so it must already be a column name or a SQL literal.
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         'Returns an English language description of the Schema Class.

@@ -174,12 +174,12 @@ Public Class VendorMediaImportTemplate
         End Get
     End Property
     ''' <summary>
-    ''' The result always joins with "=" and inserts Value as given. For example,
+    ''' The result joins with Operator and inserts Value as given. For example,
     ''' SQLJoin(Fields.VendorGUID, "=", "Vendor.GUID") gives
     ''' "Vendor_Media_Import_Templates.&lt;VendorGUID column name&gt;=Vendor.GUID".
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

@@ -123,11 +123,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' This returns text of the form Table.Field=Value, with Value appended exactly as passed.
+        ''' This returns text of the form Table.Field&lt;Operator&gt;Value, with Value appended exactly as passed.
         ''' </summary>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
 
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
 
         End Function
         Public ReadOnly Property Description As String

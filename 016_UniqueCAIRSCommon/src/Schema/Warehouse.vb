@@ -125,11 +125,11 @@ Partial Public Class Warehouse
 
     ''' <summary>
     ''' Value is appended as it is, so the caller supplies the right-hand side already qualified or
-    ''' quoted. For example, Fields.GUID with "Other.Warehouse_GUID" gives the table name followed
+    ''' quoted. For example, Fields.GUID with "=" and "Other.Warehouse_GUID" gives the table name followed
     ''' by ".GUID=Other.Warehouse_GUID".
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return String.Concat(Fn(WhichField, True), "=", Value)
+        Return String.Concat(Fn(WhichField, True), [Operator], Value)
     End Function
 
 

@@ -61,7 +61,7 @@ Namespace Schema
         End Property
 
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Private Function GetFields() As DBFieldCollection

@@ -83,7 +83,7 @@ Public Class WorkCenterMetrics
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' Qualifies the field with "WorkCenterMetrics." and appends Value exactly as passed.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     Public ReadOnly Property VisibleToUser() As Boolean
         Get

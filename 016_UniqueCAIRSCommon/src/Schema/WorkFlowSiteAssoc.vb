@@ -88,7 +88,7 @@ Namespace Schema
         End Property
 
         Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            Return Fn(WhichField, True) & "=" & value
+            Return Fn(WhichField, True) & [Operator] & value
         End Function
 
         ''' <summary>

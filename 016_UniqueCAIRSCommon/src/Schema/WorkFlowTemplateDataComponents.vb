@@ -111,7 +111,7 @@ Public Class WorkFlowTemplateDataComponents
         End Get
     End Property
     Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ReadOnly Property Description() As String

@@ -101,7 +101,7 @@ Public Class WorkFlowTimeFrame
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
         ' Value is appended as given, so it must already be a qualified column name or a quoted
         ' literal.
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     '*****End Default Set of Fields *****

@@ -136,11 +136,11 @@ Public Class WorkFlowWorkCenterAssoc
     End Property
    
     ''' <summary>
-    ''' Produces e.g. "WorkFlowWorkCenterAssoc.GUID=Other.Col" for Fields.GUID and "Other.Col".
+    ''' Produces e.g. "WorkFlowWorkCenterAssoc.GUID=Other.Col" for Fields.GUID, "=" and "Other.Col".
     ''' Value is appended as given.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

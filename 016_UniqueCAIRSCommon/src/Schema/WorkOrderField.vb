@@ -140,7 +140,7 @@ Namespace Schema
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
       ' Value is appended unchanged, so it must already be valid SQL.
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
     ''' <summary>

@@ -123,9 +123,9 @@ Namespace Schema
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-      ' Value is inserted unchanged. For example, "@p1" gives
+      ' Value is inserted unchanged. For example, "=" and "@p1" give
       ' "WorkOrderFieldPosition.<PermName>=@p1".
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 
 

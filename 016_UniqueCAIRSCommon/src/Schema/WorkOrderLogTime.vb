@@ -214,9 +214,9 @@ Namespace Schema
 
         Public Function SQLJoin(ByVal WhichField As Fields, _
                    ByVal [Operator] As String, ByVal Value As String) As String
-            ' Value is appended verbatim after "=", so the caller must supply it already quoted or
+            ' Value is appended verbatim after Operator, so the caller must supply it already quoted or
             ' parameterized.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

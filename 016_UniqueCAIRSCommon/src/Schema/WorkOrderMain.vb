@@ -321,9 +321,9 @@ Namespace Schema
 		''' <returns>properly formatted value string.</returns>
 		''' <remarks></remarks>
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			' The result is always the table-qualified field, "=", and Value exactly as passed.
+			' The result is always the table-qualified field, Operator and Value exactly as passed.
 			' Any quoting of Value is up to the caller.
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 #Region " Constraints "

@@ -132,9 +132,9 @@ Partial Public Class WorkPackage
     End Get
   End Property
   Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-    ' Value is appended verbatim after "=", so the caller must pass a ready SQL expression. For
-    ' example, passing "X.GUID" yields the qualified column name followed by "=X.GUID".
-    SQLJoin = Fn(WhichField, True) & "=" & Value
+    ' Value is appended verbatim after Operator, so the caller must pass a ready SQL expression. For
+    ' example, passing "=" and "X.GUID" yields the qualified column name followed by "=X.GUID".
+    SQLJoin = Fn(WhichField, True) & [Operator] & Value
   End Function
 
     Friend Shared Sub RelateToWorkOrderPackage(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, _
@@ -312,9 +312,9 @@ Partial Public Class WorkPackageFields
         End Get
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        ' Value is appended verbatim after "=", so the caller must pass a ready SQL expression
+        ' Value is appended verbatim after Operator, so the caller must pass a ready SQL expression
         ' such as a qualified column or a quoted literal.
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description() As String

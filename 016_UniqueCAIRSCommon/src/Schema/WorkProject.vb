@@ -235,7 +235,7 @@ Namespace Schema
 
 		' Returns the join of the field and the value for a given field
 		Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-			Return Fn(WhichField, True) & "=" & Value
+			Return Fn(WhichField, True) & [Operator] & Value
 		End Function
 
 		Public ReadOnly Property VisibleToUser() As Boolean

@@ -263,7 +263,7 @@ Partial Public Class WorkTicket
     End Property
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, _
                      ByVal Value As String) As String
-        Return Fn(WhichField, True) & "=" & Value
+        Return Fn(WhichField, True) & [Operator] & Value
     End Function
     ''' <summary>
     ''' Lets another table add a foreign key from its own column to this table's GUID. The new

@@ -119,7 +119,7 @@ Namespace Schema
         ''''''''''''''''''''''''''''''''''
 
         Overloads Function SQLJoin(WhichField As WorkTicketField.Fields, [Operator] As String, Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''''''''''''''''''''''''''''''''''

@@ -86,11 +86,11 @@ Namespace Schema
     End Property
 
     ''' <summary>
-    ''' Produces "Table.Column=Value". Value is appended unchanged, so it must already be valid SQL,
+    ''' Produces "Table.Column&lt;Operator&gt;Value". Value is appended unchanged, so it must already be valid SQL,
     ''' such as a qualified column name.
     ''' </summary>
     Public Function SQLJoin(WhichField As WorkTicketFieldPosition.Fields, [Operator] As String, Value As String) As String
-      Return Fn(WhichField, True) & "=" & Value
+      Return Fn(WhichField, True) & [Operator] & Value
     End Function
 #End Region
 

@@ -96,7 +96,7 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(WhichField As Fields, [Operator] As String, Value As String) As String
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         Public ReadOnly Property Description As String

@@ -101,7 +101,7 @@ Namespace Schema
         ''''''''''''''''''''''''''''''''''
 
         Overloads Function SQLJoin(WhichField As WorkTicketNote.Fields, [Operator] As String, Value As String) As String
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

@@ -125,9 +125,9 @@ Namespace Schema
         ''''''''''''''''''''''''''''''''''
 
         Overloads Function SQLJoin(WhichField As WorkTicketWorkCenterAssoc.Fields, [Operator] As String, Value As String) As String
-            ' For example, it builds "<TableName>.WorkTicketGUID=" followed by Value. Value is
+            ' For example, it builds "<TableName>.WorkTicketGUID" followed by Operator and Value. Value is
             ' appended exactly as given, so the caller must supply any quoting.
-            SQLJoin = Fn(WhichField, True) & "=" & Value
+            SQLJoin = Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>

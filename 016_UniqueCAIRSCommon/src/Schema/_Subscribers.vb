@@ -132,11 +132,11 @@ Partial Public Class CommandingOfficer
     End Property
 
     ''' <summary>
-    ''' Builds table-qualified field, "=", then Value. Value is appended exactly as given, so it
+    ''' Builds table-qualified field, Operator, then Value. Value is appended exactly as given, so it
     ''' must already be a column reference or a formatted SQL literal.
     ''' </summary>
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String
@@ -340,7 +340,7 @@ Partial Public Class SupervisingManager
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String
@@ -496,7 +496,7 @@ Partial Public Class SupervisingManagerOrgAssoc 'allows a supervising manager to
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String
@@ -642,7 +642,7 @@ Partial Public Class SupervisingManagerSiteAssoc 'allows a supervising manager t
     End Property
 
     Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-        SQLJoin = Fn(WhichField, True) & "=" & Value
+        SQLJoin = Fn(WhichField, True) & [Operator] & Value
     End Function
 
     Public ReadOnly Property Description As String
