@@ -77,4 +77,13 @@ Public Class SchemaDefinitionsTests
         Assert.NotNull(resolved.AdditionalViewFieldItem(View.SubscribersTCOResolved.AdditionalFields.SubscriberManagerAssocGuid))
     End Sub
 
+    ''' <summary>
+    ''' A schema's SQLJoin writes the operator that it is given between its qualified field and the value.
+    ''' </summary>
+    <Fact>
+    Public Sub SQLJoinWritesTheOperatorItIsGiven()
+        Dim account As New BillingAccount
+        Assert.Equal(account.Fn(BillingAccount.Fields.GUID, True) & "<>X.GUID", account.SQLJoin(BillingAccount.Fields.GUID, "<>", "X.GUID"))
+    End Sub
+
 End Class
