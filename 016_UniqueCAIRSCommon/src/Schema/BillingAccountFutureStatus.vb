@@ -58,7 +58,8 @@ Partial Public Class View
                 ' account's earliest pending request date.
                 str.Append("= MIN(")
                 str.Append(fm.Fn(AccountStatusManagement.Fields.Date_Requested, True))
-                str.Append(")))")
+                str.Append(")")
+                str.Append([AND] & fm.Fn(AccountStatusManagement.Fields.Date_Applied) & " IS NULL ))")
 
                 str.Append(" AS GUID1 ")
                 str.Append(FROM & fm.TableName)
