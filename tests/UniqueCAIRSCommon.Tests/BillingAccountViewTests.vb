@@ -37,4 +37,19 @@ Public Class BillingAccountViewTests
         Assert.Equal(CObj(New Date(2026, 3, 15)), Execute(String.Format("SELECT Last_Full_Payment_Date FROM AcctLastFullPaymentDate WHERE BillingAccountGUID = '{0}'", account)))
     End Sub
 
+    ''' <summary>
+    ''' A change requested for the same day as the last applied one but not yet applied leaves the
+    ''' account's status at the applied change.
+    ''' </summary>
+    <Fact>
+    Public Sub APendingChangeOnTheDayOfTheLastAppliedOneIsNotTheStatus()
+        Dim account As Guid = Guid.NewGuid()
+        Execute(String.Format("CREATE TABLE AccountStatusManagement (GUID uniqueidentifier NOT NULL PRIMARY KEY, BillingAccountGUID uniqueidentifier NOT NULL,
+            Status tinyint NOT NULL, Date_Requested datetime NOT NULL, Date_Applied datetime NULL);
+            INSERT INTO AccountStatusManagement VALUES ('{1}', '{0}', 2, '2026-05-04', NULL), ('{2}', '{0}', 1, '2026-05-04', '2026-05-04')", account, Guid.NewGuid(), Guid.NewGuid()))
+        CreateView(New View.BillingAccountStatus)
+
+        Assert.Equal(CObj(CByte(1)), Execute(String.Format("SELECT Status FROM BillingAccountStatus WHERE BillingAccountGUID = '{0}'", account)))
+    End Sub
+
 End Class
