@@ -57,6 +57,7 @@ Namespace Schema
             ' passed to GUIDRelationship in GetFields tell the two roles apart.
             CiscoCallingSearchSpace.RelateToGUID(dsNew, TableName, Fn(Fields.ReroutingCallingSearchSpaceGuid), System.Data.Rule.None, System.Data.Rule.None)
             CiscoCallingSearchSpace.RelateToGUID(dsNew, TableName, Fn(Fields.SubscribeCallingSearchSpaceGuid), System.Data.Rule.None, System.Data.Rule.None)
+            CiscoOwnerUserId.RelateToGUID(dsNew, TableName, Fn(Fields.CiscoUserGuid), System.Data.Rule.None, System.Data.Rule.None)
         End Sub
 
         Public Sub CreateIndexes(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateIndexes
