@@ -414,6 +414,7 @@ Namespace Schema
 
             Catch ex As Exception
                m_convertTransaction.Rollback()
+               Throw
             Finally
                m_convertTransaction.Dispose()
             End Try
@@ -619,6 +620,7 @@ Namespace Schema
 
             Catch ex As Exception
                m_convertTransaction.Rollback()
+               Throw
             Finally
                m_convertTransaction.Dispose()
             End Try
@@ -834,6 +836,7 @@ Namespace Schema
 
             Catch ex As Exception
                m_convertTransaction.Rollback()
+               Throw
             Finally
                m_convertTransaction.Dispose()
             End Try

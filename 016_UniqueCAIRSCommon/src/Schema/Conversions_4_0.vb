@@ -284,8 +284,7 @@ Partial Public Class Conversions
         ''' <summary>
         ''' One pass over the duplicate groups, all in one transaction. It returns True when any
         ''' group had more than one row, so RunConversion runs another pass over the new names. Any
-        ''' error rolls back the whole pass and returns False, which ends the loop without
-        ''' rethrowing.
+        ''' error rolls back the whole pass and is rethrown.
         ''' </summary>
         Private Function RunConversionAttempt(ByVal dbConnection As SqlClient.SqlConnection) As Boolean
             Dim tblbCost As DataTable = GetListOfBillableCost(dbConnection)
@@ -312,8 +311,7 @@ Partial Public Class Conversions
                 Return needsToBeRenamed
             Catch ex As Exception
                 m_convertTransaction.Rollback()
-                'Dismiss if error occured
-                Return False
+                Throw
             Finally
                 m_convertTransaction.Dispose()
             End Try
@@ -444,7 +442,7 @@ Partial Public Class Conversions
                 m_convertTransaction = params.DBConnection.BeginTransaction
             Catch ex As Exception
                 m_convertTransaction.Rollback()
-                'Dismiss if error occured
+                Throw
             Finally
                 m_convertTransaction.Dispose()
             End Try
@@ -545,10 +543,10 @@ Partial Public Class Conversions
                 m_convertTransaction.Commit()
                 m_convertTransaction = params.DBConnection.BeginTransaction
             Catch ex As Exception
-                ' A failure rolls back every update made by this run, and the error is not
+                ' A failure rolls back every update made by this run, and the error is
                 ' rethrown.
                 m_convertTransaction.Rollback()
-                'Dismiss if error occured
+                Throw
             Finally
                 m_convertTransaction.Dispose()
             End Try
