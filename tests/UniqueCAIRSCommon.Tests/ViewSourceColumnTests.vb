@@ -20,4 +20,9 @@ Public Class ViewSourceColumnTests
         Assert.DoesNotContain(",WorkCenter.Work_Center_Name", text)
     End Sub
 
+    <Fact>
+    Public Sub ConnectivityMiscThreeReadsItsOwnColumn()
+        Assert.Contains("CrossConnect.Connectivity_Misc_3 AS Connectivity_Misc_3", Sql(New View.Connectivity))
+    End Sub
+
 End Class
