@@ -32,7 +32,7 @@ Namespace Helpers.DAOCore.Log
             sqlBuilder.AddSetClause()
             ' The DateTime.Now value is a placeholder. Update always sets this parameter, either
             ' to the given date or to NULL.
-            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Date_Last_Completed), "=", DateTime.Now, DbType.Date).Value
+            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Date_Last_Completed), "=", DateTime.Now, DbType.DateTime).Value
             sqlBuilder.AddWhereClause()
             m_posGuid = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.ServiceManagerGUID), "=", Guid.Empty, DbType.Guid).Value
 
