@@ -32,7 +32,7 @@ Namespace Helpers.DAOCore.Log
             sqlBuilder.AddSetClause()
             ' DateTime.Now here is captured once, when the command is built. Update replaces it on
             ' every call, so a reused instance never writes its build time.
-            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Status_Last_Updated_Date), "=", DateTime.Now, DbType.Date).Value
+            m_posDate = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.Status_Last_Updated_Date), "=", DateTime.Now, DbType.DateTime).Value
             sqlBuilder.AddWhereClause()
             ' A guid with no status row updates nothing and raises no error here.
             m_posGuid = sqlBuilder.AddSQLExpression(Sch.Fn(ServiceManagerStatus.Fields.ServiceManagerGUID), "=", Guid.Empty, DbType.Guid).Value
