@@ -241,9 +241,9 @@ Namespace Schema
         End Property
 
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
-            ' The field is always qualified with the table name. Value is appended after "=" as
+            ' The field is always qualified with the table name. Value is appended after Operator as
             ' given.
-            Return Fn(WhichField, True) & "=" & Value
+            Return Fn(WhichField, True) & [Operator] & Value
         End Function
 
         ''' <summary>
