@@ -44,12 +44,12 @@ Namespace Schema
 			End Get
 		End Property
 		''' <summary>
-		''' This sets the shared m_DbFields itself as well as returning it, so DBFields ends up
-		''' storing the same collection. Column names are the enum member names, so renaming a
+		''' This builds the field list in full and returns it, and DBFields then stores it as
+		''' the shared m_DbFields. Column names are the enum member names, so renaming a
 		''' member renames the column. AvayaSipUser.GetChanges records such a rename for Handle.
 		''' </summary>
 		Private Function GetFields() As DBFieldCollection
-			m_DbFields = New DBFieldCollection
+			Dim m_DbFields As New DBFieldCollection
 			m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
 			m_DbFields.Add(New DBField(TableName, Fields.RegistrationId.ToString, False, GetType(String), 0, DbFieldDefault.Unique, Nothing, Nothing, DBField.SqlAggregateType.Count,
 			 "The registration ID in the Avaya.  It's a concantenation of user id, instance id and IP address, (some may not be available)"))

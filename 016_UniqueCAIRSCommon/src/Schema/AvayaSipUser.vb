@@ -31,7 +31,7 @@ Namespace Schema
             End Get
         End Property
         Private Function GetFields() As DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
             m_DbFields.Add(New DBField(TableName, Fields.SIP_Handle.ToString, False, GetType(System.String), 40, DbFieldDefault.Unique, Nothing, Nothing, DBField.SqlAggregateType.Count, _
              "The User handle of the SIP user."))

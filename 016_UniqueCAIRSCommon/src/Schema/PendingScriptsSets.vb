@@ -147,7 +147,7 @@ Namespace Schema
                 Dim switchTB = New Switch
                 Dim orgTB = New OrgData
 
-                m_DbFields = New DBFieldCollection
+                Dim m_DbFields As New DBFieldCollection
                 m_DbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
                 m_DbFields.Add(New DBField(setMainTB.TableName, setMainTB.Fn(SetMain.Fields.SiteGUID), Fields.SiteGUID.ToString, GetType(Guid), _
                     Site.GUIDRelationship(Nothing, False)))

@@ -32,7 +32,7 @@ Namespace Schema
         End Property
 
         Private Function GetFields() As Utilities.DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             '========================================================================================
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
             ' The relationship links this column to SpeedDialGroup.GUID.

@@ -32,7 +32,7 @@ Namespace Schema
         End Property
 
         Private Function GetFields() As Utilities.DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             '========================================================================================
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.GUID.ToString, True, GetType(Guid)))
             m_DbFields.Add(New Utilities.DBField(Me.TableName, Fields.SwitchGUID.ToString, True, GetType(Guid), , Utilities.DbFieldDefault.ContextDependant, Switch.SwitchGUIDRelationship, , , "Identifies the Switch."))

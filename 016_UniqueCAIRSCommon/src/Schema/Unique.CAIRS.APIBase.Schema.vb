@@ -48,11 +48,11 @@ Namespace Schema
 
 
         ''' <summary>
-        ''' Fills the shared m_DbFields directly and also returns it. Every member of Fields needs a
+        ''' Builds the field list and returns it, for DBFields to store. Every member of Fields needs a
         ''' matching Add here, because DBFieldItem looks fields up by the enum name.
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
 
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
@@ -185,11 +185,11 @@ Namespace Schema
 
 
         ''' <summary>
-        ''' Fills the shared m_DbFields directly and also returns it. Every member of Fields needs a
+        ''' Builds the field list and returns it, for DBFields to store. Every member of Fields needs a
         ''' matching Add here, because DBFieldItem looks fields up by the enum name.
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
 
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
@@ -328,11 +328,11 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' Fills the shared m_DbFields directly and also returns it. Every member of Fields needs a
+        ''' Builds the field list and returns it, for DBFields to store. Every member of Fields needs a
         ''' matching Add here, because DBFieldItem looks fields up by the enum name.
         ''' </summary>
         Private Function GetFields() As DBFieldCollection
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
 
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(Guid), 0, DbFieldDefault.Key))
 

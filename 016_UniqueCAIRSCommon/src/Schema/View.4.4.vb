@@ -78,7 +78,7 @@ Partial Public Class View
         Private Function GetFields() As DBFieldCollection
             Dim defschema As New SwitchSettingDefinition
             Dim settingschema As New SwitchCommonSetting
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
 
             m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Setting_Category), Fields.Setting_Category.ToString, GetType(String)))
             m_DbFields.Add(New DBField(defschema.TableName, defschema.Fn(SwitchSettingDefinition.Fields.Setting_Name), Fields.Setting_Name.ToString, GetType(String)))

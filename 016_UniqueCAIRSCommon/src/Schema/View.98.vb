@@ -77,7 +77,7 @@ Partial Public Class View
 
             Dim qschema As New QuerySchema
 
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
 
 
             ' Specific query schema implementation

@@ -44,7 +44,7 @@ Namespace Schema
                 Dim assoc As New SetMainScriptHistoryAssoc
                 Dim hist As New SwitchScriptHistory
 
-                m_DbFields = New DBFieldCollection
+                Dim m_DbFields As New DBFieldCollection
                 m_DbFields.Add(New DBField(assoc.TableName, assoc.Fn(SetMainScriptHistoryAssoc.Fields.SetMainGUID), Fields.SetGUID.ToString, GetType(System.Guid)))
                 m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.GUID), Fields.RequestGUID.ToString, GetType(System.Guid)))
                 m_DbFields.Add(New DBField(hist.ViewName, hist.Fn(View.SwitchScriptHistory.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(System.Guid)))

@@ -13,8 +13,8 @@ Namespace Schema
             Implements IClsDataDefinition
 
             ''' <summary>
-            ''' Shared, so every instance of this view reads the same collection. GetFields replaces
-            ''' it each time it runs.
+            ''' Shared, so every instance of this view reads the same collection. GetFields builds
+            ''' it in full before its caller stores it.
             ''' </summary>
             Private Shared m_DbFields As DBFieldCollection
 
@@ -35,7 +35,7 @@ Namespace Schema
                 ' ViewName rather than a TableName.
                 Dim poolParameterDetailed As New SwitchRequestParameterDetailed
 
-                m_DbFields = New DBFieldCollection
+                Dim m_DbFields As New DBFieldCollection
                 m_DbFields.Add(New DBField(request.TableName, request.Fn(SwitchRequest.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid)))
                 m_DbFields.Add(New DBField(request.TableName, request.Fn(SwitchRequest.Fields.SwitchGUID), Fields.SwitchGUID.ToString, GetType(System.Guid)))
                 m_DbFields.Add(New DBField(workOrder.TableName, workOrder.Fn(WorkOrderMain.Fields.Order_Number), Fields.Order_Number.ToString, GetType(System.String)))
