@@ -287,9 +287,7 @@ namespace Unique.CAIRS.Menus
         public override void AddViewListItems()
         {
             this.AddViewListItem("Connection Group", "DisplayBasicMenuView.ConnectionGroup", "ConnectionGroup.LIST", "ConnectionGroup", this.DoSecurityLimits("Connection Group"), this.DoSearchGroup("Connection Group"));
-            // The view key keeps its leading space; lookups that use this key have to use the same
-            // exact string.
-            this.AddViewListItem("Connection Group Fill Percentage List", " ConnectionGroupFillPercentageList.List", "ConnectionGroup.LIST.ConnectionGroupFillPercentage", "ConnectionGroupFillPercentageList", this.DoSecurityLimits("Connection Group Fill Percentage List"), this.DoSearchGroup("Connection Group Fill Percentage List"));
+            this.AddViewListItem("Connection Group Fill Percentage List", "ConnectionGroupFillPercentageList.List", "ConnectionGroup.LIST.ConnectionGroupFillPercentage", "ConnectionGroupFillPercentageList", this.DoSecurityLimits("Connection Group Fill Percentage List"), this.DoSearchGroup("Connection Group Fill Percentage List"));
             this.AddViewListItem("Connection Type", "ConnectionType.List", "ConnectionType.LIST", "ConnectionType", this.DoSecurityLimits("Connection Type"), this.DoSearchGroup("Connection Type"));
             this.AddViewListItem("Path Usage", "PathUsage.List", "PathUsage.LIST", "PathUsage", this.DoSecurityLimits("Path Usage"), this.DoSearchGroup("Path Usage"));
 
