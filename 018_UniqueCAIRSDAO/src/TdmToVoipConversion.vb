@@ -9,8 +9,8 @@ Public Class TdmToVoipConversion : Inherits DAOBase
         ' The sort field is the enum member's name, such as "Phone", not its numeric value.
         f.PrimarySortField = DirectCast(Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields.Association_Set, Global.Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain.Fields).ToString
         f.SourceSchema = New Unique.CAIRS.Common.Schema.TDMToVoipAssociationMain
-        f.Displays.InsertUpdate = "ClassName.InsertUpdate"
-        f.Displays.List = "ClassName.List"
+        f.Displays.InsertUpdate = "DisplayTdmToVoipConversion.InsertUpdate"
+        f.Displays.List = "DisplayTdmToVoipConversion.List"
         Return f
     End Function
 
