@@ -14,4 +14,16 @@ Public Class DisplayKeyTests
         Assert.Equal("AuthorizationCode.WorkOrderSelect", "AuthorizationCode" & Keys.Delimiter & Keys.Const_DisplayKeyWorkOrderSelect)
     End Sub
 
+    ''' <summary>
+    ''' A list's key leads to its own display class (Utilities.GetDisplayClass takes the class from the key), so the
+    ''' list is filled from that class's view: the enhanced account history (BillingCustomerCode.LIST.AccountHistoryEnhanced)
+    ''' from the enhanced view, not the plain history's.
+    ''' </summary>
+    <Fact>
+    Public Sub TheEnhancedAccountHistoryListIsFilledFromItsOwnView()
+        Dim displaySchema = New Defaults().Fill(New Keys.CustomerCodeEnhancedAccountHistory.DisplayList().DisplayKey)
+
+        Assert.IsType(Of Schema.View.CustomerCodeEnhancedAccountHistory)(displaySchema.SourceSchema)
+    End Sub
+
 End Class
