@@ -26,4 +26,15 @@ Public Class DisplayKeyTests
         Assert.IsType(Of Schema.View.CustomerCodeEnhancedAccountHistory)(displaySchema.SourceSchema)
     End Sub
 
+    ''' <summary>
+    ''' The connection group fill percentage list (ConnectionGroup.LIST.ConnectionGroupFillPercentage) finds its display
+    ''' class by its key.
+    ''' </summary>
+    <Fact>
+    Public Sub TheFillPercentageListFindsItsDisplayByItsKey()
+        Dim displaySchema = New Defaults().Fill(New Keys.ConnectionGroupFillPercentageList.DisplayList().DisplayKey)
+
+        Assert.IsType(Of Schema.View.ConnectionGroupFillPercentageList)(displaySchema.SourceSchema)
+    End Sub
+
 End Class
