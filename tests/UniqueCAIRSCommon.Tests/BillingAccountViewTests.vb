@@ -1,5 +1,4 @@
 Imports Unique.CAIRS.Common.Schema
-Imports Unique.Utilities
 
 ''' <summary>
 ''' Billing account views created on the stand-in from their classes' SQL, over plain tables that
@@ -18,10 +17,6 @@ Public Class BillingAccountViewTests
         Return StandInDatabase.Execute(m_db.ConnectionString, sql)
     End Function
 
-    Private Sub CreateView(ByVal view As IClsDatabaseView)
-        Execute("CREATE VIEW " & view.ViewName & " AS " & view.CreateViewSelectQueryText(DBField.EnumDBType.SQLServer))
-    End Sub
-
     ''' <summary>
     ''' A bill whose previous balance less payments plus adjustments comes to 10 below zero was
     ''' paid in full: its due date is the account's last full payment date.
@@ -32,7 +27,7 @@ Public Class BillingAccountViewTests
         Execute(String.Format("CREATE TABLE PortalConsolidatedCharges (BillingAccountGUID uniqueidentifier NOT NULL, Due_Date datetime NULL,
             Previous_Balance decimal(18, 2) NULL, Total_Payment decimal(18, 2) NULL, Total_Adjustment_Charge decimal(18, 2) NULL);
             INSERT INTO PortalConsolidatedCharges VALUES ('{0}', '2026-03-15', 100, 120, 10), ('{0}', '2026-04-15', 100, 80, 0)", account))
-        CreateView(New View.AcctLastFullPaymentDate)
+        m_db.CreateView(New View.AcctLastFullPaymentDate)
 
         Assert.Equal(CObj(New Date(2026, 3, 15)), Execute(String.Format("SELECT Last_Full_Payment_Date FROM AcctLastFullPaymentDate WHERE BillingAccountGUID = '{0}'", account)))
     End Sub
@@ -47,7 +42,7 @@ Public Class BillingAccountViewTests
         Execute(String.Format("CREATE TABLE AccountStatusManagement (GUID uniqueidentifier NOT NULL PRIMARY KEY, BillingAccountGUID uniqueidentifier NOT NULL,
             Status tinyint NOT NULL, Date_Requested datetime NOT NULL, Date_Applied datetime NULL);
             INSERT INTO AccountStatusManagement VALUES ('{1}', '{0}', 2, '2026-05-04', NULL), ('{2}', '{0}', 1, '2026-05-04', '2026-05-04')", account, Guid.NewGuid(), Guid.NewGuid()))
-        CreateView(New View.BillingAccountStatus)
+        m_db.CreateView(New View.BillingAccountStatus)
 
         Assert.Equal(CObj(CByte(1)), Execute(String.Format("SELECT Status FROM BillingAccountStatus WHERE BillingAccountGUID = '{0}'", account)))
     End Sub

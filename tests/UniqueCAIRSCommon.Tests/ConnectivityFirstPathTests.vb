@@ -9,10 +9,6 @@ Public Class ConnectivityFirstPathTests
         m_db = db
     End Sub
 
-    Private Shared Function Sql(view As IClsDatabaseView) As String
-        Return view.CreateViewSelectQueryText(Unique.Utilities.DBField.EnumDBType.SQLServer)
-    End Function
-
     ''' <summary>
     ''' The first terminal's paths sit at 3 and 4 while a later terminal holds a path at 1: the
     ''' cross connect still gets its first connection, the one at 3 on the first terminal.
@@ -31,8 +27,8 @@ Public Class ConnectivityFirstPathTests
             INSERT INTO ConnectionGroup VALUES ('{3}', 'Riser A'), ('{4}', 'Riser B');
             INSERT INTO ConnectionPath VALUES ('{5}', '{3}', 7), ('{6}', '{4}', 1);
             INSERT INTO CrossPath VALUES (NEWID(), '{1}', '{5}', 3), (NEWID(), '{1}', '{5}', 4), (NEWID(), '{2}', '{6}', 1)", cc, t1, t2, g1, g2, p1, p2))
-        StandInDatabase.Execute(m_db.ConnectionString, "CREATE VIEW ConnectivityMinimumPosition AS " & Sql(New View.ConnectivityMinimumPosition))
-        StandInDatabase.Execute(m_db.ConnectionString, "CREATE VIEW ConnectivityFirstPath AS " & Sql(New View.ConnectivityFirstPath))
+        m_db.CreateView(New View.ConnectivityMinimumPosition)
+        m_db.CreateView(New View.ConnectivityFirstPath)
 
         Assert.Equal("Riser A", StandInDatabase.Execute(m_db.ConnectionString, "SELECT First_Connection_Name FROM ConnectivityFirstPath WHERE GUID = '" & cc.ToString() & "'"))
     End Sub

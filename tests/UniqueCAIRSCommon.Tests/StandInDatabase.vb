@@ -28,6 +28,11 @@ Public NotInheritable Class StandInDatabase
         End Using
     End Function
 
+    ''' <summary>Creates the view from its class's SQL Server text, under its own name.</summary>
+    Public Sub CreateView(ByVal view As Unique.CAIRS.Common.Schema.IClsDatabaseView)
+        Execute(ConnectionString, "CREATE VIEW " & view.ViewName & " AS " & view.CreateViewSelectQueryText(Unique.Utilities.DBField.EnumDBType.SQLServer))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         DAOSettings.OverrideConnectionString = Nothing
         SqlConnection.ClearAllPools()
