@@ -80,6 +80,7 @@ Namespace Schema
                 Dim Errors As Integer = 0
                 Dim connDupe As SqlClient.SqlConnection = New SqlClient.SqlConnection(dbConn.ConnectionString)
                 connDupe.Open()
+                Try
                 Dim insertSql As String = "Select * from " & cWo.TableName
                 Dim sqlCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(insertSql, dbConn)
                 ' A command on a connection with an open local transaction must be enlisted in it,
@@ -102,7 +103,9 @@ Namespace Schema
                         Throw New UniqueException("Error adding new tickets during conversion")
                     End If
                 Next
-                connDupe.Close()
+                Finally
+                    connDupe.Close()
+                End Try
                 connDupe = Nothing
             End Sub
 
@@ -293,6 +296,7 @@ Namespace Schema
                 Dim cField As WorkFlowCustomField = New WorkFlowCustomField
                 Dim cnnew As SqlClient.SqlConnection = New SqlClient.SqlConnection(dbConn.ConnectionString)
                 cnnew.Open()
+                Try
                 Dim iSQL As String = "SELECT " & cField.Fn(WorkFlowCustomField.Fields.Field_Name) & "," & _
                                 cField.Fn(WorkFlowCustomField.Fields.GUID) & " FROM " & cField.TableName
                 Dim cmdInfo As SqlClient.SqlCommand = New SqlClient.SqlCommand(iSQL, cnnew)
@@ -304,6 +308,9 @@ Namespace Schema
                     cfDictionary.Add(sqlDR(0).ToString, sqlDR(1))
                 End While
                 sqlDR.Close()
+                Finally
+                    cnnew.Close()
+                End Try
             End Sub
 
             Private Shared Function InsertNewFieldPositionRow(ByVal drOrder As DataRow, ByVal cTran As SqlClient.SqlTransaction, ByVal dbConn As SqlClient.SqlConnection, ByRef cfDictionary As Dictionary(Of String, Guid)) As Boolean
@@ -402,6 +409,7 @@ Namespace Schema
                 ' twice.
                 Dim cnNew As SqlClient.SqlConnection = New SqlClient.SqlConnection(m_DBConnection.ConnectionString)
                 cnNew.Open()
+                Try
                 Dim cmdInfo As SqlClient.SqlCommand = New SqlClient.SqlCommand(iSQL, cnNew)
                 cmdInfo.Parameters.AddWithValue("@FieldName", p_fieldName)
                 ' A nonzero row count counts as success, and only then is the name cached.
@@ -411,7 +419,9 @@ Namespace Schema
                 Else
                     Throw New UniqueException("Could not add custom field, please call your support team.")
                 End If
-                cnNew.Close()
+                Finally
+                    cnNew.Close()
+                End Try
                 cnNew = Nothing
                 Return newGuid.ToString
             End Function
