@@ -23,14 +23,14 @@ Partial Public Class DirectoryLineProperties
            ByVal p_TableToRelate As String, _
            ByVal p_fieldToRelate As String, _
            Optional ByVal deleteRule As Rule = Rule.None, _
-           Optional ByVal updateRule As Rule = Rule.None)
+           Optional ByVal updateRule As Rule = Rule.Cascade)
 
         ' A throwaway instance, used only to read the table name and the GUID column name.
         Dim dirLineProperties As New DirectoryLineProperties
 
         ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, _
                          dirLineProperties.TableName, p_fieldToRelate, _
-                         dirLineProperties.Fn(Fields.GUID), Rule.None, "", Rule.Cascade)
+                         dirLineProperties.Fn(Fields.GUID), deleteRule, "", updateRule)
     End Sub
 
     Public ReadOnly Property TableName As String Implements Utilities.IClsDataDefinition.TableOrViewName
