@@ -31,14 +31,14 @@ Namespace Schema
           strSql.Append(assignedItem.TableName)
 
           strSql.Append(WHERE)
-          ' Keeps rows whose Delete_Date is NULL, or at least one calendar day in the past.
+          ' Keeps rows whose Delete_Date is NULL, today or a future calendar day.
           ' DATEDIFF(day, ...) counts midnight boundaries, not elapsed hours. A Delete_Date of
-          ' yesterday 23:59 gives 1 and is kept; a date of today gives 0 and a future date gives a
-          ' negative number, and both are left out. GETDATE and DATEDIFF are SQL Server functions
+          ' yesterday 23:59 gives 1 and is left out; a date of today gives 0 and a future date gives a
+          ' negative number, and both are kept. GETDATE and DATEDIFF are SQL Server functions
           ' whatever databaseType is.
           strSql.Append(ADOMod.SQLExpr(assignedItem.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date), " NULL ", False, " IS ", False, "", True) &
           [OR] &
-          "DATEDIFF(day, " & assignedItem.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date) & ", GETDATE()) > 0")
+          "DATEDIFF(day, " & assignedItem.Fn(EquipmentServiceAssignedItem.Fields.Delete_Date) & ", GETDATE()) <= 0")
 
           ' Grouping on the single item GUID column gives one row per item, however many
           ' qualifying assigned rows it has.
