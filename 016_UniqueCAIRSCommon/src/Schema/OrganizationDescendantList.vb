@@ -64,7 +64,7 @@ Namespace Schema
                     SQLText.Append(EQUAL)
                     SQLText.Append("OrganizationDescendantCTE." + Fields.ParentOrganizationGUID.ToString())
                     SQLText.Append(WHERE)
-                    SQLText.Append(ChildOrgDataTable + "." + LastOrgData.Fn(OrgData.Fields.GUID))
+                    SQLText.Append(ChildOrgDataTable + "." + LastOrgData.Fn(OrgData.Fields.ParentGUID))
                     SQLText.Append("!=")
                     SQLText.Append("OrganizationDescendantCTE." + Fields.ParentOrganizationGUID.ToString())
                     SQLText.Append(CLOSEPAR)
