@@ -83,8 +83,9 @@ Namespace Schema
             ''' </summary>
             Private Function GetFields() As Unique.Utilities.DBFieldCollection
                 Dim schema As New Table.CallRecord
+                Dim schNumberPlanListing As New Table.NumberPlanListing
                 m_DbFields = New Unique.Utilities.DBFieldCollection
-                m_DbFields.Add(New DBField(schema.TableName, schema.Fn(Table.CallRecord.Fields.GUID), Fields.Directory_Number.ToString, GetType(String)))
+                m_DbFields.Add(New DBField(schNumberPlanListing.TableName, schNumberPlanListing.Fn(Table.NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(String)))
                 m_DbFields.Add(New DBField(schema.TableName, schema.Fn(Table.CallRecord.Fields.Call_Date), Fields.Last_Call.ToString, GetType(DateTime)))
 
                 Return m_DbFields
