@@ -56,9 +56,8 @@ Partial Public Class View
                 sqlQuery.Append(",MIN(" & viewSetButton.Fn(SetButton.Fields.Button_Number) & ") AS " & Me.Fn(Fields.Possible_Button_Number, False))
                 sqlQuery.Append("," & MinPrimaryNumberOnConfSet)
                 sqlQuery.Append(",CASE WHEN (" & MinPrimaryNumberOnConfSet & ") IS NOT NULL " & "THEN (" & MinPrimaryNumberOnConfSet & ") " & "ELSE MIN(" & viewSetButton.Fn(SetButton.Fields.Button_Number) & ") END AS " & Me.Fn(Fields.Button_Number, False))
-                ' The channel minimum is taken over all buttons of the set, whichever button
-                ' Button_Number picked.
-                sqlQuery.Append(",MIN(" & viewSetButton.Fn(SetButton.Fields.Button_Channel) & ") AS " & Me.Fn(Fields.Button_Channel, False))         'Need to add this to avoid issue where channel rolls over to same button new type#
+                ' The channel is the lowest one of the button that Button_Number picked.
+                sqlQuery.Append(",(SELECT MIN(b." & viewSetButton.Fn(SetButton.Fields.Button_Channel) & ") FROM " & viewSetButton.TableName & " b WHERE b." & viewSetButton.Fn(SetButton.Fields.SetGUID) & " = " & viewSetButton.Fn(SetButton.Fields.SetGUID, True) & " AND b." & viewSetButton.Fn(SetButton.Fields.Button_Number) & " = CASE WHEN (" & MinPrimaryNumberOnConfSet & ") IS NOT NULL " & "THEN (" & MinPrimaryNumberOnConfSet & ") " & "ELSE MIN(" & viewSetButton.Fn(SetButton.Fields.Button_Number, True) & ") END) AS " & Me.Fn(Fields.Button_Channel, False))         'Need to add this to avoid issue where channel rolls over to same button new type#
                 '
                 sqlQuery.Append(FROM & viewSetButton.TableName)
                 sqlQuery.Append(INNERJOIN & viewSetMain.TableName & [ON])
