@@ -69,9 +69,9 @@ Partial Public Class ReportTemplateBandField
 	End Sub
 	Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
 
-		' Both rules are None, so deleting or rekeying a band is not carried over to its field
+		' Both rules are Cascade, so deleting or rekeying a band is carried over to its field
 		' rows.
-		ReportTemplateBand.RelateToGUID(dsNew, TableName, Fn(Fields.ReportTemplateBandGUID), Rule.None, Rule.None)
+		ReportTemplateBand.RelateToGUID(dsNew, TableName, Fn(Fields.ReportTemplateBandGUID), Rule.Cascade, Rule.Cascade)
 
 
 	End Sub
