@@ -81,7 +81,7 @@ Namespace Schema
 					q.Append(FROM)
 					' The right outer join keeps every AS5300 set, whether assigned or not.
 					q.Append(String.Format(" {0} RIGHT OUTER JOIN {1} on {2} = {3} ", schemaAssign.TableOrViewName, SchemaAS53Main.TableOrViewName, schemaAssign.FnAS5300SetGUID(True), SchemaAS53Main.FnGUID(True)))
-					q.Append(String.Format(" LEFT OUTER JOIN {0} on {1} = {2} ", SchemaConnectivity.TableOrViewName, SchemaAS53Main.FnGUID(True), SchemaConnectivity.FnAssignmentGUID(True)))
+					q.Append(String.Format(" LEFT OUTER JOIN {0} on {1} = {2} ", SchemaConnectivity.TableOrViewName, schemaAssign.FnGUID(True), SchemaConnectivity.FnAssignmentGUID(True)))
 					' The billed assignment is matched by the set's directory number against its
 					' item number or name, not by GUID.
 					q.Append(String.Format(" LEFT OUTER JOIN {0} on {1} = {2} ", schemaBILAssign.TableOrViewName, SchemaAS53Main.FnUserDirectoryNumber(True), schemaBILAssign.FnItemNumberorName(True)))
