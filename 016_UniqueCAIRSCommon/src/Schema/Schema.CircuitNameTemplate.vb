@@ -123,7 +123,7 @@ Partial Public Class CircuitNameTemplate
     End Function
 
     Friend Shared Function GUIDRelationship() As Unique.Utilities.DBField.SchemaRelationship
-        Dim rel As New CircuitType
+        Dim rel As New CircuitNameTemplate
         Return New Unique.Utilities.DBField.SchemaRelationship(rel, Fields.GUID.ToString, New String() {Fields.Circuit_Name.ToString})
     End Function
 
