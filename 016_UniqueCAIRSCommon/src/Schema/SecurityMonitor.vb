@@ -91,7 +91,7 @@ Public Class SecurityMonitor
     ''' </summary>
     Friend Shared Sub RelateToSecurityMonitorGUID(ByVal p_dsNew As DataSet, ByVal p_TableToRelate As String, ByVal p_FieldToRelate As String, Optional ByVal DeleteRule As Rule = Rule.None, Optional UpdateRule As Rule = Rule.None)
         Dim tbl As New SecurityMonitor
-        ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, tbl.TableName, p_FieldToRelate, tbl.Fn(Fields.GUID), DeleteRule, "", Rule.Cascade)
+        ADOMod.CreateForeignKey(p_dsNew, p_TableToRelate, tbl.TableName, p_FieldToRelate, tbl.Fn(Fields.GUID), DeleteRule, "", UpdateRule)
     End Sub
 
 	Default Public ReadOnly Property DBFieldItem(ByVal WhichField As Fields) As DBField
