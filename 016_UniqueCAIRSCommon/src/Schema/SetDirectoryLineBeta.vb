@@ -270,6 +270,7 @@ Namespace Schema
                 "may be used by one vendor, and the other name is used by the other vendor.  " & _
                 "This field provides a way to distiguish them.", False, Nothing, False, Nothing, Nothing))
 
+            m_DbFields.Add(CreateVersionStampField)
             Return m_DbFields
         End Function
 
