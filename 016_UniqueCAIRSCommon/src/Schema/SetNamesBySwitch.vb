@@ -109,7 +109,7 @@ Partial Public Class View
 		End Property
 
 		Friend Shared Function GUIDRelationship() As Unique.Utilities.DBField.SchemaRelationship
-			Dim schNameView As New View.SetsBySwitch
+			Dim schNameView As New View.SetNamesBySwitch
 			Return New Unique.Utilities.DBField.SchemaRelationship(schNameView, SetNamesBySwitch.Fields.GUID.ToString, New String() _
 																		{SetNamesBySwitch.Fields.Set_Type_Name.ToString})
 		End Function
