@@ -76,7 +76,9 @@ Partial Public Class View
 				' Passing Nothing for the switch schema swaps SwitchGUID for a null literal. This
 				' keeps this half's column count and order equal to the first half, as UNION
 				' requires.
+				Dim savedFields As Unique.Utilities.DBFieldCollection = ViewFields
 				Dim schSelectQuery As String = Unique.Utilities.SqlStatements.CreateSelectClause(GetFields(currentSetschema, Nothing), databaseType)
+				m_DbFields = savedFields
 				sSql.Append(schSelectQuery)
 
 				sSql.Append(Utilities.SqlStatements.FROM)
