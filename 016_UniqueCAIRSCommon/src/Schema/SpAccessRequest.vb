@@ -102,7 +102,7 @@ Partial Public Class View
             m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.Email_Address), Fields.Email_Address.ToString, GetType(String)))
             m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.Authorized), Fields.Authorized.ToString, GetType(Byte)))
             m_DbFields.Add(s(SubscriberMain.Fields.Account_Type), Fields.Account_Type.ToString)
-            m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.DateAdded), Fields.Date_Added.ToString, GetType(Byte)))
+            m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.DateAdded), Fields.Date_Added.ToString, GetType(Date)))
             m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.Is_Portal_Administrator), Fields.Is_Portal_Administrator.ToString, GetType(Boolean)))
             m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.Certificate_User_Name), Fields.Certificate_User_Name.ToString, GetType(String)))
             m_DbFields.Add(New DBField(s.TableName, s.Fn(SubscriberMain.Fields.Certificate_EDIPI), Fields.Certificate_EDIPI.ToString, GetType(String)))
