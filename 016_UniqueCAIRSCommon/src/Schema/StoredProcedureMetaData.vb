@@ -38,7 +38,11 @@ Namespace Schema
                 End If
 
                 Select Case dbType
-                    Case SqlDbType.VarChar, SqlDbType.NVarChar, SqlDbType.Text, SqlDbType.NChar, SqlDbType.NText, SqlDbType.Char
+                    Case SqlDbType.Text
+                        Return String.Format("{0} {1} {2}(max)", [DECLARE], var, SqlDbType.VarChar)
+                    Case SqlDbType.NText
+                        Return String.Format("{0} {1} {2}(max)", [DECLARE], var, SqlDbType.NVarChar)
+                    Case SqlDbType.VarChar, SqlDbType.NVarChar, SqlDbType.NChar, SqlDbType.Char
                         If length = 0 Then
                             Return String.Format("{0} {1} {2}(max)", [DECLARE], var, dbType)
                         Else
@@ -143,7 +147,7 @@ Namespace Schema
 
             Public Function GetParameterDeclaration() As String
                 Select Case ParameterType
-                    Case SqlDbType.VarChar, SqlDbType.NVarChar, SqlDbType.Text, SqlDbType.NChar, SqlDbType.NText, SqlDbType.Char
+                    Case SqlDbType.VarChar, SqlDbType.NVarChar, SqlDbType.NChar, SqlDbType.Char
                         Return String.Format("{0} {1}({2})", ParameterName, ParameterType.ToString, ParameterLength)
                     Case Else
                         Return String.Format("{0} {1}", ParameterName.ToString, ParameterType)
