@@ -90,7 +90,7 @@ Namespace Schema
         ''' sync table point their hunt group columns here.
         ''' </summary>
         Public Shared Function GUIDRelationship() As DBField.SchemaRelationship
-            Return New DBField.SchemaRelationship(New SwitchHuntGroup, SwitchHuntGroupHiPath.Fields.GUID.ToString, Fields.Hunt_Group_Name.ToString)
+            Return New DBField.SchemaRelationship(New SwitchHuntGroupHiPath, SwitchHuntGroupHiPath.Fields.GUID.ToString, Fields.Hunt_Group_Name.ToString)
         End Function
         Public ReadOnly Property VisibleToUser As Boolean
             Get
