@@ -103,9 +103,6 @@ Partial Public Class SwitchPackageAssoc
     Public Sub CreateTableConstraints(ByVal dsNew As System.Data.DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.GUID)})
         ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.SwitchGUID), Fn(Fields.Package_GUID)})
-        ' Package_GUID is also unique by itself, so each package is linked to at most one switch.
-        ' Any row that passes this check also passes the pair check above.
-        ADOMod.CreateUNIQUEConstraint(dsNew.Tables(TableName), {Fn(Fields.Package_GUID)})
     End Sub
 
 #End Region
