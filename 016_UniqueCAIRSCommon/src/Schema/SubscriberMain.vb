@@ -494,7 +494,7 @@ Namespace Schema
         End Property
 
         ''' <summary>
-        ''' returns 'WhichField1 = WhichField1
+        ''' returns 'WhichField1 Operator Value
         ''' </summary>
         ''' <remarks></remarks>
         Public Function SQLJoin(ByVal WhichField As Fields, ByVal [Operator] As String, ByVal Value As String) As String
