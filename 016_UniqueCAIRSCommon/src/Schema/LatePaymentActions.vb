@@ -147,6 +147,7 @@ Namespace Schema
       ' Uses the helper's default rules, which are Rule.None, so changes to a notice template are
       ' not cascaded into these rows.
       LatePaymentNoticeMain.RelateToNoticeGUID(dsNew, TableName, Fn(Fields.NoticeTemplateGUID))
+      LatePaymentNoticeMain.RelateToNoticeGUID(dsNew, TableName, Fn(Fields.CommanderNoticeGUID))
       ' Rule.None: deleting or re-keying a work flow or site is not cascaded into these rows.
       WorkFlowMain.RelateToWorkFlowGUID(dsNew, TableName, Fn(Fields.WorkFlowGUID), Rule.None, Rule.None)
       Site.RelateToSiteGuid(dsNew, TableName, Fn(Fields.SiteGUID), Rule.None, Rule.None)
