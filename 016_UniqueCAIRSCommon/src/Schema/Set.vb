@@ -52,6 +52,7 @@ Namespace Schema
             ' database constraint.
             btnTypeField.DropdownManager = SetTypeButton.DropdownManagerForButtonType()
             m_DbFields.Add(btnTypeField)
+            m_DbFields.Add(CreateVersionStampField())
 
             Return m_DbFields
         End Function
