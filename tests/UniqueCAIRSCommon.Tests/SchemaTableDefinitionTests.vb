@@ -56,4 +56,29 @@ Public Class SchemaTableDefinitionTests
         Assert.Equal("GUID", uk.Columns(0).ColumnName)
     End Sub
 
+    ''' <summary>
+    ''' Switches on one software load carry the same packages, so one package is linked to several switches.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoSwitchesCanCarryTheSamePackage()
+        Dim schema As New SwitchPackageAssoc
+        Dim ds As New DataSet
+        Dim tbl As DataTable = ds.Tables.Add(schema.TableName)
+        For Each fld As Unique.Utilities.DBField In schema.DBFields
+            tbl.Columns.Add(fld.PermName)
+        Next
+        schema.CreateTableConstraints(ds)
+        Dim package As String = Guid.NewGuid().ToString()
+
+        For Each switchGuid As String In {Guid.NewGuid().ToString(), Guid.NewGuid().ToString()}
+            Dim row As DataRow = tbl.NewRow()
+            row(schema.Fn(SwitchPackageAssoc.Fields.GUID)) = Guid.NewGuid().ToString()
+            row(schema.Fn(SwitchPackageAssoc.Fields.SwitchGUID)) = switchGuid
+            row(schema.Fn(SwitchPackageAssoc.Fields.Package_GUID)) = package
+            tbl.Rows.Add(row)
+        Next
+
+        Assert.Equal(2, tbl.Rows.Count)
+    End Sub
+
 End Class
