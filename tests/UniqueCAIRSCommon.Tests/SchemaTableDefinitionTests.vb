@@ -81,4 +81,17 @@ Public Class SchemaTableDefinitionTests
         Assert.Equal(2, tbl.Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' The proposed set tables (BETASCHEMA SetDevice) each carry the version stamp that their class supplies, as the database creator builds them.
+    ''' </summary>
+    <Fact>
+    Public Sub TheProposedButtonAndAlternateNameTablesHaveTheirVersionStamp()
+        Dim ds As New DataSet
+        Utility.TableCreationManagement.CreateAllCAIRSTablesInDataset(ds, New Collections.Generic.List(Of String) From {"SetDevice"}, Nothing)
+
+        For Each name As String In {SetButtonProposed.TblName, SetDirectoryLineAlternateNameProposed.TblName}
+            Assert.True(ds.Tables(name).Columns.Contains(Definition.General.VersionStamp.FieldName), name)
+        Next
+    End Sub
+
 End Class
