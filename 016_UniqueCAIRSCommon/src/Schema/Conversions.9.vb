@@ -439,9 +439,11 @@ Namespace Schema
             If callCountAgain.Rows.Count > 0 Then
                ' COUNT(*) without GROUP BY returns exactly one row even when no call records
                ' match, so this branch runs for every listed row, and a row whose history has no
-               ' matching calls gets a Call_Count of 0.
+               ' matching calls gets a Call_Count and Total_Minutes of 0.
                callCount = CInt(callCountAgain.Rows(0).Item(Call_Count))
-               totMinutes = CDbl(callCountAgain.Rows(0).Item(Tot_Minute))
+               If Not IsDBNull(callCountAgain.Rows(0).Item(Tot_Minute)) Then
+                  totMinutes = CDbl(callCountAgain.Rows(0).Item(Tot_Minute))
+               End If
 
                ' Develop Update SQL String
                sqlStr = "UPDATE " & Me.schBASCExt.TableName
@@ -648,7 +650,9 @@ Namespace Schema
                ' listed row reaches the update, with a count of 0 when no calls of that type
                ' exist.
                callCount = CInt(callCountAgain.Rows(0).Item(Call_Count))
-               totMinutes = CDbl(callCountAgain.Rows(0).Item(Tot_Minute))
+               If Not IsDBNull(callCountAgain.Rows(0).Item(Tot_Minute)) Then
+                  totMinutes = CDbl(callCountAgain.Rows(0).Item(Tot_Minute))
+               End If
 
                ' Develop Update SQL String
                sqlStr = "UPDATE " & Me.schBASCType.TableName
