@@ -160,7 +160,7 @@ Namespace Schema
         End Sub
 
         Friend Overloads Shared Function GUIDRelationship(Optional ByVal customCaption As String = Nothing, Optional ByVal ignoreSiteLimit As Boolean = False) As DBField.SchemaRelationship
-            Dim UserSystems As New Site
+            Dim UserSystems As New Interface911
             Dim thisGuid As DBField.SchemaRelationship = New DBField.SchemaRelationship(UserSystems, Fields.GUID.ToString, {Fields.Template_Name.ToString})
             thisGuid.IgnoreSiteLimit = ignoreSiteLimit
             ' In VB, Nothing compares equal to String.Empty, so both the default argument and an
