@@ -31,6 +31,7 @@ Partial Public Class View
                 Dim schEqpRec As New BilledHistoryRecurringByExtension
                 Dim schCall As New BilledAssignCallsBySiteOrgAndExtWithNames
                 Dim sb As New StringBuilder(1024)
+                Dim savedFields As DBFieldCollection = m_DbFields
 
 
                 ' Overload resolution on the argument type picks the field list for each branch.
@@ -48,6 +49,7 @@ Partial Public Class View
                 sb.Append(CreateSelectClause(GetFields(schCall), databaseType))
                 sb.Append(FROM)
                 sb.Append(schCall.TableOrViewName)
+                m_DbFields = savedFields
                 Return sb.ToString
 
             End Get
