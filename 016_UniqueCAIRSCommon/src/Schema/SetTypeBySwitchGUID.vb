@@ -76,9 +76,7 @@ Partial Public Class View
 				' Passing Nothing for the switch schema swaps SwitchGUID for a null literal. This
 				' keeps this half's column count and order equal to the first half, as UNION
 				' requires.
-				Dim savedFields As Unique.Utilities.DBFieldCollection = ViewFields
 				Dim schSelectQuery As String = Unique.Utilities.SqlStatements.CreateSelectClause(GetFields(currentSetschema, Nothing), databaseType)
-				m_DbFields = savedFields
 				sSql.Append(schSelectQuery)
 
 				sSql.Append(Utilities.SqlStatements.FROM)
@@ -143,7 +141,7 @@ Partial Public Class View
 		Private Function GetFields(ByVal schSet As SetType, Optional ByVal schSwitch As Switch = Nothing, _
 			Optional ByVal baseSetTypeTableSuffix As String = Nothing) As Unique.Utilities.DBFieldCollection
 
-			m_DbFields = New Utilities.DBFieldCollection
+			Dim m_DbFields As New Utilities.DBFieldCollection
 			m_DbFields.Add(New Utilities.DBField(schSet.TableName, schSet.Fn(SetType.Fields.GUID), Fn(Fields.GUID), GetType(Guid)))
 			m_DbFields.Add(New Utilities.DBField(schSet.TableName + baseSetTypeTableSuffix, schSet.Fn(SetType.Fields.Set_Type_Name), Fn(Fields.Set_Type_Name), GetType(String)))
 

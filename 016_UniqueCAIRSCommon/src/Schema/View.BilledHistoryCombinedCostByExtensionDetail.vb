@@ -31,7 +31,6 @@ Partial Public Class View
                 Dim schEqpRec As New BilledHistoryRecurringByExtension
                 Dim schCall As New BilledAssignCallsBySiteOrgAndExtWithNames
                 Dim sb As New StringBuilder(1024)
-                Dim savedFields As DBFieldCollection = m_DbFields
 
 
                 ' Overload resolution on the argument type picks the field list for each branch.
@@ -49,7 +48,6 @@ Partial Public Class View
                 sb.Append(CreateSelectClause(GetFields(schCall), databaseType))
                 sb.Append(FROM)
                 sb.Append(schCall.TableOrViewName)
-                m_DbFields = savedFields
                 Return sb.ToString
 
             End Get
@@ -76,7 +74,7 @@ Partial Public Class View
             Utility.UpdateDbFieldsToReferenceCurrentTable(schEqpOne)
             Utility.UpdateDbFieldsToReferenceCurrentTable(schEqpRec)
 
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             ' Call fields are taken by position in that view's ViewFields, not by name. Reordering
             ' that view's fields changes what lands in BilledHistoryGUID, Item_Number_or_Name,
             ' Organization, Call_Charge and Mission_Funded_Call_Charge.
@@ -98,7 +96,7 @@ Partial Public Class View
         Private Function GetFields(ByVal schCall As BilledAssignCallsBySiteOrgAndExtWithNames) As DBFieldCollection
             Utility.UpdateDbFieldsToReferenceCurrentTable(schCall)
 
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             m_DbFields.Add(schCall.ViewFields(3), Fields.BilledHistoryGUID.ToString)
             m_DbFields.Add(schCall.ViewFields(6), Fields.Item_Number_or_Name.ToString)
             m_DbFields.Add(schCall.ViewFields(1), Fields.Organization.ToString)
@@ -119,7 +117,7 @@ Partial Public Class View
         ''' </summary>
         Private Function GetFields(ByVal schRecurring As BilledHistoryRecurringByExtension) As DBFieldCollection
             Utility.UpdateDbFieldsToReferenceCurrentTable(schRecurring)
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             m_DbFields.Add(schRecurring.ViewFieldItem(BilledHistoryRecurringByExtension.Fields.BilledHistoryGUID), Fields.BilledHistoryGUID.ToString)
             m_DbFields.Add(schRecurring.ViewFieldItem(BilledHistoryRecurringByExtension.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString)
             m_DbFields.Add(schRecurring.ViewFieldItem(BilledHistoryRecurringByExtension.Fields.Organization_Name), Fields.Organization.ToString)
@@ -138,7 +136,7 @@ Partial Public Class View
         Private Function GetFields(ByVal schOneTime As BilledHistoryOneTimeByExtension) As DBFieldCollection
             Utility.UpdateDbFieldsToReferenceCurrentTable(schOneTime)
 
-            m_DbFields = New DBFieldCollection
+            Dim m_DbFields As New DBFieldCollection
             m_DbFields.Add(schOneTime.ViewFieldItem(BilledHistoryOneTimeByExtension.Fields.BilledHistoryGUID), Fields.BilledHistoryGUID.ToString)
             m_DbFields.Add(schOneTime.ViewFieldItem(BilledHistoryOneTimeByExtension.Fields.Item_Number_or_Name), Fields.Item_Number_or_Name.ToString)
             m_DbFields.Add(schOneTime.ViewFieldItem(BilledHistoryOneTimeByExtension.Fields.Organization_Name), Fields.Organization.ToString)
