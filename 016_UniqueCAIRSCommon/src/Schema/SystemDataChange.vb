@@ -83,10 +83,10 @@ Namespace Schema
 
         .Add(New DBField(TableName, Fields.ActivityDateTime.ToString, True, GetType(DateTime), 0, DbFieldDefault.InitializeDateTime, , , , "The date and time that this record was last modified.", False))
 
-        .Add(New DBField(TableName, Fields.ChangeType.ToString, True, GetType(Byte), 0, DbFieldDefault.InitializeToGuid, , , , "The type of change.", False, New DBField.EnumDropdownManagerClass(Of DTO.Table.SystemDataChange.ChangeType)))
+        .Add(New DBField(TableName, Fields.ChangeType.ToString, True, GetType(Byte), 0, DbFieldDefault.Initialize, , , , "The type of change.", False, New DBField.EnumDropdownManagerClass(Of DTO.Table.SystemDataChange.ChangeType)))
         'This field records whether or not the change originated in cairs, or another system.  If it originated in 
         'another system then it should not be automatically modified in cairs.
-        .Add(New DBField(TableName, Fields.ChangeSource.ToString, True, GetType(Byte), 0, DbFieldDefault.InitializeToGuid, , , , "The source of this change.", False, New DBField.EnumDropdownManagerClass(Of DTO.Table.SystemDataChange.ChangeSource)))
+        .Add(New DBField(TableName, Fields.ChangeSource.ToString, True, GetType(Byte), 0, DbFieldDefault.Initialize, , , , "The source of this change.", False, New DBField.EnumDropdownManagerClass(Of DTO.Table.SystemDataChange.ChangeSource)))
         .Add(New DBField(TableName, Fields.ChangeStatus.ToString, True, GetType(Byte), 0, DbFieldDefault.Initialize, , , , "The status of this change.  Allows cairs to keep track of changes that are synced with an external system, such as a telephone switch.", False, New DBField.EnumDropdownManagerClass(Of DTO.Table.SystemDataChange.ChangeStatus)))
         .Add(Definition.General.VersionStamp.CreateField(TableName))
 
