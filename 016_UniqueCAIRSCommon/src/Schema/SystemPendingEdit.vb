@@ -97,7 +97,7 @@ Namespace Schema
                 ' Defaults to the current date and time when no value is supplied, so inserts need
                 ' not set it.
                 .Add(New DBField(TableName, Fields.LastModifiedDateTime.ToString, True, GetType(System.DateTime), , DbFieldDefault.CurrentDateTime, , , , "The date and time that this record was last modified."))
-                .Add(New DBField(TableName, Fields.JSONData.ToString, True, GetType(String), , DbFieldDefault.RequiredParameter, , , , "The JSON data related to the record."))
+                .Add(New DBField(TableName, Fields.JSONData.ToString, False, GetType(String), , DbFieldDefault.RequiredParameter, , , , "The JSON data related to the record."))
 
                 .Add(New DBField(TableName, Fields.SystemBulkEditGUID.ToString, False, GetType(System.Guid), , DbFieldDefault.RequiredParameter))
                 .Add(New DBField(TableName, Fields.CellError.ToString, False, GetType(String), , DbFieldDefault.RequiredParameter, , , , "Stores an error message if this cell has an error."))
