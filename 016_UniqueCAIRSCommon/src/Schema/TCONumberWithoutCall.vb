@@ -67,7 +67,7 @@ Namespace Schema
                 retVal.Append(("IF " & PN(Params.IncludeNeverCalledNumbers, True) & " = 0") & vbCrLf)
                 retVal.Append(GetSetVariable("@SQL", "'(' + @SQL + ') EXCEPT (' + @SQLCommon + ')))'") & vbCrLf)
 
-                retVal.Append("IF NOT " & PN(Params.OrderByClause, True) & " IS NULL" & vbCrLf)
+                retVal.Append("IF NOT " & PN(Params.OrderByClause, True) & " IS NULL AND PATINDEX('%[^A-Za-z0-9_.,]%', REPLACE(REPLACE(REPLACE(UPPER(" & PN(Params.OrderByClause, True) & "), ', ', ','), ' ASC', ''), ' DESC', '')) = 0 AND PATINDEX('%[^A-Za-z0-9_][0-9]%', ',' + " & PN(Params.OrderByClause, True) & ") = 0" & vbCrLf)
                 retVal.Append(GetSetVariable("@SQL", "@SQL + ' ORDER BY ' + " & PN(Params.OrderByClause, True)) & vbCrLf)
 
                 retVal.Append(("EXEC sp_executesql @SQL" & vbCrLf))
