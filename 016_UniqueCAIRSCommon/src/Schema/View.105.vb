@@ -227,15 +227,15 @@ Partial Public Class View
             m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_1.ToString, GetType(String)))
 
 
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_2.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_3.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_4.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_5.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_6.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_7.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_8.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_9.ToString, GetType(String)))
-            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_1), WorkOrderComplete.Fields.Order_Trouble_Misc_10.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_2), WorkOrderComplete.Fields.Order_Trouble_Misc_2.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_3), WorkOrderComplete.Fields.Order_Trouble_Misc_3.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_4), WorkOrderComplete.Fields.Order_Trouble_Misc_4.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_5), WorkOrderComplete.Fields.Order_Trouble_Misc_5.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_6), WorkOrderComplete.Fields.Order_Trouble_Misc_6.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_7), WorkOrderComplete.Fields.Order_Trouble_Misc_7.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_8), WorkOrderComplete.Fields.Order_Trouble_Misc_8.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_9), WorkOrderComplete.Fields.Order_Trouble_Misc_9.ToString, GetType(String)))
+            m_DbFields.Add(New DBField(tWO.TableName, tWO.Fn(WorkOrderMain.Fields.Order_Trouble_Misc_10), WorkOrderComplete.Fields.Order_Trouble_Misc_10.ToString, GetType(String)))
 
 
             Return m_DbFields
