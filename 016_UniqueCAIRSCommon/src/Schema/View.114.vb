@@ -349,16 +349,17 @@ Partial Public Class View
                             Dim templist As New List(Of Guid)
                             iConnection = .Columns(strColumn).Ordinal()
                             For Each dr As DataRow In .Rows
-                                ' A DBNull in the connection column makes this cast throw. A GUID
+                                ' A row with DBNull in the connection column is skipped. A GUID
                                 ' that appears on several rows is queried and, if not found, added
-                                ' to templist once per row.
+                                ' to templist only once.
+                                If IsDBNull(dr(iConnection)) Then Continue For
                                 Dim connguid = CType(dr(iConnection), Guid)
                                 cgSearchParam.ParameterValue = connguid
                                 Dim resultsTable As DataTable = dropArgs.FillTablePointer(argsa)
                                 ' No row back means the connection is not in the view for this
                                 ' site, or siteguid was reset above. Either way it is treated as
                                 ' mislinked.
-                                If Not ADOMod.IsDataTableWithRows(resultsTable) Then
+                                If Not ADOMod.IsDataTableWithRows(resultsTable) AndAlso Not templist.Contains(connguid) Then
                                     templist.Add(connguid)
                                 End If
                             Next
