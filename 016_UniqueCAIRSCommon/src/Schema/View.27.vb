@@ -446,8 +446,8 @@ Namespace Schema
 				m_DbFields.Add(New DBField(fSetLink.TableOrViewName, fSetLink.FnCiscoPhoneGuid(False), Fields.ProfileCiscoPhoneGuid.ToString, GetType(System.Guid)))
 				m_DbFields.Add(New DBField(fSetLink.TableOrViewName, fSetLink.FnStandardSetDeviceGUID(False), Fields.SetStandardSetGuid.ToString, GetType(System.Guid)))
 				m_DbFields.Add(New DBField(fSetLink.TableOrViewName, fSetLink.FnStandardSetDeviceGUID(False), Fields.ProfileStandardSetGuid.ToString, GetType(System.Guid)))
-				m_DbFields.Add(New DBField(fUser.TableOrViewName, fUser.FnOwnerUserId(False), Fields.CurrentOwnerUserGuid.ToString, GetType(System.Guid)))
-				m_DbFields.Add(New DBField(fUser.TableOrViewName, fUser.FnOwnerUserId(False), Fields.LastOwnerUserGuid.ToString, GetType(System.Guid)))
+				m_DbFields.Add(New DBField(fUser.TableOrViewName, fUser.FnGUID(False), Fields.CurrentOwnerUserGuid.ToString, GetType(System.Guid)))
+				m_DbFields.Add(New DBField(fUser.TableOrViewName, fUser.FnGUID(False), Fields.LastOwnerUserGuid.ToString, GetType(System.Guid)))
 				Return m_DbFields
 			End Function
 
