@@ -128,7 +128,7 @@ Partial Public Class View
                 ' A subscriber gets one row for each matching association row, so an organisation
                 ' linked to several TCO groups repeats the subscriber.
                 qrySB.Append(SQLLeftOuterJoin(oorg.TableName, oorg.Fn(OrgData.Fields.GUID), ostcoAssoc.TableName, ostcoAssoc.Fn(OrgTCOAssoc.Fields.OrgGUID)))
-                qrySB.Append(SQLInnerJoin(ostcoAssoc.TableName, ostcoAssoc.Fn(OrgTCOAssoc.Fields.TCOGUID), oTco.TableName, oTco.Fn(TCOMain.Fields.GUID), False))
+                qrySB.Append(SQLLeftOuterJoin(ostcoAssoc.TableName, ostcoAssoc.Fn(OrgTCOAssoc.Fields.TCOGUID), oTco.TableName, oTco.Fn(TCOMain.Fields.GUID)))
                 qrySB.Append(SQLLeftOuterJoin(ss.TableName, ss.Fn(SubscriberMain.Fields.CommandingOfficerGUID), ocoff.TableName, ocoff.Fn(CommandingOfficer.Fields.GUID)))
                 ' OUTER APPLY keeps subscribers that have no notes; for them the notes column is
                 ' NULL instead of the row being dropped. The subquery joins every note whose
