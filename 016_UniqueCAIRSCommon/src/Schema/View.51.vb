@@ -343,7 +343,7 @@ Partial Public Class View
             ' view's list.
             m_DbFields.Add(New Utilities.DBField(String.Empty, "CAST(NULL AS UNIQUEIDENTIFIER)", BilledAssnGeneralDrop.Fields.SubscriberGUID.ToString, GetType(Guid)))
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Account_Number), BilledAssnGeneralDrop.Fields.Account_Number.ToString)
-            m_DbFields.Add(New Utilities.DBField(String.Empty, "CAST(NULL AS NTEXT)", BilledAssnGeneralDrop.Fields.Subscriber_Name.ToString, GetType(Guid)))
+            m_DbFields.Add(New Utilities.DBField(String.Empty, "CAST(NULL AS NTEXT)", BilledAssnGeneralDrop.Fields.Subscriber_Name.ToString, GetType(String)))
             m_DbFields.Add(orgObj.DBFieldItem(OrgData.Fields.Organization_Name), BilledAssnGeneralDrop.Fields.Organization.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_Call_Charges), BilledAssnGeneralDrop.Fields.Allow_Call_Charges.ToString)
             m_DbFields.Add(accObj.DBFieldItem(BillingAccount.Fields.Allow_One_Time_Charges), BilledAssnGeneralDrop.Fields.Allow_One_Time_Charges.ToString)
