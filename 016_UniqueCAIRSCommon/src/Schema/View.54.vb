@@ -483,12 +483,12 @@ Partial Public Class View
             Dim objStatusMgmt As New AccountStatusManagement
             Dim tblAccount As New AccountBalanceWithStanding
             Dim sql As String
-            ' Correlated subquery that returns the latest Date_Applied among this account's status
+            ' Correlated subquery that returns the earliest Date_Applied among this account's status
             ' rows with status value 0. The account GUID is qualified with the
             ' AccountBalanceWithStanding view name so that it binds to the outer row of the FROM
             ' built in CreateViewSelectQueryText. No matching row gives NULL, and several matching
-            ' rows give the most recent date.
-            sql = String.Format("(select max({0}) as {1} 
+            ' rows give the earliest date.
+            sql = String.Format("(select min({0}) as {1} 
                                 from {2} 
                                 where {3} = {4} 
                                 and {5}={6})",
