@@ -172,7 +172,7 @@ Namespace Schema
                         .AddLeftOuterJoin(_sh.CrossMain.TableName, _sh.CrossMain.Fn(CrossConnect.Fields.GUID), _
                                           _sh.CrossTerminal.TableName, _sh.CrossTerminal.Fn(CrossTerminal.Fields.CrossConnectGUID))
 
-                        .AddLeftOuterJoin(_sh.CrossTerminal.TableName, _sh.CrossTerminal.Fn(CrossTerminal.Fields.TerminalGUID), _
+                        .AddLeftOuterJoin(_sh.CrossTerminal.TableName, _sh.CrossTerminal.Fn(CrossTerminal.Fields.GUID), _
                                           _sh.CrossPath.TableName, _sh.CrossPath.Fn(CrossPath.Fields.CrossTerminalGUID))
 
                         .AddLeftOuterJoin(_sh.CrossTerminal.TableName, _sh.CrossTerminal.Fn(CrossTerminal.Fields.TerminalGUID), _
