@@ -156,7 +156,7 @@ Namespace Schema
             End Property
 
             Public Shared Function GUIDRelationship() As DBField.SchemaRelationship
-                Dim thisView As New DirectoryNumberBySwitchAndSiteForVoIp()
+                Dim thisView As New DirectoryNumberByGroupForVoipForNumberPlanList()
                 GUIDRelationship =
                 New DBField.SchemaRelationship(thisView,
                                                                Fields.GUID.ToString,
