@@ -265,6 +265,7 @@ Namespace Schema
           dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_5), Fields.Cell_Misc_5.ToString())
           dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_6), Fields.Cell_Misc_6.ToString())
           dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_7), Fields.Cell_Misc_7.ToString())
+          dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_8), Fields.Cell_Misc_8.ToString())
 
           dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_9), Fields.Cell_Misc_9.ToString())
           dbFields.Add(.schCell(CellPhoneMain.Fields.Cell_Misc_10), Fields.Cell_Misc_10.ToString())
@@ -427,6 +428,7 @@ Namespace Schema
             Cell_Misc_5
             Cell_Misc_6
             Cell_Misc_7
+            Cell_Misc_8
             Cell_Misc_9
             Cell_Misc_10
             Cell_Misc_11
