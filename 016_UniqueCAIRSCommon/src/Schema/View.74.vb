@@ -560,7 +560,7 @@ Namespace Schema
                                            Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 
                 m_DbFields.Add(New DBField(schPkgItem.TableName, schPkgItem.Fn(ConfigurationPackageItems.Fields.PackageGUID, False), _
-                                           View.PackageBillableCostDropdown.Fields.PackageGUID.ToString, GetType(System.Guid), Site.GUIDRelationship(Nothing, False), _
+                                           View.PackageBillableCostDropdown.Fields.PackageGUID.ToString, GetType(System.Guid), schPkgItem.DBFieldItem(ConfigurationPackageItems.Fields.PackageGUID).Relationship, _
                                            DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
 
                 'the package item's inventory item (its service cost) and the package item itself, which
