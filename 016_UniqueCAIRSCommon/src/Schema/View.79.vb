@@ -643,6 +643,7 @@ Namespace Schema
                     dbf.TableName = odesc.TableName
                 Next
 
+                p_DbFields.Add(odesc.DBFieldItem(EquipmentServiceBilledOneTime.Fields.BilledHistoryGUID), Fields.BilledHistoryGUID.ToString)
                 p_DbFields.Add(odesc.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Equipment_or_Service_Type), Fields.Item.ToString)
                 p_DbFields.Add(odesc.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Equipment_or_Service_Name), Fields.Description.ToString)
                 p_DbFields.Add(odesc.DBFieldItem(EquipmentServiceBilledOneTime.Fields.Item_Number_or_Name), Fields.NumberCircuit.ToString)
