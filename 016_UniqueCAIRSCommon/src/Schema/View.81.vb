@@ -269,7 +269,7 @@ Namespace Schema
                     Dim addcomma As Boolean
                     Dim sb As New System.Text.StringBuilder(1500)
 
-                    sb.Append(Utilities.Statics.Statements.SELECT)
+                    sb.Append(Utilities.Statics.Statements.SELECT & "DISTINCT ")
                     For Each pdbfield In ViewFields
                         If addcomma Then sb.Append(Utilities.Statics.Statements.COMMA)
                         sb.Append(pdbfield.BuildFieldAsNameInViewFieldForSqlQuery(databaseType))
