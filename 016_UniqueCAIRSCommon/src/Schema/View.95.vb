@@ -373,10 +373,10 @@ Partial Public Class View
 			' m_DbFields is Nothing.
 			m_DbFields = New DBFieldCollection
 
-			objField = New DBField(objSwitchHuntGroup.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.GUID), SwitchHuntGroupMemberView.Fields.GUID.ToString, GetType(Guid))
+			objField = New DBField(objTable.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.GUID), SwitchHuntGroupMemberView.Fields.GUID.ToString, GetType(Guid))
 			m_DbFields.Add(objField)
 
-			objField = New DBField(objSwitchHuntGroup.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID), SwitchHuntGroupMemberView.Fields.DirectoryHuntGroupGUID.ToString, GetType(Guid))
+			objField = New DBField(objTable.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.DirectoryHuntGroupGUID), SwitchHuntGroupMemberView.Fields.DirectoryHuntGroupGUID.ToString, GetType(Guid))
 			m_DbFields.Add(objField)
 
 			objField = New DBField(objDirectoryNumber.TableName, objDirectoryNumber.Fn(DirectoryLine.Fields.GUID), SwitchHuntGroupMemberView.Fields.DirectoryLineGUID.ToString, GetType(Guid))
@@ -386,7 +386,7 @@ Partial Public Class View
 			m_DbFields.Add(objField)
 
 			' Position is the only numeric column in this view.
-			objField = New DBField(objSwitchHuntGroup.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.Position), SwitchHuntGroupMemberView.Fields.Position.ToString, GetType(Int32))
+			objField = New DBField(objTable.TableName, objTable.Fn(SwitchHuntGroupMember.Fields.Position), SwitchHuntGroupMemberView.Fields.Position.ToString, GetType(Int32))
 			m_DbFields.Add(objField)
 
 			Return m_DbFields
