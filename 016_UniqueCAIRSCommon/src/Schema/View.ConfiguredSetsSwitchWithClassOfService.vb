@@ -49,7 +49,7 @@ Partial Public Class View
             m_DbFields.Add(setTemplateField)
             Dim setTypeField As New DBField(setMainTable.TableName, setMainTable.Fn(SetMain.Fields.SetTypeGUID, False), FnPrimaryTable(SetMain.Fields.SetTypeGUID, False), GetType(Guid), View.SetTypeBySwitchGUID.GUIDRelationship(), DBField.SqlAggregateType.None, Nothing, False, switchFilter, Nothing)
             m_DbFields.Add(setTypeField)
-            m_DbFields.Add(New DBField(setMainTable.TableName, setMainTable.Fn(SetMain.Fields.Set_Name_In_Switch, False), FnPrimaryTable(SetMain.Fields.Set_Name_In_Switch, False), GetType(Guid), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
+            m_DbFields.Add(New DBField(setMainTable.TableName, setMainTable.Fn(SetMain.Fields.Set_Name_In_Switch, False), FnPrimaryTable(SetMain.Fields.Set_Name_In_Switch, False), GetType(String), Nothing, DBField.SqlAggregateType.None, Nothing, False, Nothing, Nothing))
             ' This filter requires both SiteGUID and SwitchGUID. The primary number and port
             ' fields use it.
             Dim siteSwitchFilter As New DBField.SchemaRelationshipFilter(DBField.SchemaRelationshipFilter.FilterType.Equal, New String() {FnPrimaryTable(SetMain.Fields.SiteGUID, False), FnPrimaryTable(SetMain.Fields.SwitchGUID, False)})
