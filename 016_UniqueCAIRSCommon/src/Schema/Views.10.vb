@@ -348,7 +348,7 @@ Partial Public Class View
             oFields.Add(New Utilities.DBField(Fn.Site.TableName, Fn.Site.Fn(Site.Fields.Site, False), Fields.Site.ToString, GetType(String)))
             oFields.Add(New Utilities.DBField(Fn.PortDetail.TableName, Fn.PortDetail.Fn(PortDetail.Fields.Port_Name, False), Fields.Port_Name.ToString, GetType(String)))
             oFields.Add(New Utilities.DBField(Fn.NumberPlanListing.TableName, Fn.NumberPlanListing.Fn(NumberPlanListing.Fields.Directory_Number, False), Fields.Directory_Number.ToString, GetType(String)))
-            oFields.Add(New Utilities.DBField(Fn.NumberPlanListing.TableName, Fn.NumberPlanListing.Fn(NumberPlanListing.Fields.Directory_Number, False), Fields.Primary_Number.ToString, GetType(String)))
+            oFields.Add(New Utilities.DBField(Fn.PrimaryNumberOnSet.ViewName, Fn.PrimaryNumberOnSet.Fn(PrimaryNumberOnSet.Fields.Directory_Number, False), Fields.Primary_Number.ToString, GetType(String)))
             oFields.Add(New Utilities.DBField(Fn.CrossConnect.TableName, Fn.CrossConnect.Fn(CrossConnect.Fields.Floor, False), Fields.Floor.ToString, GetType(String)))
             oFields.Add(New Utilities.DBField(Fn.CrossConnect.TableName, Fn.CrossConnect.Fn(CrossConnect.Fields.Room, False), Fields.Room.ToString, GetType(String)))
             oFields.Add(New Utilities.DBField(Fn.CrossJack.TableName, Fn.CrossJack.Fn(CrossJack.Fields.Jack, False), Fields.Jack.ToString, GetType(String)))
@@ -536,11 +536,11 @@ Partial Public Class View
                 sb.Append("SELECT a." & oLog.Fn(SMALogging.Fields.SessionID) & ", a.")
                 sb.Append(oLog.Fn(SMALogging.Fields.SwitchGUID) & ", a." & oLog.Fn(SMALogging.Fields.UserGUID))
                 ' Style 101 writes mm/dd/yyyy and style 108 writes hh:mi:ss, both fitting
-                ' VARCHAR(10). MIN compares these as text, and the two are taken separately, so
-                ' Date and StartTime need not come from the same log row. The column name is
+                ' VARCHAR(10). MIN is taken on the stored value before conversion, so Date and
+                ' StartTime both come from the earliest log row. The column name is
                 ' bracketed so it is read as an identifier.
-                sb.Append(", MIN(CONVERT(VARCHAR(10), a.[" & oLog.Fn(SMALogging.Fields.DateTime) & "], 101)) AS Date")
-                sb.Append(", MIN(CONVERT(VARCHAR(10), a.[" & oLog.Fn(SMALogging.Fields.DateTime) & "], 108)) AS StartTime")
+                sb.Append(", CONVERT(VARCHAR(10), MIN(a.[" & oLog.Fn(SMALogging.Fields.DateTime) & "]), 101) AS Date")
+                sb.Append(", CONVERT(VARCHAR(10), MIN(a.[" & oLog.Fn(SMALogging.Fields.DateTime) & "]), 108) AS StartTime")
                 ' One row per switch, user and session. Every column selected without MIN must
                 ' also appear in this GROUP BY.
                 sb.Append(FROM & oLog.TableName & " a GROUP BY a." & oLog.Fn(SMALogging.Fields.SwitchGUID) & ", ")
