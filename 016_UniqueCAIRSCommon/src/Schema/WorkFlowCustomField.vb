@@ -218,6 +218,7 @@ Namespace Schema
         End Sub
 
         Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints
+            WorkFlowCustomField.RelateToGUID(dsNew, TableName, Fn(Fields.CustomField_GUID, False), Rule.Cascade, Rule.Cascade)
         End Sub
 
         ''' <summary>
