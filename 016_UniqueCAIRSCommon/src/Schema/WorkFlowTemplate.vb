@@ -124,7 +124,7 @@ Namespace Schema
         End Sub
 
         Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
-            Dim center As New WorkCenter()
+            Dim center As New WorkFlowTemplate()
             Return New DBField.SchemaRelationship(center, Fields.GUID.ToString(), New String() {Fields.Work_Center_Template.ToString()})
         End Function
         Public Enum Fields
