@@ -282,7 +282,7 @@ Partial Public Class View
       ' writes the CASE expression in its place, so this name must stay equal to
       ' Fields.SwitchGUID.
       mycol.Add(New DBField(ViewName, Fields.SwitchGUID.ToString, Fields.SwitchGUID.ToString, GetType(Guid)))
-      mycol.Add(New DBField(obj.TableName, obj.Fn(NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(Guid)))
+      mycol.Add(New DBField(obj.TableName, obj.Fn(NumberPlanListing.Fields.Directory_Number), Fields.Directory_Number.ToString, GetType(String)))
       Return mycol
 
 
