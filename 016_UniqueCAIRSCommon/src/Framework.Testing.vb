@@ -55,8 +55,8 @@ Namespace Global.Unique.Framework.Testing
     Public Class TestingFramework
 
         ''' <summary>
-        ''' The database the tests run against. Left empty, a test uses the first connection string
-        ''' of the configuration file.
+        ''' The database the tests run against. Left empty, a test uses the data layer's default
+        ''' connection string.
         ''' </summary>
         Public Property ConnectionString As String
 

@@ -26,7 +26,7 @@ Public Class SchemaTests
             If Not String.IsNullOrEmpty(tf.ConnectionString) Then
                 connectionString = tf.ConnectionString
             Else
-                connectionString = ConfigurationManager.ConnectionStrings(0).ConnectionString
+                connectionString = CoreBase.Root.DAOCore.DAOSettings.GetDefaultConnectionString()
             End If
 
             Dim builder As New StringBuilder
