@@ -635,7 +635,7 @@ Public Class VendorMediaHelper
 	Public Function SplitForFixedWidth(ByVal aRow As String, ByVal fixedWidthStr As String) As String()
 		Dim index As Integer = 0
 		Dim iPosition As String() = Split(fixedWidthStr, ",")
-		Dim dataArray As String() = New String(iPosition.Length) {}
+		Dim dataArray As String() = New String(iPosition.Length - 1) {}
 
 		Dim count As Integer = 0
 		For Each columnLen As String In iPosition
