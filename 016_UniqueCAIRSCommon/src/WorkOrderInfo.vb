@@ -10,6 +10,7 @@ Imports Unique.Utilities
 <Serializable()>
 Public Class WorkOrderInfo
 	Private m_workOrderInfoTable As DataTable
+	Private m_rowIndex As Int32
 	Private m_PackageGUID As Guid
 
 	Private m_OrderGuid As Guid
@@ -39,10 +40,11 @@ Public Class WorkOrderInfo
 
 	''' <summary>
 	''' Column ordinals are resolved once, from the row's table, and -1 marks a column the table
-	''' lacks. Only the table is kept, not the row.
+	''' lacks. Only the table and the row's index are kept, not the row.
 	''' </summary>
 	Public Sub New(ByVal dr_workOrderInfo As DataRow, Optional ByVal p_fromProject As Boolean = False)
 		m_workOrderInfoTable = dr_workOrderInfo.Table
+		m_rowIndex = m_workOrderInfoTable.Rows.IndexOf(dr_workOrderInfo)
 		m_fromProject = p_fromProject
 
 		If m_fromProject Then
@@ -50,6 +52,7 @@ Public Class WorkOrderInfo
 			' Project rows have no work order GUID column, so WorkOrderGUID falls back to the
 			' value stored by its setter.
 			m_posWorkOrderGuid = -1
+			m_posIsTrouble = -1
 			m_posProjectGuid = GetOrdinalIfFound(dr_workOrderInfo, wp.Fn(WorkProject.Fields.GUID))
 			m_posSiteGuid = GetOrdinalIfFound(dr_workOrderInfo, wp.Fn(WorkProject.Fields.SiteGUID))
 			m_posBuidingGuid = GetOrdinalIfFound(dr_workOrderInfo, wp.Fn(WorkProject.Fields.BuildingGUID))
@@ -108,11 +111,11 @@ Public Class WorkOrderInfo
 	End Property
 
 	''' <summary>
-	''' This is always row 0 of the table, which need not be the row passed to the constructor.
+	''' This is the row of the table that was passed to the constructor.
 	''' </summary>
 	Public ReadOnly Property bc() As DataRow
 		Get
-			Return m_workOrderInfoTable.Rows(0)
+			Return m_workOrderInfoTable.Rows(m_rowIndex)
 		End Get
 	End Property
 
