@@ -30,6 +30,7 @@ Public Class WorkOrderTest
 		tm = New ModelTimeFrame(2, "TF-2")
 		tm.WorkCenters = New List(Of ModelWorkCenter)
 		WC = New ModelWorkCenter(Guid.NewGuid, "Rocket Recover", WorkOrderMain.CurrentStatus.Closed, 0)
+		WC.TimeFrame = tm
 		tm.WorkCenters.Add(WC)
 		myWO.TimeFrames.Add(tm)
 
