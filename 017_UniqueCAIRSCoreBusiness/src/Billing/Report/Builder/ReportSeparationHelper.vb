@@ -157,9 +157,9 @@ Namespace Billing.Report.Builder
                 ' total's display text matches its final sum. Example: 10.00 + 2.50 + 0 leaves
                 ' 12.50 with matching text.
                 Dim totalNonMissionFundedCharges As CurrencyValue = New CurrencyValue(0D, CurrencySymbol)
-                totalNonMissionFundedCharges.Value += HelpBillHistory.MissionFundedOneTimeCharge.GetValueOrDefault
-                totalNonMissionFundedCharges.Value += HelpBillHistory.MissionFundedRecurringCharge.GetValueOrDefault
-                totalNonMissionFundedCharges.Value += HelpBillHistory.MissionFundedCallCharge.GetValueOrDefault
+                totalNonMissionFundedCharges.Value += HelpBillHistory.NonMissionFundedOneTimeCharge.GetValueOrDefault
+                totalNonMissionFundedCharges.Value += HelpBillHistory.NonMissionFundedRecurringCharge.GetValueOrDefault
+                totalNonMissionFundedCharges.Value += HelpBillHistory.NonMissionFundedCallCharge.GetValueOrDefault
 
 
                 newData.SetValue(DTO.Table.BaseBillingReportConfigurationSection.ElementDataField.TotalChargesMissionFunded_OneTime, New CurrencyValue(HelpBillHistory.MissionFundedOneTimeCharge.GetValueOrDefault, CurrencySymbol))
@@ -471,7 +471,7 @@ Namespace Billing.Report.Builder
             End Property
             Public ReadOnly Property UnderlyingValue As Object Implements IFormattedValue.UnderlyingValue
                 Get
-                    Return m_text
+                    Return m_value
                 End Get
             End Property
 
