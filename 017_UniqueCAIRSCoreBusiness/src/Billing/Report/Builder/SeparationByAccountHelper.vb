@@ -205,6 +205,24 @@ Friend Class SeparationByAccountHelper
 
         ObjectHelper.DisposeExistingObject(m_cmdNonReimburseCmdCallSummaryByTypeForAccount)
         m_cmdNonReimburseCmdCallSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_CmdCmdRecurringSummaryByTypeForAccount)
+        m_CmdCmdRecurringSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_cmdReimburseCmdRecurringSummaryByTypeForAccount)
+        m_cmdReimburseCmdRecurringSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_cmdNonReimburseCmdRecurringSummaryByTypeForAccount)
+        m_cmdNonReimburseCmdRecurringSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_CmdCmdOneTimeSummaryByTypeForAccount)
+        m_CmdCmdOneTimeSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_cmdReimburseCmdOneTimeSummaryByTypeForAccount)
+        m_cmdReimburseCmdOneTimeSummaryByTypeForAccount = Nothing
+
+        ObjectHelper.DisposeExistingObject(m_cmdNonReimburseCmdOneTimeSummaryByTypeForAccount)
+        m_cmdNonReimburseCmdOneTimeSummaryByTypeForAccount = Nothing
     End Sub
 
 #Region "Call Details"
