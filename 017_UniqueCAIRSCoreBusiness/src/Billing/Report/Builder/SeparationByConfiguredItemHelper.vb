@@ -456,6 +456,20 @@ Namespace Billing.Report.Builder
             m_cmdReimburseCallSummaryByTypeForExtension = Nothing
             Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdNonReimburseCallSummaryByTypeForExtension)
             m_cmdNonReimburseCallSummaryByTypeForExtension = Nothing
+
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_CmdRecurringSummaryByExtension)
+            m_CmdRecurringSummaryByExtension = Nothing
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdReimburseRecurringSummaryByExtension)
+            m_cmdReimburseRecurringSummaryByExtension = Nothing
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdNonReimburseRecurringSummaryByExtension)
+            m_cmdNonReimburseRecurringSummaryByExtension = Nothing
+
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_CmdOneTimeSummaryByExtension)
+            m_CmdOneTimeSummaryByExtension = Nothing
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdReimburseOneTimeSummaryByExtension)
+            m_cmdReimburseOneTimeSummaryByExtension = Nothing
+            Global.Unique.Utilities.ObjectHelper.DisposeExistingObject(m_cmdNonReimburseOneTimeSummaryByExtension)
+            m_cmdNonReimburseOneTimeSummaryByExtension = Nothing
         End Sub
 
 #Region "Service/Usoc Overrides"
