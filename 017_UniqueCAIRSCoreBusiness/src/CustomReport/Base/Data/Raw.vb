@@ -21,9 +21,9 @@ Public Class Raw
         AddHeaderColumnIfMissing()
     End Sub
     Private Sub AddHeaderRowIfMissing()
-        ' Rows.Count includes rows marked deleted, so a header row is added only when the table
-        ' holds no rows at all.
-        If Me.DtRow.Rows.Count = 0 Then
+        ' Rows marked deleted are not counted, so a header row is added when the table holds no
+        ' rows that are not deleted.
+        If TotalTemplateRowsNotDeleted() = 0 Then
             Dim hRow As New Common.Helpers.Table.CustomReport.Row(DtRow)
             hRow.NewRow()
             InitializeNewTemplateRow(hRow.Values)
@@ -33,7 +33,7 @@ Public Class Raw
         End If
     End Sub
     Private Sub AddHeaderColumnIfMissing()
-        ' Same rule as the header row: rows marked deleted still count.
+        ' Rows marked deleted still count here.
         If Me.DtColumn.Rows.Count = 0 Then
             Dim hColumn As New Common.Helpers.Table.CustomReport.Column(DtColumn)
             hColumn.NewRow()
