@@ -144,6 +144,11 @@ Namespace CustomReport.Base.Interaction
 
 		Public Sub RowPropertiesChanged(ByVal rowProps As Common.Def.UIConcepts.Grid.Row.SingleRowProperties)
 			Dim l_manager As Base.Data.RowLookupManager = m_data.RawData.GetRowLookupManager
+
+			If Not l_manager(CShort(rowProps.Index)) Then
+				Exit Sub
+			End If
+
 			Dim l_rowValue As Common.Helpers.Table.CustomReport.Row.FieldValueClass = l_manager.RowValue(CShort(rowProps.Index))
 
 			If rowProps.RowHeight.HasValue Then
