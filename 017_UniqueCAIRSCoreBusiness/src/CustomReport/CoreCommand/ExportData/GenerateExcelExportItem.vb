@@ -147,7 +147,7 @@ Friend Class GenerateExcelExportItem
           ' is stored on the row ahead of CalculateHeight.
           For Each rowValue As Unique.CAIRS.Common.Helpers.Table.CustomReport.Row.FieldValueClass In group.Rows
             If rowValue.SkipIfNoData Then
-              rowValue.SkipThisRow = DoExcelCustomReportExport_UpdateGroup_UpdateCellsInRow(gridCursor, group, myPageInfo, True)
+              rowValue.SkipThisRow = Not DoExcelCustomReportExport_UpdateGroup_UpdateCellsInRow(gridCursor, group, myPageInfo, True)
             End If
           Next
           Dim myGroupHeight As Integer = group.CalculateHeight(isRepeatingGroup)
@@ -320,8 +320,8 @@ Friend Class GenerateExcelExportItem
       If noData AndAlso String.IsNullOrEmpty(mytext) Then
         Return False
       End If
-      ' First pass: reports the cell as non-empty without touching the worksheet.
-      If Not myPageInfo.FinalizeExport Then
+      ' First pass or check-only: reports the cell as non-empty without touching the worksheet.
+      If checkForDataOnly OrElse Not myPageInfo.FinalizeExport Then
         Return True
       End If
 
@@ -390,6 +390,7 @@ Friend Class GenerateExcelExportItem
         End If
         Throw New Exception("Failed to set data value for field, " & fieldName, ex)
       End If
+      Throw
     End Try
 
   End Function
