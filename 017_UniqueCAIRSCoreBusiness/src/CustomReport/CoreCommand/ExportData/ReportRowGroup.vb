@@ -278,6 +278,7 @@ MarkAsInitialized:
             ThrowExceptionIfNotShrinkable(shrinkByHeight)
 
             For Each currRow As BaseVals.Row.FieldValueClass In Rows
+                If currRow.SkipThisRow Then Continue For
                 If currRow.RowHeight >= shrinkByHeight Then
                     currRow.RowHeight -= shrinkByHeight
                     shrinkByHeight = 0
