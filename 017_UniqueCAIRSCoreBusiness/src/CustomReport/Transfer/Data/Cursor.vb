@@ -64,6 +64,7 @@ Namespace CustomReport.Transfer.Data
       ' tree from the start.
       Me.TableBuilder = New CursorTableBuilder(Me)
       Me.TableBuilder.Initialize()
+      Me.CursorTable.Rows.Clear()
 
       'START BUILDING DATA
 

@@ -256,6 +256,10 @@ Namespace CustomReport.Transfer.Data
             End If
         End Sub
 
+        Friend Sub Clear()
+            Rows.Clear()
+        End Sub
+
         Default Public ReadOnly Property Item(ByVal index As Integer) As Row
             Get
                 Return Rows.Item(index)
