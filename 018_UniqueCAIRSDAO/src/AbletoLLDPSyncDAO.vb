@@ -36,6 +36,8 @@ Public Class SwitchSyncRecurrenceMain
         End If
     End Sub
     Public Sub insertInRecurrenceTables(ByVal dsRecurrence As DataSet, ByRef p_modelState As ModelState)
+        Dim conn As DbConnection = Nothing
+        Dim trans As DbTransaction = Nothing
         Try
 
 
@@ -44,13 +46,15 @@ Public Class SwitchSyncRecurrenceMain
             recurrencerecguid = CType(dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID)), Guid)
 
             Dim DAO As New DAOHelper
-            Dim conn As DbConnection = DAO.DB.CreateConnection
+            conn = DAO.DB.CreateConnection
+            conn.Open()
+            trans = conn.BeginTransaction()
             Dim cmm As New DAOHelper.DAOCommandBuilder(DAO)
             cmm.AddRawSQLText("DELETE FROM ")
             cmm.AddRawSQLText(recurrenceTableSchema.TableName)
             cmm.AddRawSQLText(" WHERE ")
             cmm.AddSQLExpression(Schema.SwitchSyncRecurrenceMain.Fields.SwitchSyncProjectGUID.ToString, "=", recurrencerecguid, DbType.Guid)
-            DAO.DB.ExecuteNonQuery(cmm.BuildDbCommand())
+            DAO.DB.ExecuteNonQuery(cmm.BuildDbCommand(), trans)
 
             Dim cmmRec As New DAOHelper.DAOCommandBuilder(DAO)
             Dim dr As DataRow = dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0)
@@ -60,12 +64,12 @@ Public Class SwitchSyncRecurrenceMain
             cmmRec.AddRawSQLText("SwitchSyncRecurrenceMain")
             For Each col As DataColumn In dr.Table.Columns
                 strColsRec &= "," & col.ColumnName
-                strValsRec &= ",'" & dr.Item(col).ToString.Replace("'", "''") & "'"
+                strValsRec &= "," & SqlLiteral(dr.Item(col))
             Next
             cmmRec.AddRawSQLText("(" & strColsRec.Substring(1) & ")")
             cmmRec.AddRawSQLText(" VALUES ")
             cmmRec.AddRawSQLText("(" & strValsRec.Substring(1) & ")")
-            DAO.DB.ExecuteNonQuery(cmmRec.BuildDbCommand())
+            DAO.DB.ExecuteNonQuery(cmmRec.BuildDbCommand(), trans)
 
 
             Dim rectype As String = dsRecurrence.Tables(recurrenceTableSchema.TableName).Rows(0).Item(recurrenceTableSchema.Fn(Schema.SwitchSyncRecurrenceMain.Fields.RecurrencePattern))
@@ -79,12 +83,12 @@ Public Class SwitchSyncRecurrenceMain
                 cmmDaily.AddRawSQLText("SwitchSyncDaily")
                 For Each col As DataColumn In drDaily.Table.Columns
                     strColsDaily &= "," & col.ColumnName
-                    strValsDaily &= ",'" & drDaily.Item(col).ToString.Replace("'", "''") & "'"
+                    strValsDaily &= "," & SqlLiteral(drDaily.Item(col))
                 Next
                 cmmDaily.AddRawSQLText("(" & strColsDaily.Substring(1) & ")")
                 cmmDaily.AddRawSQLText(" VALUES ")
                 cmmDaily.AddRawSQLText("(" & strValsDaily.Substring(1) & ")")
-                DAO.DB.ExecuteNonQuery(cmmDaily.BuildDbCommand())
+                DAO.DB.ExecuteNonQuery(cmmDaily.BuildDbCommand(), trans)
             ElseIf rectype = "Weekly" Then
                 Dim cmmWeekly As New DAOHelper.DAOCommandBuilder(DAO)
                 Dim weeklyTableSchema As New Schema.SwitchSyncWeekly
@@ -95,12 +99,12 @@ Public Class SwitchSyncRecurrenceMain
                 cmmWeekly.AddRawSQLText("SwitchSyncWeekly")
                 For Each col As DataColumn In drWeekly.Table.Columns
                     strColsWeekly &= "," & col.ColumnName
-                    strValsWeekly &= ",'" & drWeekly.Item(col).ToString.Replace("'", "''") & "'"
+                    strValsWeekly &= "," & SqlLiteral(drWeekly.Item(col))
                 Next
                 cmmWeekly.AddRawSQLText("(" & strColsWeekly.Substring(1) & ")")
                 cmmWeekly.AddRawSQLText(" VALUES ")
                 cmmWeekly.AddRawSQLText("(" & strValsWeekly.Substring(1) & ")")
-                DAO.DB.ExecuteNonQuery(cmmWeekly.BuildDbCommand())
+                DAO.DB.ExecuteNonQuery(cmmWeekly.BuildDbCommand(), trans)
             ElseIf rectype = "Monthly" Then
                 Dim cmmMonthly As New DAOHelper.DAOCommandBuilder(DAO)
                 Dim monthlyTableSchema As New Schema.SwitchSyncMonthly
@@ -111,12 +115,12 @@ Public Class SwitchSyncRecurrenceMain
                 cmmMonthly.AddRawSQLText("SwitchSyncMonthly")
                 For Each col As DataColumn In drMonthly.Table.Columns
                     strColsMonthly &= "," & col.ColumnName
-                    strValsMonthly &= ",'" & drMonthly.Item(col).ToString.Replace("'", "''") & "'"
+                    strValsMonthly &= "," & SqlLiteral(drMonthly.Item(col))
                 Next
                 cmmMonthly.AddRawSQLText("(" & strColsMonthly.Substring(1) & ")")
                 cmmMonthly.AddRawSQLText(" VALUES ")
                 cmmMonthly.AddRawSQLText("(" & strValsMonthly.Substring(1) & ")")
-                DAO.DB.ExecuteNonQuery(cmmMonthly.BuildDbCommand())
+                DAO.DB.ExecuteNonQuery(cmmMonthly.BuildDbCommand(), trans)
             ElseIf rectype = "Yearly" Then
 
                 Dim cmmYearly As New DAOHelper.DAOCommandBuilder(DAO)
@@ -128,18 +132,27 @@ Public Class SwitchSyncRecurrenceMain
                 cmmYearly.AddRawSQLText("SwitchSyncYearly")
                 For Each col As DataColumn In drYearly.Table.Columns
                     strColsYearly &= "," & col.ColumnName
-                    strValsYearly &= ",'" & drYearly.Item(col).ToString.Replace("'", "''") & "'"
+                    strValsYearly &= "," & SqlLiteral(drYearly.Item(col))
                 Next
                 cmmYearly.AddRawSQLText("(" & strColsYearly.Substring(1) & ")")
                 cmmYearly.AddRawSQLText(" VALUES ")
                 cmmYearly.AddRawSQLText("(" & strValsYearly.Substring(1) & ")")
-                DAO.DB.ExecuteNonQuery(cmmYearly.BuildDbCommand())
+                DAO.DB.ExecuteNonQuery(cmmYearly.BuildDbCommand(), trans)
 
             End If
+            trans.Commit()
         Catch ex As Exception
+            If trans IsNot Nothing Then trans.Rollback()
             p_modelState.HashTable("ErrorMsg") = "There is a problem that occurred updating switch sync recurrance schedule.  Recurrence Pattern was not saved."
+        Finally
+            If conn IsNot Nothing Then conn.Close()
         End Try
     End Sub
+
+    Private Shared Function SqlLiteral(ByVal value As Object) As String
+        If IsDBNull(value) Then Return "NULL"
+        Return "'" & value.ToString.Replace("'", "''") & "'"
+    End Function
     Protected Overrides Sub DoSelect(p_modelState As Unique.Utilities.ModelState)
 
         Dim DAO As New DAOHelper
