@@ -62,6 +62,7 @@ Public Class Assignment
 
 		Dim dbCommand = builder.BuildDbCommand
 		Dim reader = daoHelper.DB.ExecuteReader(dbCommand)
+		Try
 		While reader.Read
 			Dim assignmentGUID As Guid
 			Dim segmentGUID As Guid
@@ -83,7 +84,9 @@ Public Class Assignment
 			dbCommand = builder.BuildDbCommand
 			daoHelper.DB.ExecuteNonQuery(dbCommand)
 		End While
+		Finally
 		reader.Dispose()
+		End Try
 	End Sub
 
 	''' <summary>
@@ -103,6 +106,7 @@ Public Class Assignment
 
 		Dim dbCommand = builder.BuildDbCommand
 		Dim reader = daoHelper.DB.ExecuteReader(dbCommand)
+		Try
 		While reader.Read
 			Dim assignmentGUID As Guid
 			Dim setMainGUID As Guid
@@ -121,7 +125,9 @@ Public Class Assignment
 			dbCommand = builder.BuildDbCommand
 			daoHelper.DB.ExecuteNonQuery(dbCommand)
 		End While
+		Finally
 		reader.Dispose()
+		End Try
 	End Sub
 
 	''' <summary>
@@ -155,6 +161,7 @@ Public Class Assignment
 		builder.AddRawSQLText(portGUIDFieldName & " <> " & setMainGUIDFieldName & ")")
 		Dim dbCommand = builder.BuildDbCommand
 		Dim dataReader = daoHelper.DB.ExecuteReader(dbCommand)
+		Try
 
 		Dim crossConnectSchema = New Common.Schema.CrossConnect
 		Dim crossConnectGUIDFieldNameBase = crossConnectSchema.Fn(Common.Schema.CrossConnect.Fields.GUID)
@@ -176,7 +183,9 @@ Public Class Assignment
 			dbCommand = builder.BuildDbCommand
 			daoHelper.DB.ExecuteNonQuery(dbCommand)
 		End While
+		Finally
 		dataReader.Dispose()
+		End Try
 	End Sub
 #End Region
 
