@@ -225,29 +225,35 @@ Public Class AuthorizationCodes
     ''' Each flag is updated by its own command against the single row with this GUID.
     ''' </summary>
     Private Sub SetSentToSwitch(ByVal p_authCodeGUID As Guid, ByVal p_IsSent As Boolean)
-        Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
-        Dim idbcon As DbConnection = daoHelper.DB.CreateConnection
+        Using daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
+        Using idbcon As DbConnection = daoHelper.DB.CreateConnection
         Dim builder As New DAOHelper.DAOCommandBuilder(daoHelper)
         builder.AddRawSQLText("UPDATE " & schAuthCode.TableName & " SET ")
         builder.AddSQLExpression(fldSent, "=", p_IsSent, DbType.Boolean)
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(fldGUID, "=", p_authCodeGUID, DbType.Guid)
-        Dim dbc As DbCommand = builder.BuildDbCommand(True)
+        Using dbc As DbCommand = builder.BuildDbCommand(True)
         dbc.CommandTimeout = DisplayBuilder.CommandTimeout
         daoHelper.DB.ExecuteNonQuery(dbc)
+        End Using
+        End Using
+        End Using
     End Sub
 
     Private Sub SetWithdrawFrmSwitch(ByVal p_authCodeGUID As Guid, ByVal p_IsWithdraw As Boolean)
-        Dim daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
-        Dim idbcon As DbConnection = daoHelper.DB.CreateConnection
+        Using daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
+        Using idbcon As DbConnection = daoHelper.DB.CreateConnection
         Dim builder As New DAOHelper.DAOCommandBuilder(daoHelper)
         builder.AddRawSQLText("UPDATE " & schAuthCode.TableName & " SET ")
         builder.AddSQLExpression(fldWithdraw, "=", p_IsWithdraw, DbType.Boolean)
         builder.AddRawSQLText(" WHERE ")
         builder.AddSQLExpression(fldGUID, "=", p_authCodeGUID, DbType.Guid)
-        Dim dbc As DbCommand = builder.BuildDbCommand(True)
+        Using dbc As DbCommand = builder.BuildDbCommand(True)
         dbc.CommandTimeout = DisplayBuilder.CommandTimeout
         daoHelper.DB.ExecuteNonQuery(dbc)
+        End Using
+        End Using
+        End Using
     End Sub
 
     ''' <summary>
