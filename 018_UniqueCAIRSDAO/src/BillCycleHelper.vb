@@ -38,7 +38,7 @@ Partial Friend Class BillExecution
             ' The field must hold a date, since DBNull will not convert; only its month and day
             ' are used.
             Dim dueTime As Date = drCycle(Me.SchCycle.Fn(Common.Schema.BillingCyclePlan.Fields.Due_Date, False))
-            Dim dueDateTime As New Date(dteNextToDate.Year, dueTime.Month, dueTime.Day)
+            Dim dueDateTime As New Date(dteNextToDate.Year, dueTime.Month, Math.Min(dueTime.Day, Date.DaysInMonth(dteNextToDate.Year, dueTime.Month)))
             ' The due date never falls before the period end: a due day of 1/15 against an end of
             ' 12/31 of Y gives 1/15 of Y+1.
             If dueDateTime < dteNextToDate Then
