@@ -541,7 +541,11 @@ Partial Friend Class BillExecution
             End Get
             Set(ByVal Value As Single?)
                 Dim additional As String = m_schOverlay.Fn(Schema.BillOverlay.Fields.font_size)
-                m_drBillOverlay(additional) = Value
+                If Value.HasValue Then
+                    m_drBillOverlay(additional) = Value
+                Else
+                    m_drBillOverlay(additional) = DBNull.Value
+                End If
             End Set
 
         End Property
