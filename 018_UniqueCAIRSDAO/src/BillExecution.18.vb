@@ -364,9 +364,9 @@ Partial Friend Class BillExecution
                     End If
 
 
-                    ' Payments are shown and subtracted only when a previous balance exists;
-                    ' if it is missing the balance after payments stays 0.
-                    If m_billWithBalance.PreviousBalance.HasValue Then
+                    ' Payments are shown and subtracted only when a payment total exists;
+                    ' if it is missing the balance after payments is not reduced.
+                    If m_billWithBalance.TotalPayment.HasValue Then
                         AddRowToGrid(gridDoc, New GridDocCell() {New GridDocCell(titleTotalPayments, styleRegular), New GridDocCell(Format(m_billWithBalance.TotalPayment.GetValueOrDefault, Me.GetLocalCurrencyFormat), styleRegular, Infragistics.Documents.Report.ContentAlignment.Right)})
                         totalPrevBalAfterPayments -= m_billWithBalance.TotalPayment.GetValueOrDefault
                     End If
