@@ -96,7 +96,7 @@ Partial Class BillExecution
                     If pageCount <= 1 Then
                         Return retRange
                     End If
-                    retRange.StartPage = 1
+                    retRange.StartPage = 2
                     retRange.EndPage = pageCount - 1
                 Case Schema.BillOverlay.PageRange.OnAllPagesExceptFirst
                     If pageCount <= 1 Then
