@@ -332,7 +332,7 @@ Friend Partial Class BillExecution
 
                     'If the date is between the start and end dates ignoring the year
                     'BUt if the month of the end of the range is less than the month of the beginning of the range
-                    If fromDayMonth.Month > toDayMonth.Month Then
+                    If fromDayMonth.Month > toDayMonth.Month AndAlso nextBillDate.NextStartDate.Value.Month < fromDayMonth.Month Then
                         year -= 1
                     End If
 
