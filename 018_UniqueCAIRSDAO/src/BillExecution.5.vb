@@ -261,11 +261,11 @@ Partial Friend Class BillExecution
         deliveryPreference = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.DeliveryPreference)
         lastDeliveryAttempt = helpDeliver.Fn(Schema.View.BillsByDeliveryMethod.Fields.Last_Delivery_Attempt_Date)
 
-        ' A row matches when it already has a last delivery attempt date. When folder delivery
+        ' A row matches when it has no last delivery attempt date yet. When folder delivery
         ' is off, a row also matches when neither its mail nor its email preference is "do not
         ' send".
         Dim grpOr As New Group(SearchOperator.OR)
-        grpOr.AddItemToSearch(New Item(lastDeliveryAttempt, " IS NOT ", DBNull.Value, DbType.Date))
+        grpOr.AddItemToSearch(New Item(lastDeliveryAttempt, " IS ", DBNull.Value, DbType.Date))
 
         If settings.DistributeBillsToFolder = False Then
             Dim grpAnd As New Group(SearchOperator.AND)
