@@ -267,7 +267,7 @@ Partial Class BillExecution
                                                                 Utilities.Search.SimpleSqlFunctionType.None))
         smSearchAssoc.AddItemToSearch(New Utilities.Search.Item(Common.Schema.View.EquipmentServiceAssignedList.Fields.ItemDeleted.ToString, _
                                                                 "=", _
-                                                                1, _
+                                                                0, _
                                                                 DbType.Boolean, _
                                                                 "", _
                                                                 Utilities.Search.SimpleSqlFunctionType.None))
@@ -373,7 +373,7 @@ Partial Class BillExecution
             zip.CompressionLevel = Ionic.Zlib.CompressionLevel.BestCompression
             ' An empty directory path puts bill.xml at the root of the archive instead of under
             ' its folder path on disk.
-            zip.AddFile(fullFileName, String.Empty)
+            zip.UpdateFile(fullFileName, String.Empty)
 
             zip.Save()
         End Using
