@@ -242,7 +242,7 @@ Partial Friend Class BillExecution
     ''' numbers are repaired through their own command rather than the shared helper.
     ''' </summary>
     Private Sub AddMissingBilledHistoryRecords(ByVal p_modelState As ModelState)
-        Dim helperDAO As New DAOHelper(Nothing, Nothing, Nothing)
+        Using helperDAO As New DAOHelper(Nothing, Nothing, Nothing)
         AddMissingBilledHistoryRecords_AddAccounts(p_modelState, helperDAO)
         AddMissingBilledHistoryRecords_AddCircuits(p_modelState, helperDAO)
         AddMissingBilledHistoryRecords_AddSegments(p_modelState, helperDAO)
@@ -251,6 +251,7 @@ Partial Friend Class BillExecution
         AddMissingBilledHistoryRecords_Subscribers(p_modelState, helperDAO)
         AddMissingBilledHistoryRecords_AddCallNumbers(p_modelState)
         AddMissingBilledHistoryRecords_AddStandardSet(p_modelState, helperDAO)
+        End Using
     End Sub
     Private Sub AddMissingBilledHistoryRecords_AddCallNumbers(ByVal p_modelState As ModelState)
         ' Install_Date must be present and convertible by CDate. A value that is not a date throws
