@@ -335,7 +335,7 @@ Partial Class BillExecution
 
                 AddRowToGrid(myGrid,
                              New GridDocCell(currentBillChargeTotalLabel, NotBoldStyle, Nothing),
-                             New GridDocCell("$1480.58", NotBoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
+                             New GridDocCell("$1,450.58", NotBoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
 
                 'blank
                 AddBlankRowToGrid(myGrid)
@@ -343,10 +343,10 @@ Partial Class BillExecution
                              New GridDocCell(totalAdjustmentLabel, NotBoldStyle, Nothing),
                              New GridDocCell("$10.00", NotBoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
 
-                ' 1,632.98 + 1,480.58 + 10.00 = 3,123.56.
+                ' 1,632.98 + 1,450.58 + 10.00 = 3,093.56.
                 AddRowToGrid(myGrid,
                              New GridDocCell(totalReimbursableChargeAmountDueLabel, BoldStyle, Nothing),
-                             New GridDocCell("$3123.56", BoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
+                             New GridDocCell("$3,093.56", BoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
 
             Else
                 'NOT REVISE
