@@ -96,7 +96,7 @@ Public Class BilledAssignmentItemRecurring
       End If
     End If
     If String.IsNullOrEmpty(filterStatement) Then
-      filterStatement = String.Format(" order by {0}, {1} ", fl.Fn(EquipmentServiceAssignedList.Fields.Edl, False), fl.Fn(EquipmentServiceAssignedList.Fields.ServiceYearMonth, True))
+      filterStatement = String.Format(" order by {0}, {1} ", fl.Fn(EquipmentServiceAssignedList.Fields.Edl, False), fl.Fn(EquipmentServiceAssignedList.Fields.ServiceYearMonth, False))
       rawFilterStatement = filterStatement
     Else
     End If
