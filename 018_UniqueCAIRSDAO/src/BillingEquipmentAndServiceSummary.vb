@@ -36,6 +36,7 @@ Public Class BillingEquipmentAndServiceSummary
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strMACSUM), String.Empty)
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strMACS), String.Empty)
         groupByFields = Text.RegularExpressions.Regex.Replace(groupByFields, String.Format("{0},?", strUnbilled_OneTime_Charges), String.Empty)
+        groupByFields = groupByFields.TrimEnd(","c, " "c)
         ' Each sum is aliased to its own column name, so the summary keeps the same columns as
         ' the detail list. For example, "Site" gives "Site,SUM(Total_Recurring_Charge) AS Total_Recurring_Charge,...".
         Return groupByFields & If(groupByFields = String.Empty, String.Empty, ",") & "SUM(" & strMACSUM & ") AS " & strMACSUM & "," &
