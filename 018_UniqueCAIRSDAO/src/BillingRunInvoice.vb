@@ -57,7 +57,7 @@ Public Class BillingRunInvoice
            Using importFileLoader As New Root.DAOCore.DAODataCommand.StandardLoadByRelatedGuid(Of DTO.Table.BillingPeriodInvoiceImportFile.DTOBasic)
                importFileLoader.SearchGuidFieldName = dtoBillingPeriodInvoiceImportFileSchema.FnBillingPeriodVendorInvoiceGUID(False)
                Dim importFile As DTO.Table.BillingPeriodInvoiceImportFile.DTOBasic = importFileLoader.TryLoadFirst(billingPeriodInvoiceGuid)
-               ImportFileGuid = importFile.GUID
+               If importFile IsNot Nothing Then ImportFileGuid = importFile.GUID
            End Using
 
 
