@@ -496,7 +496,7 @@ Public Class BulkImportRecord
         m_settings.ParentGuidFieldName = l_disp.ParentGUIDFieldName
         m_settings.Displays.ListClass = l_disp
 
-        Dim l_schemaObject As IBulkImportRecordBase = New BulkImportCircuit.SchemaName
+        Dim l_schemaObject As IBulkImportRecordBase = New BulkImportStandardDirectory.SchemaName
         p_modelState.HashTable("SchemaObject") = l_schemaObject
 
     End Sub
