@@ -89,8 +89,9 @@ Friend Class CESSwitchSyncHelper
   ''' For callers without a log helper: a parameterless helper is created for the messages.
   ''' </summary>
   Friend Shared Function UpdateLogAndShouldContinue(ByVal dtoLog As DTO.Table.SwitchSyncLog.DTOBasic) As Boolean
-    Dim processHelper As New Common.Helpers.DAOCore.Log.ServiceLogHelper()
-    Return UpdateLogAndShouldContinue(dtoLog, processHelper)
+    Using processHelper As New Common.Helpers.DAOCore.Log.ServiceLogHelper()
+      Return UpdateLogAndShouldContinue(dtoLog, processHelper)
+    End Using
   End Function
 
   ''' <summary>
@@ -202,12 +203,13 @@ Friend Class CESSwitchSyncHelper
 
     If Not String.IsNullOrEmpty(switchDumpRange) AndAlso UCase(switchDumpRange) <> "X" Then
 
-      Dim swPrefixMS = New Utilities.ModelState("WindowService.GetCairsSwitchPrefix")
-      swPrefixMS.HashTable.Add("DumpRange", switchDumpRange)
-      swPrefixMS.HashTable.Add("SwitchGUID", dtoLog.SwitchGUID)
-      swPrefixMS.HashTable.Add("CairsDialPrefix", True)
-      DAOEntry.ProcessRequest(swPrefixMS, userPrivs)
-      switchDumpRange = CType(swPrefixMS.HashTable("DumpRange"), String)
+      Using swPrefixMS = New Utilities.ModelState("WindowService.GetCairsSwitchPrefix")
+        swPrefixMS.HashTable.Add("DumpRange", switchDumpRange)
+        swPrefixMS.HashTable.Add("SwitchGUID", dtoLog.SwitchGUID)
+        swPrefixMS.HashTable.Add("CairsDialPrefix", True)
+        DAOEntry.ProcessRequest(swPrefixMS, userPrivs)
+        switchDumpRange = CType(swPrefixMS.HashTable("DumpRange"), String)
+      End Using
     End If
 
     Using mS As Unique.Utilities.ModelState = New Utilities.ModelState("SwitchSync.SELECT.SyncFromExistingReport")
