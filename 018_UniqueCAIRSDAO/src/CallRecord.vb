@@ -601,7 +601,7 @@ Public Class CallRecord
             ds = helper.DB.ExecuteDataSet(cmd)
             If needsExtraQuery Then
                 bldr.Reset()
-                bldr.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM " & aSch.ViewName & " WHERE " & distinctFldName & " is NULL ")
+                bldr.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM (SELECT * FROM " & aSch.ViewName & " " & whereClause & ") AS NULLCHK WHERE " & distinctFldName & " is NULL ")
                 cmd = bldr.BuildDbCommand
                 Dim dsr As New DataSet
                 dsr = helper.DB.ExecuteDataSet(cmd)
@@ -775,7 +775,7 @@ Public Class CallRecord
             bldr.AddRawSQLText(" WHERE ")
             bldr.AddSQLExpression(fldCallTime, ">=", fromDate, DbType.Date)
             bldr.AddRawSQLText(" AND ")
-            bldr.AddSQLExpression(fldCallTime, "<=", toDate.AddDays(1).AddTicks(-1), DbType.Date)
+            bldr.AddSQLExpression(fldCallTime, "<", toDate.Date.AddDays(1), DbType.DateTime)
             bldr.AddRawSQLText(" ORDER BY ")
             bldr.AddRawSQLText(fldExtension & " ASC, " & fldNumber & " ASC, " & fldCallTime & " ASC, " & fldDuration & " DESC ")
 
