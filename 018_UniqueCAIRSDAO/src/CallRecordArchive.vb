@@ -212,9 +212,9 @@ Public Class CallRecordArchive
             bulkCopy.WriteToServer(sourceTbl)
         Catch ex As Exception
             Throw ex
+        Finally
+            bulkCopy.Close()
         End Try
-
-        bulkCopy.Close()
 
     End Sub
 
@@ -323,7 +323,7 @@ Public Class CallRecordArchive
         '----compile the Null Count
         If addNullCount Then
             builder.Reset()
-            builder.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM " & archiveList.ViewName & " WHERE " & distinctFldName & " is NULL ")
+            builder.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM (SELECT * FROM " & archiveList.ViewName & " " & whereClause & ") AS FLT WHERE " & distinctFldName & " is NULL ")
             dbCmd = builder.BuildDbCommand(True)
             Dim ds1 As New DataSet
             ds1 = DAO.DB.ExecuteDataSet(dbCmd)
