@@ -216,7 +216,7 @@ Public Class CallRecordArchiveList
 
         If hasNulls Then
             DAOCMD.Reset()
-            DAOCMD.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM " & schemaCallRecord.ViewName & " WHERE " & distinctFldName & " is NULL ")
+            DAOCMD.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM (SELECT * FROM " & schemaCallRecord.ViewName & " " & whereClause & ") AS NullRows WHERE " & distinctFldName & " is NULL ")
             cmdSQL = DAOCMD.BuildDbCommand(True)
             Dim rDs As New DataSet()
             rDs = DAO.DB.ExecuteDataSet(cmdSQL)
