@@ -177,7 +177,7 @@ Partial Public Class SwitchSync
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -198,7 +198,7 @@ Partial Public Class SwitchSync
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -219,11 +219,11 @@ Partial Public Class SwitchSync
         ''' </summary>
         Private Function DoNotLike(ByVal reportRow As DataRow, ByVal test As String) As Object
             Dim expParts() As String = test.Split("|"c)
-            Dim evalParts() As String = Regex.Split(expParts(0), "NOT LIKE")
+            Dim evalParts() As String = Regex.Split(expParts(0), "NOT LIKE", RegexOptions.IgnoreCase)
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -245,11 +245,11 @@ Partial Public Class SwitchSync
         ''' </summary>
         Private Function DoLike(ByVal reportRow As DataRow, ByVal test As String) As Object
             Dim expParts() As String = test.Split("|"c)
-            Dim evalParts() As String = Regex.Split(expParts(0), "LIKE")
+            Dim evalParts() As String = Regex.Split(expParts(0), "LIKE", RegexOptions.IgnoreCase)
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -271,7 +271,7 @@ Partial Public Class SwitchSync
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -307,7 +307,7 @@ Partial Public Class SwitchSync
 
             CheckThenExpressionIsComplete(test, expParts)
 
-            If reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
+            If reportRow.Table.Columns.Contains(evalParts(0).Trim) AndAlso reportRow(evalParts(0).Trim) Is DBNull.Value Then Return Nothing
 
             Dim actualValue As String
             If reportRow.Table.Columns.Contains(evalParts(0).Trim) Then
@@ -645,7 +645,7 @@ Partial Public Class SwitchSync
                     Dim mergedColHasVal As String = Utilities.StringManip.ObjectToString(mergedRow(tbl.Columns(i).ColumnName)).Trim().ToUpper()
 
                     If curColHasVal <> mergedColHasVal Then
-                        If (curColHasVal = "" AndAlso mergedColHasVal = "Null") OrElse (String.IsNullOrEmpty(curColHasVal) AndAlso mergedColHasVal = Guid.Empty.ToString()) Then Continue For
+                        If (curColHasVal = "" AndAlso mergedColHasVal = "NULL") OrElse (String.IsNullOrEmpty(curColHasVal) AndAlso mergedColHasVal = Guid.Empty.ToString()) Then Continue For
                         Return False
                     End If
                 End If
