@@ -112,10 +112,10 @@ Partial Public Class SwitchSync
                     Else
                         ' A repeated option drops its earlier entry, values included, and is
                         ' re-added at the end, so the last occurrence wins. An entry counts as the
-                        ' same option when it contains the token followed by a bar.
+                        ' same option when it begins with the token followed by a bar.
                         dnRange = True
                         For index As Integer = 0 To featureColl.Count - 1
-                            If featureColl(index).Contains(opsArray(i) & "|") Then
+                            If featureColl(index).StartsWith(opsArray(i) & "|", StringComparison.Ordinal) Then
                                 featureColl.RemoveAt(index)
                                 Exit For
                             End If
