@@ -211,7 +211,8 @@ Public Class ConfigurationPackage
     End Sub
 
     ''' <summary>
-    ''' Marks every descendant of p_GUID as inherited (HasAccess 2, IsAccessable True). Recursion
+    ''' Marks every descendant of p_GUID as accessible (IsAccessable True), and as inherited
+    ''' (HasAccess 2) where it has no direct assignment of its own. Recursion
     ''' goes as deep as the tree, so a ParentGUID cycle would never end.
     ''' </summary>
     Private Sub GetchildGUID(ByRef dtOrgs As DataTable, ByVal p_GUID As Guid)
@@ -219,7 +220,9 @@ Public Class ConfigurationPackage
 
         Dim dr As DataRow
         For Each dr In dtOrgs.Select(objOrgData.Fn(Schema.OrgData.Fields.ParentGUID) & " = '" & p_GUID.ToString & "'")
-            dr.Item(HasAccess) = 2
+            If CType(dr.Item(HasAccess), Integer) = 0 Then
+                dr.Item(HasAccess) = 2
+            End If
             dr.Item(IsAccessable) = True
             GetchildGUID(dtOrgs, New Guid(dr(objOrgData.Fn(Schema.OrgData.Fields.GUID)).ToString))
         Next
