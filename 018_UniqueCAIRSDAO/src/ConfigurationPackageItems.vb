@@ -119,7 +119,7 @@ Public Class ConfigurationPackageItems
         Dim stType = Schema.EquipmentServiceType.Fields.Equipment_Or_Service_Type.ToString()
         If p_modelState.HashTable.Contains(stType) Then
             Dim _isEquip As Boolean = CType(p_modelState.HashTable(stType), Boolean)
-            SetBillableCostTypeNameCaption(p_modelState, _isEquip)
+            SetBillableCostTypeNameCaption(p_modelState, Not _isEquip)
         End If
     End Sub
 
@@ -201,7 +201,7 @@ Public Class ConfigurationPackageItems
         ' An item is offered only if no package item uses it yet, or if it is the one the current
         ' package item already holds. This keeps the current choice visible.
         dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(availView.FnAdditional(Schema.View.EquipmentServiceItemAvailability.AdditionalFields.Configuration_Package_Items_Guid), " IS ", System.DBNull.Value, System.Data.DbType.Guid))
-        dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(availView.FnAdditional(Schema.View.EquipmentServiceItemAvailability.AdditionalFields.Configuration_Package_Items_Guid), "=", packItemGuid, System.Data.DbType.Guid))
+        dupeNamesGroup.AddItemToSearch(New Utilities.Search.Item(availView.Fn(Schema.EquipmentServiceItem.Fields.Guid), "=", packItemGuid, System.Data.DbType.Guid))
 
         srchGrp.AddGroupToSearch(dupeNamesGroup)
 
