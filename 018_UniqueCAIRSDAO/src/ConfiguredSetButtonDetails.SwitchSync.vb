@@ -657,19 +657,19 @@ Public Class ConfiguredSetButtonDetails
 
             Friend Property SwitchGUID() As Guid
                 Get
-                    Return CType(m_dbCmd.Parameters(0).Value, Guid)
+                    Return CType(m_dbCmd.Parameters(1).Value, Guid)
                 End Get
                 Set(ByVal Value As Guid)
-                    m_dbCmd.Parameters(0).Value = Value
+                    m_dbCmd.Parameters(1).Value = Value
                 End Set
             End Property
 
             Friend Property PortGUID() As Guid
                 Get
-                    Return CType(m_dbCmd.Parameters(1).Value, Guid)
+                    Return CType(m_dbCmd.Parameters(0).Value, Guid)
                 End Get
                 Set(ByVal Value As Guid)
-                    m_dbCmd.Parameters(1).Value = Value
+                    m_dbCmd.Parameters(0).Value = Value
                 End Set
             End Property
 
