@@ -221,6 +221,9 @@ Partial Public Class ConfiguredSetDevice
 
   Private Sub AddDeviceDisplaysToDataset(ds As DataSet)
     Dim helper As New DAOHelper(Nothing, Nothing)
+    SyncLock _deviceDisplaySyncLock
+      _deviceDisplayTable = Nothing
+    End SyncLock
     Dim displaySet As New DisplayBuilderHelper
     Dim configType As Type = GetType(Schema.SetManagementDerived.ConfigurationType)
     Dim configVals = [Enum].GetValues(configType)
@@ -254,16 +257,18 @@ Partial Public Class ConfiguredSetDevice
   Public Delegate Sub MergeDisplayTablesCaller(displaySet As DisplayBuilderHelper, displayKey As String)
 
   Public Shared Function GetSwitchGuid(ByVal setGuid As System.Guid) As System.Guid
-    Dim helper As New DAOHelper(Nothing, Nothing)
-    Dim builder = New DAOHelper.DAOCommandBuilder(helper)
-    builder.AddRawSQLText("SELECT " & Schema.SetMain.Fields.SwitchGuid.ToString & " FROM SetMain WHERE ")
-    builder.AddSQLExpression(Schema.SetMain.Fields.GUID.ToString, "=", setGuid, DbType.Guid)
-    helper.DB.CreateConnection()
-    Using comm As DbCommand = builder.BuildDbCommand(True)
-      Dim res As Object = helper.DB.ExecuteScalar(comm)
-      If Not (res Is Nothing OrElse res Is DBNull.Value) Then
-        Return CType(res, Guid)
-      End If
+    Using helper As New DAOHelper(Nothing, Nothing)
+      Dim builder = New DAOHelper.DAOCommandBuilder(helper)
+      builder.AddRawSQLText("SELECT " & Schema.SetMain.Fields.SwitchGuid.ToString & " FROM SetMain WHERE ")
+      builder.AddSQLExpression(Schema.SetMain.Fields.GUID.ToString, "=", setGuid, DbType.Guid)
+      Using conn As DbConnection = helper.DB.CreateConnection()
+        Using comm As DbCommand = builder.BuildDbCommand(True)
+          Dim res As Object = helper.DB.ExecuteScalar(comm)
+          If Not (res Is Nothing OrElse res Is DBNull.Value) Then
+            Return CType(res, Guid)
+          End If
+        End Using
+      End Using
     End Using
     ' When no row matches or SwitchGuid is null, the result is Guid.Empty.
     Return System.Guid.Empty
