@@ -310,7 +310,7 @@ Friend Class ConnectivityImportRawDetail
 
             _drProcessed(schProcessed.Fn(CrossImportDetail.Fields.Path, False)) = drRaw(schRawData.Fn(CrossImportRawDetail.Fields.ZCablePair, False))
 
-            ' GuidPair is still Guid.Empty when the cable or pair text was blank.
+            ' GuidPair is still Guid.Empty when the pair text was blank.
             _drProcessed(schProcessed.Fn(CrossImportDetail.Fields.CrossConnect, False)) = GuidHelper.GuidToDbObject(values.GuidPair)
             _drProcessed(schProcessed.Fn(CrossImportDetail.Fields.ConnectedTerminal, False)) = values.GuidTerminal
 
@@ -394,10 +394,10 @@ Friend Class ConnectivityImportRawDetail
                                                 New Unique.Utilities.Search.Item(Unique.CAIRS.Common.Schema.ConnectionGroup.Fields.ConnectionGroup.ToString, "=", _strCable, DbType.String, "", SimpleSqlFunctionType.None), False))
                 End If
 
-                ' With cable or pair blank, this step is skipped and the row passes with
-                ' GuidPair left as Guid.Empty. A default connection found above is not checked
-                ' here.
-                If Not (_strCable = String.Empty OrElse _strPair = String.Empty) Then
+                ' With pair blank, this step is skipped and the row passes with
+                ' GuidPair left as Guid.Empty. A default connection found above is checked
+                ' here like a named one.
+                If Not _strPair = String.Empty Then
                     If _results.GuidCable = Guid.Empty Then
                         _strError = "Connection " & _strCable & " was not found."
                     Else
