@@ -46,7 +46,7 @@ Public Class CustomDropdown
         If p_modelState.HashTable.Item("GUID") Is Nothing OrElse CType(p_modelState.HashTable.Item("GUID"), Guid) = Guid.Empty Then
             ' Passing True means the first visit to a field with no dropdown record creates
             ' one.
-            p_modelState.HashTable.Add("GUID", ReturnDropdownGuid(fieldName, True))
+            p_modelState.HashTable.Item("GUID") = ReturnDropdownGuid(fieldName, True)
         End If
 
         MyBase.DoList(p_modelState)
