@@ -894,7 +894,7 @@ Friend Class WorkOrder
         ' to that row. Its connectivity, equipment (limited to the current order), accounting
         ' management and customer accounting are loaded there, and a copy of the circuit row is
         ' added under it.
-        Dim billedAssnGUID As Guid = GuidHelper.ObjectToGuid(Me.Base.ExecuteScalarByRecord(biAssoc.TableName, biAssoc.Fn(BilledAssignmentSegmentAssoc.Fields.SegmentGUID), segmentValues.GUID, biAssoc.Fn(BilledAssignmentSegmentAssoc.Fields.BilledAssignmentGUID), False))
+        Dim billedAssnGUID As Guid = GuidHelper.ObjectToGuid(Me.Base.ExecuteScalarByRecord(biAssoc.TableName, biAssoc.Fn(BilledAssignmentSegmentAssoc.Fields.BilledAssignmentGUID), segmentValues.GUID, biAssoc.Fn(BilledAssignmentSegmentAssoc.Fields.SegmentGUID), False))
         ' A segment with no billed assignment link is left out of the report entirely.
         If billedAssnGUID = Guid.Empty Then Return
 
