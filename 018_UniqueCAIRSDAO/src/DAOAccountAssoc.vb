@@ -37,8 +37,10 @@ Public Class DAOAccountAssoc
         cmd.AddOrderByClause()
         cmd.AddRawSQLText(schBillingAccount.FnData)
 
-        Dim dbCmd As Data.Common.DbCommand = cmd.BuildDbCommand
-        Dim dt As Data.DataTable = daoManager.FillManager.FillDataTable(dbCmd, schAssoc.TableName)
+        Dim dt As Data.DataTable
+        Using dbCmd As Data.Common.DbCommand = cmd.BuildDbCommand
+            dt = daoManager.FillManager.FillDataTable(dbCmd, schAssoc.TableName)
+        End Using
 
         Dim ds As New Data.DataSet
         ds.Tables.Add(dt)
