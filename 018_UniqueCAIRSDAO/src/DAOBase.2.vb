@@ -196,7 +196,7 @@ Partial Public Class DAOBase
                     Dim recGUID As Guid = DirectCast(dr(m_settings.PrimaryKeyName), Guid)
                     DoUpdateBilledAssignment(recGUID, p_modelState)
                 End If
-                Me.DoInsert_ManageWorkOrderGUID(p_modelState, ds)
+                If dt.Columns.Contains("GUID") Then Me.DoInsert_ManageWorkOrderGUID(p_modelState, GuidHelper.ObjectToGuid(dr("GUID")))
             End If
         Next
 
