@@ -200,8 +200,9 @@ Partial Public Class DAOBase
 
         Dim srchGrp = New Unique.Utilities.Search.Group
 
-        Dim grpSrchCount As Integer = 0
+        Dim grpSrchCount As Integer = -1
         For Each groupByField As String In groupByFields
+            grpSrchCount += 1
             Dim val As Object = p_modelState.HashTable(groupByField)
             Dim dataType As DbType
             If val Is Nothing Then
@@ -252,7 +253,6 @@ Partial Public Class DAOBase
             Else
                 srchGrp.AddItemToSearch(New Unique.Utilities.Search.Item(groupByField, "=", val, dataType))
             End If
-            grpSrchCount += 1
         Next
 
         If srchGrp.HasItems = False Then Return Nothing
