@@ -69,8 +69,8 @@ Partial Public Class DAOBase
             If tran IsNot Nothing AndAlso Me.Transaction Is Nothing Then
                 tran.Rollback()
             End If
-            If m_settings.Actions.DeleteKey = "PortalRequest.DELETE" Then
-                Throw New ApplicationException("Cannot delete a General Order that already has a work package attached. To close general order, cancel or complete work packages before setting Project Close Date.")
+            If m_settings.Actions.DeleteKey = "PortalRequest.DELETE" AndAlso TypeOf ex.InnerException Is System.Data.Common.DbException AndAlso ex.InnerException.Message.Contains("conflicted with the REFERENCE constraint") Then
+                Throw New ApplicationException("Cannot delete a General Order that already has a work package attached. To close general order, cancel or complete work packages before setting Project Close Date.", ex)
             Else
                 Throw ex
             End If
@@ -105,9 +105,14 @@ Partial Public Class DAOBase
                 tran = Me.Transaction
             End If
 
-            If DoDeleteAssignmentRecord(deleteRecordGUID, daoHelper, tran) = False Then
-                Throw New Exception("Error deleting assignment record")
-            End If
+            Try
+                If DoDeleteAssignmentRecord(deleteRecordGUID, daoHelper, tran) = False Then
+                    Throw New Exception("Error deleting assignment record")
+                End If
+            Catch
+                If Transaction Is Nothing Then tran.Rollback()
+                Throw
+            End Try
         Else
             If Transaction Is Nothing Then
                 tran = cnx.BeginTransaction
@@ -194,8 +199,8 @@ Partial Public Class DAOBase
                 For Each row As DataRow In dsDataToDelete.Tables(0).Rows
                     If row.RowState = DataRowState.Deleted Then
                         If dsDataToDelete.Tables(0).Columns.Contains("GUID") Then
-                            Dim dataGuid As Guid = DirectCast(row("GUID", DataRowVersion.Original), Guid)
                             If row("GUID", DataRowVersion.Original) IsNot DBNull.Value Then
+                                Dim dataGuid As Guid = DirectCast(row("GUID", DataRowVersion.Original), Guid)
                                 If Transaction Is Nothing Then
                                     Transaction = DoDelete_ManageAssignmentTables(p_ModelState, dataGuid, helperDao, conn)
 
@@ -228,6 +233,7 @@ Partial Public Class DAOBase
         Finally
             If isNewConnection = True Then
                 Connection = Nothing
+                Transaction = Nothing
                 conn.Close()
             End If
         End Try
