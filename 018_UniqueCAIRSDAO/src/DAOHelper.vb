@@ -414,13 +414,17 @@ Public Class DAOHelper
                 field = orderByClauseFields(i)
                 ' Reversal example: " LASTNAME" becomes " LASTNAME DESC", and " AGE DESC" becomes
                 ' " AGE". Left drops " DESC" and anything after it.
-                descSearch = InStr(field, " DESC", CompareMethod.Text)
+                descSearch = FindOrderKeyword(field, "DESC")
 
                 If (descSearch > 0) Then
                     ' remove the DESC option
                     field = Left(field, descSearch - 1)
                 Else
-                    ' add the DESC option
+                    ' add the DESC option, replacing any ASC option
+                    descSearch = FindOrderKeyword(field, "ASC")
+                    If (descSearch > 0) Then
+                        field = Left(field, descSearch - 1)
+                    End If
                     field = field & " DESC"
                 End If
 
@@ -457,7 +461,7 @@ Public Class DAOHelper
 
                 For i = LBound(orderByClauseFields) To UBound(orderByClauseFields)
                     field = orderByClauseFields(i)
-                    descSearch = InStr(field, " DESC", CompareMethod.Text)
+                    descSearch = FindOrderKeyword(field, "DESC")
 
                     If (descSearch > 0) Then
                         ' remove the DESC option
@@ -468,6 +472,11 @@ Public Class DAOHelper
                 Next
             End If
             Return orderByClauseFields
+        End Function
+        Private Shared Function FindOrderKeyword(ByVal field As String, ByVal keyword As String) As Integer
+            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(field, "\s+" & keyword & "\b", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            If m.Success Then Return m.Index + 1
+            Return 0
         End Function
         Public Function ReturnOrderByFieldsAsHashtable(ByVal standardOrderByClause As String, ByVal includeDescendingKeywordInResults As Boolean) As System.Collections.Hashtable
             Dim tempArray() As String = ReturnOrderByFields(standardOrderByClause, includeDescendingKeywordInResults)
@@ -832,7 +841,7 @@ Public Class DAOHelper
                 Case DBField.EnumDBType.Odbc
                     strReturn = "?"
                 Case DBField.EnumDBType.Oracle
-                    strReturn = "@" & parameterName
+                    strReturn = ":" & parameterName
                 Case DBField.EnumDBType.SQLServer
                     strReturn = "@" & parameterName
                 Case Else
