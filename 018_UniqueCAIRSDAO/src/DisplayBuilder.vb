@@ -83,6 +83,7 @@ Public Class DisplayBuilder
     ' query below.
     If p_modelState IsNot Nothing AndAlso p_modelState.HashTable.Contains("DBConnection") Then
       If p_modelState.HashTable("DBConnection") IsNot Nothing Then
+        Fill_CloseInternalConnection(dbConn)
         dbConn = CType(p_modelState.HashTable("DBConnection"), System.Data.Common.DbConnection)
       End If
     End If
@@ -525,7 +526,7 @@ Public Class DisplayBuilder
     ' text step.
     Dim schemaDataTable As DataTable = Fill_GetSchemaDataTable(displaySchema, dtDisplay, daFields)
 
-    Fill_ManageCustomSearchText(p_modelState, myProps, schemaDataTable, dtDisplay, daFields, displaySchema, searchGroup, customDropDownSearchGroup, userPrivileges, sqlOrderByClause, dbConnection)
+    Fill_ManageCustomSearchText(p_modelState, myProps, schemaDataTable, dtDisplay, daFields, displaySchema, searchGroup, customDropDownSearchGroup, userPrivilegesForDataFiltering, sqlOrderByClause, dbConnection)
 
     ' The caller owns the reader and the connection. ExecuteReader requires the connection to be
     ' open.
@@ -1799,13 +1800,6 @@ Public Class DisplayBuilder
       Else
         sqlBuilder.AddRawSQLText(" GROUP BY ")
         sqlBuilder.AddRawSQLText(AddGroupByClauseFields)
-        ' Without a sort the grouped rows are ordered by the grouping fields. With a sort the
-        ' ORDER BY goes outside the derived table below.
-        If Not useGroupByClause Then
-          sqlBuilder.AddRawSQLText(" ORDER BY ")
-          sqlBuilder.AddRawSQLText(AddGroupByClauseFields)
-          sqlBuilder.AddRawSQLText(Space(1))
-        End If
       End If
     End If
 
@@ -1816,6 +1810,14 @@ Public Class DisplayBuilder
         sqlBuilder.AddRawSQLText(" HAVING ")
         sqlBuilder.AddWhereClauseFromSearchGroup(userSearch, False)
       End If
+    End If
+
+    ' Without a sort the grouped rows are ordered by the grouping fields. With a sort the
+    ' ORDER BY goes outside the derived table below.
+    If Not returnAsGrandTotalQuery AndAlso AddGroupByClauseFields <> String.Empty AndAlso Not useGroupByClause Then
+      sqlBuilder.AddRawSQLText(" ORDER BY ")
+      sqlBuilder.AddRawSQLText(AddGroupByClauseFields)
+      sqlBuilder.AddRawSQLText(Space(1))
     End If
 
 
