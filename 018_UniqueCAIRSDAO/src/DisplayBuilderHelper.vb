@@ -306,6 +306,8 @@ Public Class DisplayBuilderHelper
             If Me.m_dbConnection IsNot Nothing AndAlso Me.m_dbTransaction IsNot Nothing Then dbCommand.Transaction = Me.m_dbTransaction
             ' STEP 3: Transfer the data from the view dataset into a dataset based on the primary table
             dsDataToAdd = SaveAllDataForDisplay_TransferViewDataToTableDataset(primaryTableViewFields, dsDataToAdd, displaySchema, dbCommand, daoHelper, viewTableIndex)
+            ' The transferred dataset holds only the primary table.
+            tableIndex = 0
         Else
             ' This command's transaction is set just before the adapter update.
             dbCommand = builder.GetSelectCommand(displaySchema)
@@ -321,8 +323,8 @@ Public Class DisplayBuilderHelper
         ' Only a connection created here is opened here. It is closed in the Finally block.
         If Me.m_dbConnection Is Nothing Then dbConnection.Open()
 
+        Dim tr As System.Data.Common.DbTransaction = Nothing
         Try
-            Dim tr As System.Data.Common.DbTransaction
             ' A caller's transaction is used as is. Commit and rollback happen here only for a
             ' transaction begun here.
             If Me.m_dbTransaction IsNot Nothing Then
@@ -380,7 +382,7 @@ Public Class DisplayBuilderHelper
             If Me.m_dbTransaction Is Nothing Then
                 ' Only a transaction begun here is rolled back. A caller's transaction is left
                 ' for the caller to end.
-                If dbAdapter.SelectCommand.Transaction IsNot Nothing Then dbAdapter.SelectCommand.Transaction.Rollback()
+                If tr IsNot Nothing Then tr.Rollback()
             End If
             ' Known database errors are found by their message text and rethrown with a
             ' readable message. Any other database error is rethrown.
@@ -392,7 +394,7 @@ Public Class DisplayBuilderHelper
             Throw dbe
         Catch ex As Exception
             If Me.m_dbTransaction Is Nothing Then
-                If dbAdapter.SelectCommand.Transaction IsNot Nothing Then dbAdapter.SelectCommand.Transaction.Rollback()
+                If tr IsNot Nothing Then tr.Rollback()
             End If
             Throw
         Finally
@@ -694,9 +696,8 @@ Public Class DisplayBuilderHelper
             End If
         End If
 
-        ' The view table index is always 0, so a view source must hold its data in the first
-        ' table.
-        Return Me.SaveAllDataForDisplay(dsDataToAdd, displayKey, tableindex, 0, allowedRowState)
+        ' The view table index is the same data table index found above.
+        Return Me.SaveAllDataForDisplay(dsDataToAdd, displayKey, tableindex, tableindex, allowedRowState)
     End Function
 End Class
 #End Region
