@@ -134,6 +134,8 @@ Public Class DropDownList
                 Catch ex As Exception
                     Throw New Exception("Failed to apply ValueKey or DataValue to lookup table.", ex)
                 End Try
+            Else
+                dt = New DataTable
             End If
         Else
             Dim rel As DBField.SchemaRelationship = df.Relationship
@@ -192,7 +194,7 @@ Public Class DropDownList
             conj = " OR "
         End If
 
-        sqlBuilder.AddRawSQLText(" WHERE ")
+        Dim addedWhere As Boolean = False
         While i < dbField.SchemaRelateFilter.FilterFields.Count
             Dim ff As DBField.FilterField = dbField.SchemaRelateFilter.FilterFields.Item(i)
             Dim tableName As String = dataDef.TableOrViewName
@@ -202,6 +204,12 @@ Public Class DropDownList
                 dropdownFieldName = dropdownFieldName.Split(New Char() {"."c})(1)
             End If
             If p_modelState.HashTable.Contains(ff.EditFieldName) Then
+                If addedWhere Then
+                    sqlBuilder.AddRawSQLText(conj)
+                Else
+                    sqlBuilder.AddRawSQLText(" WHERE ")
+                    addedWhere = True
+                End If
                 Dim customValue As Object = p_modelState.HashTable(ff.EditFieldName)
                 ' Each edit value present in the model becomes "(field IS NULL OR field = value)".
                 ' Rows with no value in the filter column always stay in the list.
@@ -213,10 +221,6 @@ Public Class DropDownList
                     sqlBuilder.AddSQLExpression(dropdownFieldName, "=", customValue, DAOHelper.GetDBTypeValue(customValue.GetType))
                 End If
                 sqlBuilder.AddRawSQLText(")")
-
-                If (i + 1) < dbField.SchemaRelateFilter.FilterFields.Count Then
-                    sqlBuilder.AddRawSQLText(conj)
-                End If
             Else
                 ' A missing edit value throws only for the required filter types. For optional
                 ' types, that field is skipped.
@@ -570,6 +574,8 @@ Public Class DropDownList
                     If addedWhereClause = False Then
                         sqlBuilder.AddWhereClause()
                         addedWhereClause = True
+                    Else
+                        sqlBuilder.AddRawSQLText(conj)
                     End If
                     Dim customValue As Object = ModelDropdown.HashTable(editFieldName)
 
@@ -597,10 +603,6 @@ Public Class DropDownList
 
                     ' The joining word is worked out once, at the first edit value found.
                     If String.IsNullOrEmpty(conj) Then conj = GetFieldFilterConjunction(dropdownFilter)
-                    ' The joining word is skipped after the last filter field by index.
-                    If (i + 1) <> dropdownFilter.FilterFields.Count Then
-                        sqlBuilder.AddRawSQLText(conj)
-                    End If
                 Else
                     ' A missing edit value throws only for the required filter types. Optional
                     ' fields are skipped.
@@ -609,7 +611,7 @@ Public Class DropDownList
                     End If
                 End If
             Next
-            Return True
+            Return addedWhereClause
 
         End Function
         Private ReadOnly Property HasFieldDropdownFilter As Boolean
