@@ -397,7 +397,7 @@ Public Class DropDowns
                        End If
 
                        ' Only GUID columns are tried against the schema relationship.
-                       If dCol.DataType Is GetType(Guid) Then
+                       If dCol.DataType Is GetType(Guid) AndAlso schemaInfo IsNot Nothing Then
                            Dim hasGenericDDAdded As Boolean = BuildGenericDefaultDropdownIfFound(dCol, schemaInfo, m_DataSet, p_modelState, parentSearchGroup:=parentSearchGroup, customDropDownSearchGroup:=customDropDownSearchGroup)
                            If (hasGenericDDAdded) Then
                                Display.Properties.ColumnIsDropdown(dCol) = True
@@ -583,7 +583,7 @@ Public Class DropDowns
            ' read-only OrgData columns fall through to the generic query.
            If Display.Properties.ColumnVisible(dCol, True) AndAlso Not Display.Properties.ColumnReadOnly(dCol) Then
                If relatedData.RelatedTable = Unique.CAIRS.Common.Schema.OrgData.TblName Then
-                   Dim shouldFilterByRelationshipKeys As Boolean = ShouldFilterDropdown(p_modelState, False, False, p_dataSet)
+                   Dim shouldFilterByRelationshipKeys As Boolean = p_modelState IsNot Nothing AndAlso ShouldFilterDropdown(p_modelState, False, False, p_dataSet)
                    Return BuildOrganizationDropdown(dCol, shouldFilterByRelationshipKeys)
                End If
            End If
@@ -906,7 +906,7 @@ Public Class DropDowns
                    ' The opening " AND (" is written once, before the first field that
                    ' contributes. The matching ")" is added after the loop only when
                    ' coListChanged is set.
-                   If Not coListChanged Then sqlBuilder.AddRawSQLText(" AND (")
+                   If Not coListChanged Then sqlBuilder.AddRawSQLText(" AND (") Else sqlBuilder.AddRawSQLText(strAndOr)
                    Dim colValue As Object = dtList.Rows(0).Item(ddListFieldName)
                    Dim AndOrHasbeenUsed As Boolean = False
                    ' A null source value, or the Equals_Null type, matches dropdown rows whose
@@ -921,9 +921,6 @@ Public Class DropDowns
                            sqlBuilder.AddRawSQLText(" or ")
                        End If
                        sqlBuilder.AddSQLExpression(ddListFieldName, "=", colValue, DAOHelper.GetDBTypeValue(colValue.GetType))
-                   End If
-                   If coList + 1 < filter.FilterFields.Count Then
-                       sqlBuilder.AddRawSQLText(strAndOr)
                    End If
                    coListChanged = True
                Else
@@ -1024,6 +1021,7 @@ Public Class DropDowns
                    dt.TableName = Display.Properties.DropDownTableName(dcOrgGuid)
                    ds.Tables.Add(dt)
                    Display.Properties.ColumnIsDropdown(dcOrgGuid) = True
+                   ret = True
                End If
            End If
 
@@ -2116,7 +2114,7 @@ Public Class DropDowns
                Else
                    ' An exact EnumDropdownManagerClass for its own enum, and any other manager
                    ' with an EnumType, both build the same enum list.
-                   If ddMngr.GetType Is GetType(DBField.EnumDropdownManagerClass(Of )).MakeGenericType(New Type() {ddMngr.EnumType}) Then
+                   If ddMngr.EnumType IsNot Nothing AndAlso ddMngr.GetType Is GetType(DBField.EnumDropdownManagerClass(Of )).MakeGenericType(New Type() {ddMngr.EnumType}) Then
                        BuildEnumDropDown(dCol.ColumnName, ddMngr.EnumType, ddMngr.LstEnumExcludedValues, ddMngr.EnumDropDownSort)
                        Display.Properties.ColumnIsDropdown(dCol) = True
                        Display.Properties.ColumnDropdownIsPreloaded(dCol) = True
