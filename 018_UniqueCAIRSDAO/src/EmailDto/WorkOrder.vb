@@ -141,6 +141,7 @@ Public Class WorkOrder
         QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.OrderGUID.ToString, "=", _workOrderGuid, DbType.Guid))
         ' type is matched as a substring. A % or _ inside it acts as a LIKE wildcard.
         QueryArgs.SearchGroup.AddItemToSearch(New Search.Item(Schema.WorkOrderActivity.Fields.Activity_Note.ToString, " LIKE ", "%" & type & "%", DbType.String))
+        Me._activity = Nothing
         If Me._activity Is Nothing Then
             Using commandStdLoadCriteria As New DAODataCommand.StandardLoadByCriteria(Of DTO.Table.WorkOrderActivity.DTOBasic)(QueryArgs)
                 Me._activity = commandStdLoadCriteria.TryLoadFirst()
