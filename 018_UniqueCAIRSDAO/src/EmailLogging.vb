@@ -60,12 +60,13 @@ Public Class EmailLogging
             Cmd.AddRawSQLText("DELETE FROM " & EmailAttachment.TableName)
             Cmd.AddRawSQLText(" WHERE " & EmailAttachment.Fn(CAIRS.Common.Schema.EmailAttachment.Fields.EmailLogGuid) & "='" & rowGUID.ToString & "'")
 
-            ' Errors from either delete are caught and not rethrown. A failure here does not stop
-            ' the log-row delete below.
+            ' Errors from the log-row delete are caught and not rethrown. A failure here is rethrown
+            ' and stops the log-row delete below.
             Try
                 DOH.DB.ExecuteNonQuery(Cmd.BuildDbCommand(True))
             Catch ex As Exception
                 Dim b As String = ex.Message
+                Throw
             End Try
 
             ' The builder is reused for the second statement, so it has to be cleared before new
@@ -135,7 +136,7 @@ Public Class EmailLogging
             End Try
 
             'add attachments from emailAttachmentData
-            If emailAttachmentData Is Nothing = False AndAlso emailAttachmentData.Tables(0).Rows.Count >= 0 Then
+            If emailAttachmentData Is Nothing = False AndAlso emailAttachmentData.Tables.Count > 0 AndAlso emailAttachmentData.Tables(0).Rows.Count >= 0 Then
                 For Each attachmentRow As DataRow In emailAttachmentData.Tables(0).Rows
                     ' Attachment rows with no data are skipped rather than sent as empty files.
                     If attachmentRow(CAIRS.Common.Schema.EmailAttachment.Fields.AttachmentBytes.ToString) Is DBNull.Value = False Then
