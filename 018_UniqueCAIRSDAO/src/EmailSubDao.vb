@@ -79,9 +79,10 @@ Public Class EmailWorkNoteSync
                 ' The match is a case-sensitive substring test. One message can become a note
                 ' on several orders, and order number "12" also matches a subject containing
                 ' "123".
-                If Not email.Headers.Subject.Contains(workOrder.OrderNumber) Then
+                If email.Headers.Subject Is Nothing OrElse Not email.Headers.Subject.Contains(workOrder.OrderNumber) Then
                     Continue For
                 End If
+                body = ""
                 Dim messageBody = email.FindFirstPlainTextVersion()
                 If messageBody IsNot Nothing Then
 
@@ -123,6 +124,7 @@ Public Class EmailWorkNoteSync
 
                 ' Create a list we can return with all new messages
                 Dim newMessages As New List(Of OpenPop.Mime.Message)
+                Dim newUids As New List(Of String)
 
                 ' All the new messages not seen by the POP3 client      
                 For i As Integer = 0 To uids.Count - 1
@@ -133,14 +135,15 @@ Public Class EmailWorkNoteSync
                         ' POP3 message numbers start at 1, while the UID list starts at 0,
                         ' hence i + 1.
                         newMessages.Add(client.GetMessage(i + 1))
-                        ' A UID is marked only after its message downloads. If a later
-                        ' download fails, the call returns Nothing and drops the messages
-                        ' fetched so far, but their UIDs stay marked.
-                        seenIds.Add(currentUidOnServer)
+                        ' UIDs are marked only after every download succeeds. If a
+                        ' download fails, the call returns Nothing and no UID from this
+                        ' run is marked, so the messages are fetched again next time.
+                        newUids.Add(currentUidOnServer)
                     End If
                 Next
 
                 ' Return our new found messages
+                seenIds.AddRange(newUids)
                 Return newMessages
             End Using
 
