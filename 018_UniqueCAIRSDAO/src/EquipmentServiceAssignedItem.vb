@@ -999,6 +999,7 @@ Public Class EquipmentServiceAssignedItem
                         ElseIf Not CDate(installDate) < Now Then
                             ManageInventoryQuantity_DeductFromInventory_UseDTO(itemGuid, policy, -quantityAssigned, p_ModelState, cnx)
                         End If
+                        cnx.CommitTransaction()
                     End Using
                 End If
             Next
@@ -1230,8 +1231,8 @@ Public Class EquipmentServiceAssignedItem
                                           " items from " & billCostName & ".  There are currently only " & totalAvailable.ToString() & " items available.")
                 Else
                     ' The view is read before this item's new total is written at the end of the
-                    ' loop, so the safety stock check sees the stored figure.
-                    Dim temp = GetTotalQuantityAvailableForManageIndividualItems(item.EquipmentServiceMainGUID, cnx)
+                    ' loop, so the change is taken off the stored figure for the safety stock check.
+                    Dim temp = GetTotalQuantityAvailableForManageIndividualItems(item.EquipmentServiceMainGUID, cnx) - quantityChangedBy
                     Dim lowSafetyLevel As Decimal?
 
                     lowSafetyLevel = GetLowSafetyStockLevel(item.EquipmentServiceMainGUID, cnx)
@@ -1342,6 +1343,7 @@ Public Class EquipmentServiceAssignedItem
 
         Dim mCmd = cmd.BuildDbCommand(True)
         rdr = h.DB.ExecuteReader(mCmd)
+        Try
 
         'As long as data is returned, for a record with no delete date
         '  get the TYPE of the record and see if it is in the table.
@@ -1363,7 +1365,9 @@ Public Class EquipmentServiceAssignedItem
                 UpdateDeleteDate(basGUID, Now.Date)
             End If
         End While
-        rdr.Dispose()
+        Finally
+            rdr.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1505,6 +1509,7 @@ Public Class EquipmentServiceAssignedItem
         Dim equipCmd As System.Data.Common.DbCommand = cmd_equipment.BuildDbCommand(True)
         equipCmd.CommandTimeout = DisplayBuilder.CommandTimeoutExtended
         rdr = h.DB.ExecuteReader(equipCmd)
+        Try
 
         'As long as data is returned, for a record with no delete date
         '  get the TYPE of the record and if it is a circuit then get the
@@ -1573,8 +1578,9 @@ Public Class EquipmentServiceAssignedItem
                 updateTable.Clear()
             End If
         End Using
-
-        rdr.Dispose()
+        Finally
+            rdr.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
