@@ -74,7 +74,7 @@ Public Class FeatureKeyMapFeatureIndex
             Dim retDS As DataSet
             ' The parent filter goes in its own group, separate from the switch type and
             ' category group, so a search re-issued from the child list keeps it.
-            If hostGuid = Guid.Empty Then
+            If hostGuid <> Guid.Empty Then
                 Dim searchGroup1 As New u.Search.Group
                 'In a sub list we need to manage the parent information first off
                 searchGroup1.AddItemToSearch(New u.Search.Item(fkmFeatIndex.Fn(CAIRS.Common.Schema.FeatureKeyMapFeatIndex.Fields.FkmGUID), "=", hostGuid, DbType.Guid))
