@@ -304,8 +304,8 @@ Partial Public Class View
             ' GroupBy on the group GUID, with MIN and MAX over Path_Number below, gives one row
             ' per connection group.
             m_DbFields.Add(New DBField(sch1.TableName, sch1.Fn(ConnectionGroup.Fields.GUID), Fields.GUID.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.GroupBy))
-            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.Min))
-            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path.ToString(), GetType(Guid), Nothing, DBField.SqlAggregateType.Max))
+            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.Start_Path.ToString(), GetType(Integer), Nothing, DBField.SqlAggregateType.Min))
+            m_DbFields.Add(New DBField(sch2.TableName, sch2.Fn(ConnectionPath.Fields.Path_Number), Fields.End_Path.ToString(), GetType(Integer), Nothing, DBField.SqlAggregateType.Max))
             Return m_DbFields
         End Function
 
