@@ -138,7 +138,7 @@ Partial Public Class SystemAppointmentScheduleOld : Implements IClsDatabaseSchem
 
       ' Items appear in the order Enum.GetValues returns them, which is ascending by underlying
       ' value.
-      For Each Key As OwnerKey In System.Enum.GetValues(EnumType)
+      For Each Key As OwnerKey In System.Enum.GetValues(GetType(OwnerKey))
         Dim Item As String = Key.ToString
         tblDropdown.AddToTable(retVal, Item, Replace(Item, "_", " "))
       Next
