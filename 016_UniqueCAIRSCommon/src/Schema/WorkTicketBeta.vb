@@ -146,7 +146,7 @@ Namespace Schema
         ''' Change Private to Friend for tables IN SCHEMA that other tables need to relate to.
         ''' </summary>
         Friend Shared Function GUIDRelationship() As DBField.SchemaRelationship
-            Dim Schema As WorkOrderRelatedRecords = New WorkOrderRelatedRecords
+            Dim Schema As WorkTicketRelatedRecords = New WorkTicketRelatedRecords
             GUIDRelationship = New DBField.SchemaRelationship(Schema, Fields.GUID.ToString, New String() {Fields.GUID.ToString})
         End Function
 
