@@ -54,4 +54,19 @@ Public Class SchemaForeignKeyRuleTests
         Assert.Throws(Of InvalidConstraintException)(Sub() action("CommanderNoticeGUID") = Guid.NewGuid)
     End Sub
 
+    <Fact>
+    Public Sub DeletingAWorkOrderCustomFieldTakesItsDropdownValues()
+        Dim values As New Schema.WorkFlowCustomDropDownValues
+        Dim ds As DataSet = Tables({New Schema.WorkFlowCustomField, values}, {values})
+        Dim field As DataRow = ds.Tables("WorkFlowCustomField").Rows.Add(Guid.NewGuid)
+        Dim value As DataRow = ds.Tables(values.TableName).NewRow
+        value("GUID") = Guid.NewGuid
+        value("CustomField_GUID") = field("GUID")
+        ds.Tables(values.TableName).Rows.Add(value)
+
+        field.Delete()
+
+        Assert.Equal(0, ds.Tables(values.TableName).Rows.Count)
+    End Sub
+
 End Class
