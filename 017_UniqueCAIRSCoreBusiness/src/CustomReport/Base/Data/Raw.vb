@@ -33,8 +33,8 @@ Public Class Raw
         End If
     End Sub
     Private Sub AddHeaderColumnIfMissing()
-        ' Rows marked deleted still count here.
-        If Me.DtColumn.Rows.Count = 0 Then
+        ' Same rule as the header row: columns marked deleted are not counted.
+        If TotalTemplateColumnsNotDeleted() = 0 Then
             Dim hColumn As New Common.Helpers.Table.CustomReport.Column(DtColumn)
             hColumn.NewRow()
             InitializeNewTemplateColumn(hColumn.Values)
