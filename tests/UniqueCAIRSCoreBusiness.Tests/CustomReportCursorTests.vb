@@ -84,6 +84,20 @@ Public Class CustomReportCursorTests
     End Sub
 
     <Fact>
+    Public Sub BuildingAgainStartsFromAnEmptyCursorTable()
+        AddCall("A", 10D)
+        AddCall("A", 20D)
+        AddCall("B", 5D)
+        Dim cur = NewCursor("Category", Aggregate.Group_By, 1D, "", "Amount", Aggregate.Sum, 1D, "")
+
+        cur.BuildCursorTableData()
+
+        Assert.Equal(2, cur.RowCount)
+        Assert.Equal(30D, Value(cur, 0, "Call.Amount-Sum"))
+        Assert.Equal(5D, Value(cur, 1, "Call.Amount-Sum"))
+    End Sub
+
+    <Fact>
     Public Sub OneColumnWithoutAggregationKeepsEveryRecord()
         AddCall("A", 10D)
         AddCall("A", 20D)
