@@ -359,10 +359,9 @@ Partial Class BillExecution
                         amountDue += m_billWithBalance.PreviousBalance.Value
                     End If
 
-                    ' The payment row depends on PreviousBalance, not TotalPayment. With no
-                    ' previous balance, neither row appears and amountDue stays 0. A missing
-                    ' payment counts as 0.
-                    If m_billWithBalance.PreviousBalance.HasValue Then
+                    ' The payment row is shown and subtracted only when a payment total
+                    ' exists; a missing previous balance does not hide it.
+                    If m_billWithBalance.TotalPayment.HasValue Then
                         AddRowToGrid(myGrid,
                                      New GridDocCell(totalPaymentLabel, NotBoldStyle, Nothing),
                                      New GridDocCell(Format(m_billWithBalance.TotalPayment.GetValueOrDefault, GetLocalCurrencyFormat), NotBoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
@@ -370,7 +369,7 @@ Partial Class BillExecution
                     End If
 
                     ' This row is always written for personal accounts and shows 0.00 when there
-                    ' is no previous balance.
+                    ' is neither a previous balance nor a payment.
                     AddRowToGrid(myGrid,
                                  New GridDocCell(balanceAfterPaymentsLabel, NotBoldStyle, Nothing),
                                  New GridDocCell(Format(amountDue, GetLocalCurrencyFormat), NotBoldStyle, Infragistics.Documents.Report.ContentAlignment.Right))
