@@ -104,11 +104,11 @@ Public Class BilledAssignmentItemRecurring
     ' cannot refer to them. Inside over() they are rewritten to their aggregates: "order by
     ' Quantity" becomes "order by count(*)". The outer order by reads from rows and keeps the
     ' aliases.
-    If filterStatement.Contains("Charge") Then
-      rawFilterStatement = rawFilterStatement.Replace("Charge", String.Format("sum({0})", fl.Fn(EquipmentServiceAssignedList.Fields.Charge, True)))
+    If Regex.IsMatch(filterStatement, "Charge", RegexOptions.IgnoreCase) Then
+      rawFilterStatement = Regex.Replace(rawFilterStatement, "Charge", String.Format("sum({0})", fl.Fn(EquipmentServiceAssignedList.Fields.Charge, True)), RegexOptions.IgnoreCase)
     End If
-    If filterStatement.Contains("Quantity") Then
-      rawFilterStatement = rawFilterStatement.Replace("Quantity", "count(*)")
+    If Regex.IsMatch(filterStatement, "Quantity", RegexOptions.IgnoreCase) Then
+      rawFilterStatement = Regex.Replace(rawFilterStatement, "Quantity", "count(*)", RegexOptions.IgnoreCase)
     End If
 
     Using dao As New DAOHelper(Nothing, Nothing, Nothing)
