@@ -278,7 +278,7 @@ Public Class CallRecordList
 
         If bHasDistinct Then
             oBuilder.Reset()
-            oBuilder.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM " & schRec.ViewName & " WHERE " & sDistinctFldName & " is NULL ")
+            oBuilder.AddRawSQLText(" SELECT COUNT(*) as [NULLCount] FROM (SELECT * FROM " & schRec.ViewName & " " & sWhereClause & ") AS NULLCHK WHERE " & sDistinctFldName & " is NULL ")
             cmd = oBuilder.BuildDbCommand(True)
 
             oOtherDs = New DataSet
