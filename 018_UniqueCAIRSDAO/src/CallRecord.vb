@@ -565,8 +565,9 @@ Public Class CallRecord
             bulkCopy.WriteToServer(sourceTbl)
         Catch ex As Exception
             Throw ex
+        Finally
+            bulkCopy.Close()
         End Try
-        bulkCopy.Close()
     End Sub
 
     Private Sub Do_CountAll(ByVal p_modelState As Unique.Utilities.ModelState)
@@ -894,8 +895,9 @@ Public Class CallRecord
                     bulkCopy.WriteToServer(sourceTbl)
                 Catch ex As Exception
                     Throw ex
+                Finally
+                    bulkCopy.Close()
                 End Try
-                bulkCopy.Close()
                 conn.Close()
             End Using
         End Using

@@ -77,8 +77,9 @@ Public Class VendorMediaImportProjectFileRawDataRow
          ' handle exception
          Throw ex
 
+      Finally
+         bulkCopy.Close()
       End Try
-      bulkCopy.Close()
 
    End Sub
 
