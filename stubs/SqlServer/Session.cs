@@ -643,7 +643,7 @@ namespace SqlServerStandIn
         void Protected(Action a)
         {
             try { Savepointed(a); }
-            catch (PostgresException e) when (e.SqlState == "42P18" && !_typedStrings)
+            catch (PostgresException e) when ((e.SqlState == "42P18" || e.SqlState == "42P08") && !_typedStrings)
             {
                 // a string parameter whose type PostgreSQL cannot infer from its place (@p IS NULL ...): send strings typed
                 _typedStrings = true;

@@ -155,6 +155,22 @@ CREATE OR REPLACE FUNCTION datalength(bytea) RETURNS integer LANGUAGE sql IMMUTA
 CREATE OR REPLACE FUNCTION charindex(text, text) RETURNS integer LANGUAGE sql IMMUTABLE AS 'SELECT strpos(lower($2), lower($1))';
 CREATE OR REPLACE FUNCTION charindex(text, text, integer) RETURNS integer LANGUAGE sql IMMUTABLE
   AS 'SELECT CASE WHEN strpos(lower(substr($2, greatest($3, 1))), lower($1)) = 0 THEN 0 ELSE strpos(lower(substr($2, greatest($3, 1))), lower($1)) + greatest($3, 1) - 1 END';
+-- PATINDEX: where a LIKE pattern (with its [...] sets) first matches, 1-based, else 0; the pattern becomes an anchored regular expression
+CREATE OR REPLACE FUNCTION patindex(text, text) RETURNS integer LANGUAGE plpgsql IMMUTABLE STRICT AS $$
+DECLARE re text := ''; c text; inset boolean := false; m text[];
+BEGIN
+  FOR i IN 1..length($1) LOOP
+    c := substr($1, i, 1);
+    IF inset THEN re := re || CASE WHEN c = '\' THEN '\\' ELSE c END; inset := c <> ']';
+    ELSIF c = '[' THEN re := re || c; inset := true;
+    ELSIF c = '%' THEN re := re || CASE WHEN i = 1 THEN '(.*?)' ELSE '.*' END;
+    ELSIF c = '_' THEN re := re || '.';
+    ELSE re := re || regexp_replace(c, '\W', '\\\&');
+    END IF;
+  END LOOP;
+  m := regexp_match($2, '^' || CASE WHEN left($1, 1) = '%' THEN '' ELSE '()' END || re || '$', 'i');
+  RETURN CASE WHEN m IS NULL THEN 0 ELSE length(m[1]) + 1 END;
+END $$;
 CREATE OR REPLACE FUNCTION space(integer) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT repeat('' '', $1)';
 CREATE OR REPLACE FUNCTION db_name() RETURNS citext LANGUAGE sql AS 'SELECT current_database()::citext';
 CREATE OR REPLACE FUNCTION scope_identity() RETURNS numeric LANGUAGE plpgsql AS
