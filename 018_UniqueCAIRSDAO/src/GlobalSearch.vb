@@ -85,7 +85,9 @@ Public Class GlobalSearch
     End Sub
     Private Function IsCurrentSearchCancelled(ByVal p_modelState As ModelState) As Boolean
         Dim CurrentToken = GuidHelper.ObjectToGuid(p_modelState.HashTable("CurrentSearchToken"))
-        Return Not Me.CurrentSearchTokens.Contains(CurrentToken)
+        SyncLock m_lockObject
+            Return Not Me.CurrentSearchTokens.Contains(CurrentToken)
+        End SyncLock
     End Function
 
 #End Region
