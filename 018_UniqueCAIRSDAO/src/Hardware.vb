@@ -83,7 +83,7 @@ Public Class Hardware
                         {11} as {12}
                     FROM {13} LEFT OUTER JOIN {14} ON {15}={16}
                         LEFT OUTER JOIN {17} ON {18}={19}
-                    WHERE ({20} = {21} OR {22} IS NULL) AND 
+                    WHERE ({20} <> {21} OR {22} IS NULL) AND 
                         ({23} IS NOT NULL) AND ({24} IS NULL) AND
                         ({25} IS NULL)) 
                     AS {26} ON {27} = {28}
