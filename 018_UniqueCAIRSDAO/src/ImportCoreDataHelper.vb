@@ -468,7 +468,7 @@ Public Class ImportCoreDataHelper
 
         If TypeOf p_CairsRow(cairsColumn) Is Array AndAlso TypeOf p_ImportRow(cairsColumn.ColumnName) Is Array Then
 
-          If Not CType(p_CairsRow(cairsColumn), Array).Equals(CType(p_ImportRow(cairsColumn.ColumnName), Array)) Then
+          If Not System.Collections.StructuralComparisons.StructuralEqualityComparer.Equals(CType(p_CairsRow(cairsColumn), Array), CType(p_ImportRow(cairsColumn.ColumnName), Array)) Then
             ' Return False if fields dont match
             Return False
           End If
