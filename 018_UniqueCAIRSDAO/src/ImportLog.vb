@@ -327,7 +327,7 @@ Public Class ImportLog
             If column.ColumnName = ImportLogMain.Fields.ActivityDate.ToString Then
                 ' The import time is always the current server time, whatever the row holds; every
                 ' value is sent as a string.
-                parameterValues.Add(CStr(Date.Now))
+                parameterValues.Add(Date.Now.ToString("yyyy-MM-dd'T'HH:mm:ss.fff", System.Globalization.CultureInfo.InvariantCulture))
             Else
                 parameterValues.Add(dataRow_ImportLogMain(column).ToString)
             End If
