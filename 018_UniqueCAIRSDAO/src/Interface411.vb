@@ -130,7 +130,7 @@ Public Class Interface411
     Dim dr As DataRow
     Dim dtTemp As DataTable = DoSelectWithoutDisplay(Me.schColMap.TableName, cs, True, Nothing, 0, "*", Nothing, False)
     dtNew.Columns.Add(fld411Guid)
-    dtNew.Columns.Add(fldIndex)
+    dtNew.Columns.Add(fldIndex, GetType(Integer))
     dtNew.Columns.Add(fldTName)
     dtNew.Columns.Add(fldFName)
     dtNew.Columns.Add(fldCName)
@@ -138,7 +138,7 @@ Public Class Interface411
     For Each rowTemp As DataRow In dtTemp.Rows
       dr = dtNew.NewRow
       dr(fld411Guid) = rowTemp(fld411Guid).ToString
-      dr(fldIndex) = rowTemp(fldIndex).ToString
+      dr(fldIndex) = rowTemp(fldIndex)
       dr(fldTName) = rowTemp(fldTName).ToString
       dr(fldFName) = rowTemp(fldFName).ToString
       dr(fldCName) = rowTemp(fldCName).ToString
@@ -345,7 +345,7 @@ Public Class Interface411
       cmdBuilder.AddRawSQLText(String.Format("LEFT OUTER JOIN {0} AS {1} ON {2} = {3} ", ''- - SUBSCR.MAIN
                                              schemaQuery.SubscriberMain.TableOrViewName, ''-  S
                                              schema411ByNumber.TnListingSubcriber,
-                                             schemaQuery.DirectoryLineListings.FnSubscriberGUID(True), schemaQuery.SubscriberMain.FnGUID(True)))
+                                             schemaQuery.DirectoryLineListings.FnSubscriberGUID(True), schema411ByNumber.TnListingSubcriber & "." & schemaQuery.SubscriberMain.FnGUID(False)))
     End If
 
     If hsTableNames.Contains(schemaQuery.Organization.TableOrViewName) = True Then
