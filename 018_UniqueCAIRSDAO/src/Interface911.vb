@@ -107,7 +107,7 @@ Public Class Interface911
 
             dbTrxn.Commit()
         Catch ex As Exception
-            dbTrxn.Rollback()
+            If dbTrxn IsNot Nothing Then dbTrxn.Rollback()
             Throw New Exception("Unable to record the generated list in the table '" & tableName & "'.This would cause the change type (I/C/D) to be not reflected appropriately the next time the file is generated.", ex)
         Finally
             If cxn IsNot Nothing Then
@@ -302,6 +302,8 @@ Public Class Interface911
             Catch ex As Exception
                 ' IT WAS QUERIED IF AN ERROR MESSAGE NEED TO BE GENERATED AS THE EMAILS GET FAILED I.E IF ONE OF THE HARDCODED EMAIL ADDRESS IS INVALID.
                 Throw New UniqueException("An invalid email address has been provided.")
+            Finally
+                email.Dispose()
             End Try
 
         End If
