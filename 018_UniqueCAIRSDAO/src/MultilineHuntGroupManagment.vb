@@ -282,6 +282,7 @@ Public Class MultilineHuntGroupManagment
             ds3.Dispose()
 
             tran.Commit()
+            tran = Nothing
 
             Dim cpugGuid = GuidHelper.ObjectToGuid(setModState.HashTable("CallPickUpGroupGUID"))
             Dim switchGuid = GuidHelper.ObjectToGuid(setModState.HashTable("SwitchGUID"))
