@@ -730,7 +730,13 @@ Public Class NumberPlanListing
         Dim cmdBuilder As New DAOHelper.DAOCommandBuilder(daoHelp)
 
         cmdBuilder.AddRawSQLText(String.Format("SELECT * FROM {0}", viewNameDNBSAS))
-        cmdBuilder.AddRawSQLText(String.Format(" WHERE {0}='{1}' and {2}='{3}'", "GUID", nplListGuid, "SwitchGUID", switchGuid))
+        If switchGuid <> Guid.Empty Then
+            cmdBuilder.AddRawSQLText(String.Format(" WHERE {0}='{1}' and {2}='{3}'", "GUID", nplListGuid, "SwitchGUID", switchGuid))
+        Else
+            cmdBuilder.AddRawSQLText(" WHERE ")
+            cmdBuilder.AddSQLExpression("GUID", "=", nplListGuid, DbType.Guid)
+            cmdBuilder.AddRawSQLText(" and SwitchGUID IS NULL")
+        End If
 
         Using cmd As Data.Common.DbCommand = cmdBuilder.BuildDbCommand(True)
             ' Runs on this instance's current connection and transaction, so it sees changes
