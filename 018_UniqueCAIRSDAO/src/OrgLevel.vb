@@ -65,7 +65,7 @@ Public Class OrgLevel
     ''' <summary>
     ''' Despite the name, this returns the current highest level number, not the next one. An
     ''' empty table gives MAX = NULL, so CInt throws and the result is 0. Any other failure,
-    ''' such as a lost connection, also returns 0.
+    ''' such as a lost connection, is thrown to the caller.
     ''' </summary>
     Friend Shared Function GetNextOrgLevel() As Integer
 
@@ -84,7 +84,7 @@ Public Class OrgLevel
         Try
             Dim val As Integer = CInt(doHelper.DB.ExecuteScalar(cmd))
             lasttOrgLevel = val
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             lasttOrgLevel = 0
         End Try
 
