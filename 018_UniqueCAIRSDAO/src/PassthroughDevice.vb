@@ -92,6 +92,11 @@ Public Class PassthroughDevice : Inherits DAOBase
         Dim sshClient As SSHClient = New SSHClient(p.IPAddress, strUser, strPassword, EolOptions.CRLF, 22, intSSHAuth)
 
         Try
+            If m_sshClient IsNot Nothing Then
+                If m_sshClient.Connected Then m_sshClient.Disconnect()
+                m_sshClient.Dispose()
+                m_sshClient = Nothing
+            End If
             m_sshClient = New SSHConsole(sshClient)
             p_modelState.HashTable.Add("Connected", True)
         Catch ex As Exception
@@ -105,32 +110,33 @@ Public Class PassthroughDevice : Inherits DAOBase
         End Try
     End Sub
     Private Sub DoSSHDisconnect(p_modelState As Utilities.ModelState)
-        If m_sshClient.Connected Then
+        If m_sshClient IsNot Nothing AndAlso m_sshClient.Connected Then
             m_sshClient.Disconnect()
             m_sshClient.Dispose()
+            m_sshClient = Nothing
         End If
     End Sub
     Private Sub DoSSHSendCommand(p_modelState As Utilities.ModelState)
-        If m_sshClient.Connected Then
+        If m_sshClient IsNot Nothing AndAlso m_sshClient.Connected Then
             Dim cmd As Object = p_modelState.HashTable("cmd")
             Dim eol As Object = p_modelState.HashTable("eol")
             m_sshClient.SendCommand(CStr(cmd), CBool(eol))
         End If
     End Sub
     Private Sub DoSSHSendCancel(p_modelState As Utilities.ModelState)
-        If m_sshClient.Connected Then
+        If m_sshClient IsNot Nothing AndAlso m_sshClient.Connected Then
             Dim cmd As Object = p_modelState.HashTable("cmd")
             m_sshClient.SendCommand(CStr(cmd), True)
         End If
     End Sub
     Private Sub DoSSHSendEscape(p_ModelState As ModelState)
-        If m_sshClient.Connected Then
+        If m_sshClient IsNot Nothing AndAlso m_sshClient.Connected Then
             Dim cmd As Object = p_ModelState.HashTable("cmd")
             m_sshClient.SendCommand(CStr(cmd), True)
         End If
     End Sub
     Private Sub DoGetBuffer(p_ModelState As ModelState)
-        If m_sshClient.Connected Then
+        If m_sshClient IsNot Nothing AndAlso m_sshClient.Connected Then
             If p_ModelState.HashTable.ContainsKey("buffer") Then
                 If Not m_sshClient.Buffer.Length = 0 Then
                     p_ModelState.HashTable("buffer") = m_sshClient.Buffer.ToString
