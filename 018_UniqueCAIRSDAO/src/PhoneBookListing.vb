@@ -102,7 +102,7 @@ Public Class PhoneBookListing
             ' PrepareModelForSearch stored this group just above.
             Dim searchGroup As Utilities.Search.Group = p_modelState.HashTable("SearchController_SearchGroup")
 
-            Dim _tmp As New DAOHelper(Nothing, Nothing, Nothing)
+            Using _tmp As New DAOHelper(Nothing, Nothing, Nothing)
             Using cnx = _tmp.DB.CreateConnection
                 cnx.Open()
                 Dim buildHelper As New DisplayBuilderHelper(p_modelState, Nothing, Nothing, Nothing)
@@ -116,6 +116,7 @@ Public Class PhoneBookListing
                         _helper.Update(guid)
                     End While
                 End Using
+            End Using
             End Using
 
         End Using
