@@ -101,8 +101,8 @@ Public Class PortDetail
                     Try
                         deleteCount = cmd.ExecuteNonQuery()
                         trans.Commit()
-                    Catch ex As DataException
-                        ' A DataException is rolled back and rethrown with a message about
+                    Catch ex As DbException
+                        ' A DbException is rolled back and rethrown with a message about
                         ' ports in use. The Using blocks dispose the transaction and
                         ' connection on any other exception.
                         trans.Rollback()
@@ -179,7 +179,7 @@ Public Class PortDetail
                     MaxTaken = True
                     PortImportTimer.Stop()
                 End If
-                If (PortImportTimer.ElapsedMilliseconds * 1000) > 300000 Then
+                If PortImportTimer.ElapsedMilliseconds > 300000 Then
                     MaxTaken = True
                     Exit Do
                 End If
