@@ -68,7 +68,7 @@ Public Class PortalChargesOneTime
         End If
 
         ' Column formats are only applied when at least one row came back.
-        If ADOMod.IsDatasetWithRows(ds) = False Then
+        If dtEquip Is Nothing OrElse ADOMod.IsDatasetWithRows(ds) = False Then
             Exit Sub
         End If
 
