@@ -205,7 +205,7 @@ Public Class PortalRunningBalance
         'Get select data
         bldr.AddRawSQLText("SELECT CONVERT(VARCHAR(10)," & billledhistorynew.FnBillFromDate(False) & ", 101) + '-' + ")
         bldr.AddRawSQLText("CONVERT(VARCHAR(10)," & billledhistorynew.FnBillToDate(False) & ", 101) as [Billing Period], ")
-        bldr.AddRawSQLText("rt.RunningTotal as [Total Funds], ")
+        bldr.AddRawSQLText("rt.RunningTotal as " & paymentname & ", ")
         bldr.AddRawSQLText(billledhistorynew.FnPayment(False) & " as " & addname & ", ")
         ' Amount Due is floored at zero so credits show as 0. Balance on the next line is not
         ' floored and can go negative.
