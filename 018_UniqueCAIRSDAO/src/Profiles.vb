@@ -962,21 +962,24 @@ FROM {sch.TableName}
                 ' with no changes.
                 Dim guidList As List(Of Guid) = CType(p_modelState.HashTable("GUIDList"), List(Of Guid))
 
+                ' Reinitialize daoHelper so the deletes and inserts share one transaction.
+                InitializeConnectionAndTransaction()
+                dHelper = New DAOHelper(Nothing, Transaction, Connection)
+
                 ' Delete all profild display groups being updated.
                 Dim deletecmd As DbCommand = GetProfileDisplayGroupCommand(sch, searchGroup, dHelper, "DELETE FROM ")
+                deletecmd.Connection = Connection
+                deletecmd.Transaction = Transaction
                 For Each delGuid As Guid In guidList
                     ' The delete command is built once and reused for each GUID. Its profile
                     ' GUID parameter is found by the position of that item in the search
                     ' group. This relies on the builder adding parameters in the same order as
                     ' the group's items.
                     deletecmd.Parameters(profileGuidSearchItemIndex).Value = delGuid
-                    dHelper.DB.ExecuteNonQuery(deletecmd)
+                    deletecmd.ExecuteNonQuery()
                 Next
 
-                ' Reinitialize daoHelper for inserting a display group.
                 ' Insert New Profile Display Group.
-                InitializeConnectionAndTransaction()
-                dHelper = New DAOHelper(Nothing, Transaction, Connection)
                 Dim selectDisplayGroupCommand As DbCommand = GetProfileDisplayGroupCommand(sch, searchGroup, dHelper)
                 ' This reads the rows for the Guid.Empty profile and this display key, which
                 ' gives groupTable the table's columns. Only the rows added below are new.
