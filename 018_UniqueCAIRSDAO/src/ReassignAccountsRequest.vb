@@ -58,12 +58,13 @@ Public Class ReassignAccountsRequest
         m_UserPrivs = p_userPrivs
         Dim dispInit As New DisplayBuilder(New DAOHelper, "ActiveCalls.List")
         Dim cnn As DbConnection = dispInit.Fill_InitConnection
+        Dim myPassInfo As PassInfo = Nothing
         Try
 
             ' PassInfo is created once for all requests, so the LastBillDateHelper cache it builds
             ' is shared across every request in this pass.
             Dim helpReassignRqst As New BulkAccountReassignment(ReassignAccountsFromService_GetReassignRequests)
-            Dim myPassInfo As New PassInfo(Me)
+            myPassInfo = New PassInfo(Me)
 
             For Each row As DataRow In helpReassignRqst.Table.Rows
                 DbPause.CheckPauseOrShutdown()
@@ -122,6 +123,13 @@ Public Class ReassignAccountsRequest
             Next
         Finally
             dispInit.Fill_CloseInternalConnection(cnn)
+            If myPassInfo IsNot Nothing Then
+                DirectCast(myPassInfo.AssignedAccountDeleteHelper, IDisposable).Dispose()
+                DirectCast(myPassInfo.billedAssignmentSetMainHelper, IDisposable).Dispose()
+                DirectCast(myPassInfo.setMainHelper, IDisposable).Dispose()
+                DirectCast(myPassInfo.circuitHelper, IDisposable).Dispose()
+                DirectCast(myPassInfo.segmentHelper, IDisposable).Dispose()
+            End If
         End Try
     End Sub
 
