@@ -73,6 +73,7 @@ Public Class RecordLocking
 		Try
 			ncmd.ExecuteNonQuery()
 		Catch ex As Exception
+			Throw
 		Finally
 			ncmd.Connection.Close()
 		End Try
