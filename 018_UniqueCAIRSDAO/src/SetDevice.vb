@@ -107,6 +107,7 @@ Private Sub Do_List(p_modState As ModelState, privs As Privileges)
         Dim Result As System.Data.DataTable
         ' The switch reader must be passed in unread, because building this command consumes it.
         Dim cmd2 As System.Data.Common.DbCommand = GetAvailableSetsByTypeCommand(dao, dr)
+        dr.Close()
         Dim dr2 As System.Data.SqlClient.SqlDataReader = dao.DB.ExecuteReader(cmd2)
         Result = New DataTable(setTypeListName)
         Result.Load(dr2)
@@ -361,8 +362,8 @@ Private Function GetSetDeviceInfo(setGuid As Guid, switchType As Integer, privs 
     results.Merge(Do_GetSet(setGuid, switchType, privs))
     results.Tables.Add(Do_GetButtons(setGuid))
 
-    ' If this lookup fails it returns Guid.Empty instead of throwing. The error then surfaces in
-    ' the feature step, which throws when there are no virtual buttons unless switchType is 0.
+    ' If this lookup finds no link row it returns Guid.Empty. The feature step then throws when
+    ' there are no virtual buttons unless switchType is 0.
     Dim setTypeBySwitchTypeGuid As Guid = GetSetTypeBySwitchTypeGuid(setGuid, switchType)
     results.Tables.Add(Do_GetVirtuals(setTypeBySwitchTypeGuid))
     ' The virtual button table added just above is looked up by the name "SetTypeVirtualButton".
@@ -487,11 +488,11 @@ Private Function GetSetTypeBySwitchTypeGuid(setGuid As Guid, switchType As Integ
     Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
     Try
         Dim cmd = GetSetTypeBySwitchTypeGuidCommand(dao, setGuid, switchType)
-        ' Any exception from the query or the conversion is swallowed, and Guid.Empty is returned
-        ' instead.
+        ' Any exception from the query or the conversion is passed on to the caller. No link row
+        ' gives Guid.Empty.
         GetSetTypeBySwitchTypeGuid = CType(dao.DB.ExecuteScalar(cmd), Guid)
     Catch ex As Exception
-        Return Guid.Empty
+        Throw
     End Try
 End Function
 
