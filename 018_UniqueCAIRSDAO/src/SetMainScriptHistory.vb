@@ -112,7 +112,11 @@ Public Class SetMainScriptHistory
         select1.AddRawSQLText($"SELECT {requestSchema.Fn(Schema.SwitchRequest.Fields.STATUS, False)} FROM {requestSchema.TableName} WHERE ")
         select1.AddSQLExpression(requestSchema.Fn(Schema.SwitchRequest.Fields.GUID, False), "=", reqId, DbType.Guid)
         Dim statusCmd As System.Data.Common.DbCommand = select1.BuildDbCommand(True)
-        Dim status As Integer = CInt(dao.DB.ExecuteScalar(statusCmd))
+        Dim statusValue As Object = dao.DB.ExecuteScalar(statusCmd)
+        If statusValue Is Nothing Then
+            Throw New InvalidOperationException("No switch request matches this GUID.")
+        End If
+        Dim status As Integer = CInt(statusValue)
         ' Only a request still at status 0 may be cancelled; any other value means processing has
         ' begun.
         If status <> 0 Then
