@@ -454,7 +454,7 @@ Friend Class SetSync_NotInCAIRS
 
 #Region "Find XX port"
     Private Function findXXPort(ByVal portGUID As Guid) As Boolean
-        Dim db As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
+        Using db As DAOHelper = New DAOHelper(Nothing, Nothing, Nothing)
         Dim b As New DAOHelper.DAOCommandBuilder(db)
         Dim myPortDTO As New Schema.PortDetail
         b.AddRawSQLText("SELECT " & myPortDTO.Fn(Common.Schema.PortDetail.Fields.Port_Name, True))
@@ -473,6 +473,7 @@ Friend Class SetSync_NotInCAIRS
         ' The function returns True only for a port number equal to "XX" and returns False
         ' otherwise.
         If myRecord = "XX" Then findXXPort = True
+        End Using
     End Function
 #End Region
 
