@@ -335,7 +335,7 @@ Friend Class SetSync_OutOfSync
       cmd.AddRawSQLText(String.Format("select {0} from {1} where ",
                 callJack.Fn(CrossJack.Fields.CrossJack),
                 callJack.TableName))
-      cmd.AddSQLExpression(callJack.Fn(CrossJack.Fields.GUID), "=", m_CrossConnAvayaGUID, DbType.Guid)
+      cmd.AddSQLExpression(callJack.Fn(CrossJack.Fields.XconnGUID), "=", m_CrossConnAvayaGUID, DbType.Guid)
       Dim existingCrossJack As String = String.Empty
       Using cmdx As Data.Common.DbCommand = cmd.BuildDbCommand(True)
         ' When no row matches, ExecuteScalar returns Nothing, and CStr keeps it Nothing. VB
