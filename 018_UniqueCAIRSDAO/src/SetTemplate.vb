@@ -75,6 +75,7 @@ Public Class SetTemplate
         If overrideGUIDField Then
             Dim fkmfi As New Common.Schema.FeatureKeyMapFeatIndex
             Dim fkmfiTable As DataTable = GetFeatureKeyMapFeatIndex_FkmGUID(fkmGUID)
+            fkmfiTable.DataSet.Tables.Remove(fkmfiTable)
             ' The result holds zero, one or two tables, in this order, depending on which
             ' GUIDs were supplied. Readers cannot rely on a fixed table index.
             ds.Tables.Add(fkmfiTable)
@@ -83,6 +84,8 @@ Public Class SetTemplate
         If featurePkgGUID <> Guid.Empty Then
             Dim fpf As New Common.Schema.FeaturePackageFeatures
             Dim fpfTable As DataTable = GetFeaturePackageFeatures_FeaturePkgGUID(featurePkgGUID)
+            fpfTable.DataSet.Tables.Remove(fpfTable)
+            fpfTable.TableName = fpf.TableName
             ds.Tables.Add(fpfTable)
         End If
 
