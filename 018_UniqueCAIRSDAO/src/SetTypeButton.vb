@@ -151,10 +151,10 @@ Public Class SetTypeButton
                         Next
                         If v_primaryButtonNumber.HasValue Then
                             myCmdFix.UpdateSetMainPrimaryNumber.setMainGUID = v_setMainGUID
-                            ' The primary button becomes the lowest button's new number,
-                            ' whatever its stored value was; for example, 1 when the lowest
-                            ' was 0. Sets whose primary number is null are left null.
-                            myCmdFix.UpdateSetMainPrimaryNumber.PrimaryButtonNumber = CByte(v_setButtonVirtualNumber + 1)
+                            ' The primary button number moves up by one with its button;
+                            ' for example, 2 when it was 1. Sets whose primary number is
+                            ' null are left null.
+                            myCmdFix.UpdateSetMainPrimaryNumber.PrimaryButtonNumber = CByte(v_primaryButtonNumber.Value + 1)
                             myCmdFix.UpdateSetMainPrimaryNumber.UpdateDataTable()
                         End If
                     End If
@@ -176,7 +176,7 @@ Public Class SetTypeButton
         Dim v_schSetTypeVirtualButton As New Schema.SetTypeVirtualButton
         Dim v_schSetTypeBySwitchType As New Schema.SetTypeBySwitchType
         Dim v_schSetButton As New Schema.SetButton
-        Dim v_daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
+        Using v_daoHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim v_cmdBuilder As New DAOHelper.DAOCommandBuilder(v_daoHelper)
         ' Lists mismatched set buttons: those whose ButtonNumber and VirtualNumber equal no
         ' SetTypeVirtualButton ButtonNumber and Group_Number for the set's set type and
@@ -317,7 +317,7 @@ Public Class SetTypeButton
                 Dim v_setGUID As Guid = CType(v_grActualButtons.Key, Guid)
                 Dim v_buttonNumber As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.Button_Number, False)))
                 Dim v_virtualNubmer As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.VirtualNumber, False)))
-                Dim v_setButtonSetTypeGUID As Integer = CInt(v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False)))
+                Dim v_setButtonSetTypeGUID As Object = v_rwButtonConfig(v_schSetButton.Fn(Schema.SetButton.Fields.SetTypeGUID, False))
                 Dim v_rwButtonList As DataRow = v_setButton.First().Skip(i).Take(1).First()
                 ' If the paired template's Group_Number differs from the button's
                 ' VirtualNumber, work on this set ends and the set's remaining buttons keep
@@ -347,6 +347,7 @@ Public Class SetTypeButton
                 v_ds.Tables(v_schSetButton.TableName).Rows.Clear()
             Next
         Next
+        End Using
     End Sub
 
     Protected Overrides Sub DoUpdate(ByVal p_modelState As ModelState)
