@@ -65,8 +65,8 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
 
         l_dataset = CType(p_modelState.HashTable("DataSet"), DataSet)
         ' Only the first table is walked. Each row adds a HashTable key built from
-        ' vb_set_type_name plus "_VirtualButtons", so two rows with the same name make Add
-        ' throw on the duplicate key.
+        ' vb_set_type_name plus "_VirtualButtons", so two rows with the same name share one
+        ' key and the later row's buttons replace the earlier ones.
         l_datatable = l_dataset.Tables(0)
 
         ' using the DataSet, for each DataRow, we will create a new ModelState that contains the virtualbutons
@@ -95,8 +95,8 @@ Public Class SetTypeBySwitchType : Inherits DAOBase
             l_virtualbutton_ds.DataSetName = l_row.Item(Schema.SetTypeBySwitchType.Fields.vb_set_type_name.ToString).ToString & "_VirtualButtons"
 
             'then add that table to the original dataset
-            p_modelState.HashTable.Add(l_row.Item(Schema.SetTypeBySwitchType.Fields.vb_set_type_name.ToString).ToString & "_VirtualButtons", _
-                                        l_virtualbutton_ds)
+            p_modelState.HashTable(l_row.Item(Schema.SetTypeBySwitchType.Fields.vb_set_type_name.ToString).ToString & "_VirtualButtons") = _
+                                        l_virtualbutton_ds
         Next
 
 
