@@ -1061,6 +1061,7 @@ Public Class SetTypeManagement
                    'at this point the data has been imported successfully, commit all of the new or changed data
                    If CBool(p_modelState.HashTable("TestOnly")) = False Then
                        tr.Commit()
+                       tr = Nothing
                        Dim newSetTypeGUID As Guid
 
                        ' Runs after Commit on separate commands, so GetNewSetTypeGUID sees the
@@ -1096,9 +1097,9 @@ Public Class SetTypeManagement
                        results.NewRow("There were no changes to import.")
                    End If
                Catch ex As Exception
-                   ' Rollback is attempted only while the connection is open. The Finally block
-                   ' then closes the connection whatever the outcome.
-                   If (cnn.State = ConnectionState.Open) Then
+                   ' Rollback is attempted only while the connection is open and the transaction
+                   ' is still pending. The Finally block then closes the connection whatever the outcome.
+                   If (cnn.State = ConnectionState.Open) AndAlso tr IsNot Nothing Then
                        tr.Rollback()
                    End If
                    p_modelState.HashTable("ReturnValue") = Boolean.FalseString
