@@ -100,12 +100,13 @@ Public Class SetTypeVirtualButton : Inherits DAOBase
 
     ''' <summary>
     ''' Highest button_column for one set type. With no buttons, MAX yields NULL, which arrives
-    ''' as DBNull and makes the Short conversion throw.
+    ''' as DBNull and is returned as 0.
     ''' </summary>
     Public Shared Function DoGetVirtualButtonMax(setTypeBySwitchTypeGUID As Guid) As Short
         Dim dao As New DAOHelper()
         Dim cmd As Data.Common.DbCommand = GetVirtualButtonMaxCommand(dao, setTypeBySwitchTypeGUID)
-        Dim result As Short = CType(dao.DB.ExecuteScalar(cmd), Short)
+        Dim value As Object = dao.DB.ExecuteScalar(cmd)
+        Dim result As Short = If(value Is Nothing OrElse IsDBNull(value), CShort(0), CType(value, Short))
 
         Return result
     End Function
