@@ -182,9 +182,11 @@ Public Class Site
 
   Private Sub DoSiteTree(p_modelState As ModelState, Optional relatedSiteGuidFieldName As String = Nothing)
 
-    Dim dh As New DAOHelper
-    Dim dsAllowedSites As DataSet = DoSiteTree_LoadSiteDataset(p_modelState, dh)
-    DoSiteTree_LoadLevelDropdownIntoSiteDataset(dh, dsAllowedSites)
+    Dim dsAllowedSites As DataSet
+    Using dh As New DAOHelper
+      dsAllowedSites = DoSiteTree_LoadSiteDataset(p_modelState, dh)
+      DoSiteTree_LoadLevelDropdownIntoSiteDataset(dh, dsAllowedSites)
+    End Using
     DoSiteTree_SplitSitesIntoTreeTables(dsAllowedSites)
     DoSiteTree_RelateSiteTables(dsAllowedSites)
 
