@@ -52,11 +52,11 @@ Public Class SiteLevel
         cmd = qb.BuildDbCommand
 
         ' On an empty table MAX returns NULL, which fails the Integer conversion and lands in
-        ' the Catch, so the first level offered is 1. Any other database error also returns 0.
+        ' the Catch, so the first level offered is 1. Any other database error propagates.
         Try
             Dim retval As Integer = db.DB.ExecuteScalar(cmd)
             Return retval
-        Catch ex As Exception
+        Catch ex As InvalidCastException
             Return 0
         End Try
     End Function
