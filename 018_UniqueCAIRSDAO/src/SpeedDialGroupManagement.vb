@@ -87,6 +87,7 @@ Public Class SpeedDialGroupManagement
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim dbConn As System.Data.Common.DbConnection = dao.DB.CreateConnection
         Dim dbTrans As System.Data.Common.DbTransaction = Nothing
+        Dim committed As Boolean = False
 
         Try
             dbConn.Open()
@@ -135,6 +136,7 @@ Public Class SpeedDialGroupManagement
 
             'Success.. so commit trans
             dbTrans.Commit()
+            committed = True
 
             'Handle WorkOrder
             If modState.HashTable.Contains("WorkOrderGUID") Then
@@ -151,7 +153,7 @@ Public Class SpeedDialGroupManagement
         Catch ex As Exception
             ' dbTrans is still Nothing if Open or BeginTransaction failed, so no rollback is tried
             ' then.
-            If dbTrans IsNot Nothing Then dbTrans.Rollback()
+            If dbTrans IsNot Nothing AndAlso Not committed Then dbTrans.Rollback()
             Throw ex
         Finally
             If dbTrans IsNot Nothing Then dbTrans.Dispose()
@@ -215,6 +217,7 @@ Public Class SpeedDialGroupManagement
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim dbConn As System.Data.Common.DbConnection = dao.DB.CreateConnection
         Dim dbTrans As System.Data.Common.DbTransaction = Nothing
+        Dim committed As Boolean = False
 
         Try
             dbConn.Open()
@@ -261,6 +264,7 @@ Public Class SpeedDialGroupManagement
 
             'Success.. so commit trans
             dbTrans.Commit()
+            committed = True
 
             'Handle WorkOrder
             If modState.HashTable.Contains("WorkOrderGUID") Then
@@ -272,7 +276,7 @@ Public Class SpeedDialGroupManagement
             End If
 
         Catch ex As Exception
-            If dbTrans IsNot Nothing Then dbTrans.Rollback()
+            If dbTrans IsNot Nothing AndAlso Not committed Then dbTrans.Rollback()
             Throw ex
         Finally
             If dbTrans IsNot Nothing Then dbTrans.Dispose()
@@ -340,6 +344,7 @@ Public Class SpeedDialGroupManagement
         Dim dao As New DAOHelper(Nothing, Nothing, Nothing)
         Dim dbConn As System.Data.Common.DbConnection = dao.DB.CreateConnection
         Dim dbTrans As System.Data.Common.DbTransaction = Nothing
+        Dim committed As Boolean = False
 
         Try
             dbConn.Open()
@@ -379,6 +384,7 @@ Public Class SpeedDialGroupManagement
 
             'Success.. so commit trans
             dbTrans.Commit()
+            committed = True
 
 
             'Handle WorkOrder
@@ -390,7 +396,7 @@ Public Class SpeedDialGroupManagement
             End If
 
         Catch ex As Exception
-            If dbTrans IsNot Nothing Then dbTrans.Rollback()
+            If dbTrans IsNot Nothing AndAlso Not committed Then dbTrans.Rollback()
             Throw ex
 
         Finally
