@@ -257,7 +257,7 @@ Public Class SwitchFeatureCode
     ' On the first pass lookupGuids is Nothing and filterField is empty, so only the switch or
     ' site filter can apply.
     If lookupGuids IsNot Nothing AndAlso lookupGuids.Length > 0 AndAlso filterField <> String.Empty Then
-      bldr.AddRawSQLText(" WHERE ")
+      bldr.AddRawSQLText(" WHERE (")
       whereAdded = True
       For i As Integer = 0 To lookupGuids.Length - 1 Step 1
         bldr.AddSQLExpression(filterField, "=", lookupGuids(i), DbType.Guid)
@@ -266,9 +266,10 @@ Public Class SwitchFeatureCode
           bldr.AddRawSQLText(" OR ")
         End If
       Next
+      bldr.AddRawSQLText(")")
     End If
 
-    ' For two lookup values and a switch, the text reads: SELECT F FROM T WHERE R = g1 OR R = g2
+    ' For two lookup values and a switch, the text reads: SELECT F FROM T WHERE (R = g1 OR R = g2)
     ' AND SwitchGUID = s.
     If switchGuid <> Guid.Empty OrElse siteGuid <> Guid.Empty Then
       If Not whereAdded Then
