@@ -78,9 +78,9 @@ Public Class SwitchFeaturesDetailed
     End Sub
 
     ''' <summary>
-    ''' Caches feature lookups for the life of one instance. Code lookups are keyed by name
-    ''' within each feature type, not by switch, so a name resolved for one switch also answers
-    ''' later calls for any other switch.
+    ''' Caches feature lookups for the life of one instance. Code lookups are keyed by switch
+    ''' and name within each feature type, so a name resolved for one switch does not answer
+    ''' calls for another switch.
     ''' </summary>
     Friend Class FeatureLookup
         Implements IDisposable
@@ -175,7 +175,8 @@ Public Class SwitchFeaturesDetailed
             If codes Is Nothing Then Return Guid.Empty
 
             'Guard clause
-            If codes.Contains(manufacturerFeatureName) = False Then
+            Dim cacheKey As String = switchGuid.ToString("D") & manufacturerFeatureName
+            If codes.Contains(cacheKey) = False Then
 
                 Dim myCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(daoHelper)
 
@@ -193,7 +194,7 @@ Public Class SwitchFeaturesDetailed
                     ' matches, because LastIndexOf gives -1 and the length minus one is -1.
                     ' The cache key is the untrimmed name.
                     If manufacturerFeatureName.Trim.LastIndexOf("D") = manufacturerFeatureName.Trim.Length - 1 Then
-                        codes.Add(manufacturerFeatureName, Guid.Empty)
+                        codes.Add(cacheKey, Guid.Empty)
                         Return Guid.Empty
                     End If
                 End If
@@ -214,19 +215,19 @@ Public Class SwitchFeaturesDetailed
                 ' query per instance.
                 If val Is DBNull.Value OrElse val Is Nothing Then
 
-                    codes.Add(manufacturerFeatureName, Guid.Empty)
+                    codes.Add(cacheKey, Guid.Empty)
                 Else
 
                     ' The raw scalar is stored here and converted by ObjectToGuid on each
                     ' read.
-                    codes.Add(manufacturerFeatureName, val)
+                    codes.Add(cacheKey, val)
 
                 End If
 
             End If
             ' Hashtable keys compare case-sensitively, so "abc" and "ABC" are cached and
             ' queried separately.
-            Return GuidHelper.ObjectToGuid(codes(manufacturerFeatureName))
+            Return GuidHelper.ObjectToGuid(codes(cacheKey))
 
 
         End Function
