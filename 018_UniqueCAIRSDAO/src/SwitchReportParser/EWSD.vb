@@ -1562,6 +1562,7 @@ Namespace SwitchReportParser
             ''' Shared: every FullSwitchDump uses the last stream passed to a constructor.
             ''' </summary>
             Shared m_memoryStream As MemoryStream
+            Dim m_filePath As String
             Dim m_dtReportData As DataTable
 
             Dim m_dsReport As New DataSet("Report")
@@ -1575,8 +1576,8 @@ Namespace SwitchReportParser
             End Sub
 
             ''' <summary>
-            ''' m_filePath here is the shared field of the enclosing EWSD class. A path set through
-            ''' any EWSD constructor is therefore read in preference to this instance's stream.
+            ''' m_filePath here is this instance's path, set only by the path constructor. When set,
+            ''' it is read in preference to the stream.
             ''' ParseFile replaces m_dsReport with the filtered set, so call it once per instance.
             ''' </summary>
             Public Function ParseFile(Optional isDataSyncProject As Boolean = False) As DataSet
@@ -1799,7 +1800,7 @@ Namespace SwitchReportParser
 
                 Dim kv As FullSwitchDump.KeyValue = New FullSwitchDump.KeyValue(line)
 
-                If kv.Key <> "" Then
+                If kv.Key <> "" AndAlso currentRow.Table.Columns.Contains(kv.Key) Then
                     ' A key repeated within one record is joined with commas: "DN = 202" then "DN
                     ' = 235" gives "202,235". The comma lists split later (DN, EQN, DNCA) come
                     ' from this.
@@ -3229,6 +3230,37 @@ Namespace SwitchReportParser
                             End While
                         End If
                     Next
+
+                    ' The last TSPID is not followed by a change, so its main row is checked here.
+                    If lastTspID <> "" And Not phoneFound Then
+
+                        tdnDNKEY = Mid(lastTspID, 4)
+                        tdnDNKEY = Left(tdnDNKEY, 7)
+
+                        drDN = dtCairs.NewRow
+
+                        drDN(TempOutputFields.DNCT_DN_CXDN_Number.ToString) = tdnDNKEY
+                        drDN(TempOutputFields.DNCT_TSPDNCT_EQN_Port.ToString) = tempEQN
+                        drDN(TempOutputFields.DNCT_CAT_SetType.ToString) = tempClass
+                        drDN(TempOutputFields.DNCT_LCC_LineClassCode.ToString) = tempLineClass
+                        drDN(TempOutputFields.DNCT_LCC_DataLineClassCode.ToString) = tempDataLineClass
+                        drDN(TempOutputFields.DNCT_RAX.ToString) = tempRAX
+                        drDN(TempOutputFields.TSPDNCT_ALERTPAT.ToString) = tempRingType
+                        drDN(TempOutputFields.DNCT_COS_Features.ToString) = tempCOS
+                        drDN(TempOutputFields.DNCT_COSDAT_Features.ToString) = tempCOSDAT
+                        drDN(TempOutputFields.DNCT_DIV_Features.ToString) = tempDIV
+                        drDN(TempOutputFields.DNCT_CXGRP.ToString) = tempCXGRP
+                        drDN(TempOutputFields.DNCT_ABB_Features.ToString) = tempABB
+                        drDN(TempOutputFields.DNCT_CLACOS_Features.ToString) = tempCLACOS
+                        drDN(TempOutputFields.DNCT_CXSCOS_CXLCOS_Features.ToString) = tempCXSCOS_CXLCOS
+                        drDN(TempOutputFields.DNCT_CPUGRP_CallPickUpGroup.ToString) = tempCPUGRP
+                        drDN(TempOutputFields.DNCT_PREC_Features.ToString) = tempPREC
+                        drDN(TempOutputFields.DNCT_BLKCT_Features.ToString) = tempBLKCT
+                        drDN(TempOutputFields.TSPDNCT_DNCA_DNKEY_ButtonNumber.ToString) = "1"
+                        drDN(TempOutputFields.TSPDNCT_DNCA_DNKEY_CallAppearanceNumber.ToString) = "1"
+
+                        dtCairs.Rows.Add(drDN)
+                    End If
 
                 End If
 
