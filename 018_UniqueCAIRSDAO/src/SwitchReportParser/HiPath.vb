@@ -562,6 +562,7 @@ Namespace SwitchReportParser
             ' previous pass read to the end and left nothing in the reader's buffer. A pass that
             ' stopped early would replay stale buffered text first.
             memoryStream.Position = 0
+            m_FindData = False
             lineNumber = 1
             While Not sr.EndOfStream
                 line = sr.ReadLine
