@@ -291,6 +291,7 @@ Public Class SwitchReports
         Dim iSchemas As New Schema.SwitchReports
 
         Dim lConn As System.Data.Common.DbConnection = DAO.DB.CreateConnection
+        lConn.Dispose()
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(DAO)
 
         Dim ds As New DataSet
@@ -422,6 +423,7 @@ Public Class SwitchReports
 
         Dim lSchema As New Schema.SwitchReports
         Dim lConn As System.Data.Common.DbConnection = lDAO.DB.CreateConnection
+        lConn.Dispose()
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(lDAO)
 
         ' The delete and the insert run as separate commands. If the insert fails, the earlier
@@ -454,6 +456,7 @@ Public Class SwitchReports
 
         Dim lSchema As New Schema.SwitchReports
         Dim lConn As System.Data.Common.DbConnection = lDAO.DB.CreateConnection
+        lConn.Dispose()
         Dim sqlCommand As DAOHelper.DAOCommandBuilder = New DAOHelper.DAOCommandBuilder(lDAO)
 
         sqlCommand.AddRawSQLText("DELETE FROM [" & lSchema.TableName & "]")
