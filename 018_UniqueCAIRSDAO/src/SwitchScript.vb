@@ -637,7 +637,7 @@ Public Class SwitchScript
                 ' A parameter with a blank RelatedCAIRSField is shown under a column named after the
                 ' parameter itself.
                 If paramName = "" Then
-                    If ColumnExistsWithParameterName(dsDisplay.Tables(0), parNName) Then Exit For
+                    If ColumnExistsWithParameterName(dsDisplay.Tables(0), parNName) Then Continue For
                     paramName = parNName
                 End If
                 If Not dsDisplay.Tables(0).Columns.Contains(paramName) Then
@@ -669,8 +669,6 @@ Public Class SwitchScript
         For Each dc As DataColumn In displayTable.Columns
             If Display.Properties.HasParameterName(dc) Then
                 If Display.Properties.ParameterName(dc) = parameterName Then Return True
-            Else
-                Return False
             End If
         Next
         Return False
@@ -732,7 +730,7 @@ Public Class SwitchScript
         sqlText.AddRawSQLText(" FROM " & SwitchScriptMainRow.TableName)
         sqlText.AddRawSQLText(" WHERE ")
         sqlText.AddSQLExpression(SwitchScriptMainRow.Fn(Schema.SwitchScriptMain.Fields.GUID, False), "=", scriptGUID, DbType.Guid)
-        Return CType(sqlHelper.DB.ExecuteScalar(sqlText.BuildDbCommand()), String).ToString()
+        Return CType(sqlHelper.DB.ExecuteScalar(sqlText.BuildDbCommand()), String)
     End Function
 
     ''' <summary>
