@@ -288,7 +288,9 @@ Public Class SwitchSoftwareManagement
         Next
 
         ' No section map is passed for this table.
-        ImportCoreDataHelper.UpdateTable(v_schema.TableName, v_Table, p_Conn, p_Trans, p_helperResults, Nothing)
+        If Not ImportCoreDataHelper.UpdateTable(v_schema.TableName, v_Table, p_Conn, p_Trans, p_helperResults, Nothing) Then
+            Throw New InvalidOperationException("The feature code lookup rows could not be written.")
+        End If
 
     End Sub
     ''' <summary>
