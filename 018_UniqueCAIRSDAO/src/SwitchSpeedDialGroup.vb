@@ -99,7 +99,7 @@ Public Class SwitchSpeedDialGroup
            q.AddSQLExpression(Common.Schema.SwitchSpeedDialGroup.Fields.GUID.ToString, "=", switchSpeedDialGroupGUID, DbType.Guid)
            Dim p_ds As DataTable = Nothing
            DataTableLoader.FillTable(p_ds, daoHelper, q.BuildDbCommand(True))
-           p_ds.TableName = Common.Schema.SwitchSpeedDialGroupMember.TblName
+           p_ds.TableName = Common.Schema.SwitchSpeedDialGroup.TblName
            Return (p_ds)
        End Function
 
