@@ -241,8 +241,8 @@ Partial Public Class SwitchSync
 
   ''' <summary>
   ''' Sorts a comma-separated list of "start-end" entries by their leading number. For example
-  ''' "5-6,2-3" becomes "2-3,5-6": the entry starting at 2 is taken when the ceiling reaches 3,
-  ''' and the one starting at 5 when it reaches 6.
+  ''' "5-6,2-3" becomes "2-3,5-6": the entry starting at 2 is taken when the ceiling reaches 2,
+  ''' and the one starting at 5 when it reaches 5.
   ''' </summary>
   Private Function Do_PerformSetDeviceSync_CompareTables_ReorderIntercoms(ByVal intercoms As String) As String
 
@@ -254,6 +254,8 @@ Partial Public Class SwitchSync
     Dim lngDash As Integer
     Dim lngCeilingOLD As Integer
     Dim lngFloorOLD As Integer
+    Dim lngNext As Integer
+    Dim blnFound As Boolean
 
     strIntercoms = intercoms.Split(","c)
 
@@ -261,16 +263,17 @@ Partial Public Class SwitchSync
 
     Do
 
+      blnFound = False
       For lngPosition = 0 To UBound(strIntercoms)
 
         lngDash = InStr(strIntercoms(lngPosition), "-")
         ' An entry with no "-" gives Left a negative length, and Left raises an error.
         lngNumber = CInt(Left(strIntercoms(lngPosition), lngDash - 1))
 
-        ' An entry is taken only if its start is above the last start taken and below the
-        ' current ceiling. So starts must be distinct, greater than 0 and below 1000. Any other
-        ' entry is dropped, the loop runs on to 1000, and only the partial list is returned.
-        If lngNumber > lngFloorOLD And lngNumber < lngCeiling Then
+        ' An entry is taken when its start equals the current ceiling; entries sharing a start
+        ' keep their original order. The ceiling then moves to the next larger start until none
+        ' is left. Entries with a negative start are never taken.
+        If lngNumber = lngCeiling Then
           If strPortRange = "" Then
             strPortRange = strIntercoms(lngPosition)
           Else
@@ -280,6 +283,9 @@ Partial Public Class SwitchSync
           ' Despite its name, this counts the entries taken so far. The loop ends early once
           ' every entry has been placed.
           lngCeilingOLD += 1
+        ElseIf lngNumber > lngCeiling And (Not blnFound Or lngNumber < lngNext) Then
+          lngNext = lngNumber
+          blnFound = True
         End If
       Next lngPosition
 
@@ -287,8 +293,8 @@ Partial Public Class SwitchSync
         Exit Do
       End If
 
-      lngCeiling = lngCeiling + 1
-    Loop Until lngCeiling > 1000
+      lngCeiling = lngNext
+    Loop Until Not blnFound
 
     Return strPortRange
 
