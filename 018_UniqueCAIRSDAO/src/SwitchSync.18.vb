@@ -247,11 +247,11 @@ Partial Public Class SwitchSync
                     ' Saturday closes the week here, so the jump lands on the Sunday that
                     ' opens the next scheduled week. With WeekInterval 1 it adds 1 day; with 2
                     ' it adds 8 days and skips a whole week.
-                    weekInterval = (weekInterval - 1) * 7 + 1
-                    useThisDate = DateAdd(DateInterval.Day, weekInterval, useThisDate)
+                    Dim jumpDays As Integer = (weekInterval - 1) * 7 + 1
+                    useThisDate = DateAdd(DateInterval.Day, jumpDays, useThisDate)
                 Else
-                    weekInterval = (weekInterval - 1) * 7 + 1
-                    useThisDate = DateAdd(DateInterval.Day, weekInterval, useThisDate)
+                    Dim jumpDays As Integer = (weekInterval - 1) * 7 + 1
+                    useThisDate = DateAdd(DateInterval.Day, jumpDays, useThisDate)
                 End If
             End If
 
@@ -386,10 +386,10 @@ Partial Public Class SwitchSync
                 Return resultDate
 
             Case 4 'last date of the month
-                ' One month on, minus the current day number, lands on the last day of the
-                ' original month. Example: 15 Apr becomes 15 May, and minus 15 is 30 Apr.
-                resultDate = DateAdd(DateInterval.Month, 1, useThisDate)
-                resultDate = DateAdd(DateInterval.Day, -(dateNumber), resultDate)
+                ' From the 1st, one month on minus one day lands on the last day of the
+                ' original month. Example: 15 Apr becomes 1 Apr, then 1 May, and minus 1 is 30 Apr.
+                resultDate = DateAdd(DateInterval.Month, 1, DateAdd(DateInterval.Day, -(dateNumber) + 1, useThisDate))
+                resultDate = DateAdd(DateInterval.Day, -1, resultDate)
                 Return resultDate
 
         End Select
