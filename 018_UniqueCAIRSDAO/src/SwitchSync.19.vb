@@ -503,9 +503,12 @@ Partial Public Class SwitchSync
             ' The short message goes into the status. The full exception text, including the
             ' stack trace, is appended to the sync details just after.
             UpdateServiceMessage("Sync Failed: " & ex.Message, Global.Unique.DTO.Table.ServiceManagerLogging.NotificationLevel.None)
-            UpdateSyncStatus(syncLog, syncExistingArgs, Global.Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.FailedSync, "Sync failed:" & vbCrLf & ex.Message)
+            Try
+                UpdateSyncStatus(syncLog, syncExistingArgs, Global.Unique.DTO.Table.SwitchSyncLog.SwitchSyncStatus.FailedSync, "Sync failed:" & vbCrLf & ex.Message)
+            Catch
+            End Try
             syncLog.UpdateSyncDetails(syncExistingArgs.SyncLogGuid, ex.ToString)
-            Throw ex
+            Throw
         Finally
             ' The completion date is written on success and on failure alike.
             Using modelStateUpdateDate As New ModelState("SwitchSyncLog.UPDATE.UpdateDateCompleted")
@@ -647,8 +650,8 @@ Partial Public Class SwitchSync
                 NumberOfDigitsDialed = CInt(dr(3))
                 If convertToCairs Then
                     ' Prefix values are placed into the pattern as regex text, without
-                    ' escaping. The pattern has no anchors, so a match anywhere in the number
-                    ' counts.
+                    ' escaping. The pattern is anchored when tested, so the whole number
+                    ' must match.
                     matchInput = "(?<NUM>" & DialPlanPrefixAdd & "[\d]{" & NumberOfDigitsDialed & "})"
                     matchOutput = DialPlanPrefix
                 Else
@@ -656,7 +659,7 @@ Partial Public Class SwitchSync
                     matchOutput = DialPlanPrefixAdd
                 End If
                 ' When rows overlap, the first match in query order wins.
-                If Regex.IsMatch(singleNumber, matchInput) Then
+                If Regex.IsMatch(singleNumber, "^" & matchInput & "$") Then
                     ' Only the last NumberOfDigitsDialed characters are kept after the new
                     ' prefix. For example, with prefix "9", replacement "555" and 4 digits,
                     ' "91234" becomes "5551234", and with convertToCairs it turns back into
