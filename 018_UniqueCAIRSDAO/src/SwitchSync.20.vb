@@ -307,30 +307,30 @@ Partial Public Class SwitchSync
 
 
 	Private Sub UpdateSyncStatusAsync(ByVal details As String, ByVal syncProjectGuid As Guid, ByVal status As Integer)
-		' Values reach the worker thread through these Shared fields, so they are common to
-		' all instances and are read whenever the thread runs, not when this method is called.
+		' These Shared fields are common to all instances; the worker thread gets its own
+		' copies of the values, taken when this method is called.
 		m_syncProjectGuid = syncProjectGuid
 		m_status = status
 		' For example "Compared" becomes "Compared " plus the current date and time plus a
 		' CRLF.
-		m_details = details + " " + Now.ToString + vbCrLf
+		Dim statusDetails As String = details + " " + Now.ToString + vbCrLf
+		m_details = statusDetails
 
-		Dim t As System.Threading.Thread = New System.Threading.Thread(AddressOf DoUpdateSyncStatusAsync)
+		Dim t As System.Threading.Thread = New System.Threading.Thread(New System.Threading.ThreadStart(Sub() DoUpdateSyncStatusAsync(status, syncProjectGuid, statusDetails)))
 		' A background thread does not keep the process alive, so the status write may not
 		' happen if the process exits first.
 		t.IsBackground = True
 		t.Start()
 	End Sub
 	''' <summary>
-	''' Runs on the worker thread started by UpdateSyncStatusAsync and writes the status held in
-	''' the Shared fields.
+	''' Runs on the worker thread started by UpdateSyncStatusAsync and writes the given status.
 	''' </summary>
-	Private Sub DoUpdateSyncStatusAsync()
+	Private Sub DoUpdateSyncStatusAsync(ByVal status As Integer, ByVal syncProjectGuid As Guid, ByVal details As String)
 		Dim modState As New ModelState("SwitchSyncLog.UPDATE.SyncStatus")
 
-		modState.HashTable.Add("StatusCode", m_status)
-		modState.HashTable.Add("GUID", m_syncProjectGuid)
-		modState.HashTable.Add("SwitchDataSync.SyncDetails", m_details)
+		modState.HashTable.Add("StatusCode", status)
+		modState.HashTable.Add("GUID", syncProjectGuid)
+		modState.HashTable.Add("SwitchDataSync.SyncDetails", details)
 		Dim d As New SwitchSyncLog
 		d.Do_UpdateSyncStatus(modState)
 	End Sub
