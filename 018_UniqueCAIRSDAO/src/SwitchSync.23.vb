@@ -31,8 +31,8 @@ Partial Public Class SwitchSync
     Dim swSchema As New Schema.Switch
     Dim dtSW As DataTable
     Dim switchType As Byte
-    ' The switch row is looked up with FeatureGUID from the view row, not with switchGUID.
-    dtSW = GetSwitch_GUID(FeatureGUID)
+    ' The switch row is looked up with switchGUID.
+    dtSW = GetSwitch_GUID(switchGUID)
     If dtSW.Rows.Count > 0 Then
       Dim swRow As DataRow = dtSW.Rows(0)
       switchType = CType(swRow(swSchema.Fn(Schema.Switch.Fields.Switch_Type, False)), Byte)
@@ -378,9 +378,9 @@ Partial Public Class SwitchSync
           Me.UpdateFeatureKeyMapTable(dtFKM)
         End If
 
-        ' Matches on key map, button number and code GUID, so the same key on another button
+        ' Matches on key map, button number and feature GUID, so the same key on another button
         ' gets its own index row.
-        dtFKM_Index = GetFeatureKeyMapFeatIndex_FKMGUID_ButtonNum_FeatureGUID(fkmGUID, CShort(ButtonNumber), switchFeatureCodeGUID)
+        dtFKM_Index = GetFeatureKeyMapFeatIndex_FKMGUID_ButtonNum_FeatureGUID(fkmGUID, CShort(ButtonNumber), featureGUID)
         If dtFKM_Index.Rows.Count > 0 Then
           rowFKM_Index = dtFKM_Index.Rows(0)
           rowFKM_Index(fkmfi_Schema.Fn(Schema.FeatureKeyMapFeatIndex.Fields.SwitchFeatureCodeGUID, False)) = featureGUID
