@@ -155,7 +155,7 @@ Partial Public Class SwitchSync
                         ' the previous comma to get the button text, then back to "(" to get the
                         ' set GUID. Any exception without that pattern is dropped without a
                         ' warning, and the loop moves on to the next set.
-                        If err.InnerException.ToString <> String.Empty Then ErrNum = InStr(err.InnerException.ToString, ", 0, 0).")
+                        If err.InnerException IsNot Nothing AndAlso err.InnerException.ToString <> String.Empty Then ErrNum = InStr(err.InnerException.ToString, ", 0, 0).")
                         If ErrNum > 0 Then
                             ' Searches for the comma only before the match position, so a comma
                             ' inside the pattern itself is never picked up.
