@@ -176,12 +176,15 @@ Partial Public Class SwitchSync
             ' Re-reads with button "1" and the directory number found in the loop, instead of the
             ' caller's button.
             p_Sync_setDevicelist = GetSwitchSync_EWSD_SetDevice_SwitchGUID_DirectoryNumber_ButtonNum_Status(swGUID, sDirectoryNumber, "1", encodeEventStatus.Completed)
+            If p_Sync_setDevicelist.Rows.Count = 0 Then
+                p_modelState.HashTable("ReturnValue") = 0
+                Exit Sub
+            End If
         End If
         ' In the first branch this is the same DataTable object as p_Not_inSync_SwSetDevice, so
         ' that table is renamed too.
         p_Sync_setDevicelist.TableName = setDevice.TableName
-        ' Rows(0) needs a non-empty table; the row-count check above covers only the table from
-        ' the first query.
+        ' Rows(0) needs a non-empty table; the row-count checks above cover both queries.
         Dim p_Corresponding_Not_inSync_SwSetDeviceRow As DataRow = p_Sync_setDevicelist.Rows(0)
         ' This port replaces the input PortName. It picks the populated devices below and is
         ' returned to the caller.
