@@ -135,7 +135,7 @@ Partial Public Class SwitchSync
             'insert new results
             dao = New DAOHelper.DAOCommandBuilder(Me.BaseDaoHelper)
             If Me.BaseDaoHelper.GetDBType = DBField.EnumDBType.SQLServer Then
-                Dim conn As SqlClient.SqlConnection = CType(Me.BaseDaoHelper.DB.CreateConnection, SqlClient.SqlConnection)
+                Using conn As SqlClient.SqlConnection = CType(Me.BaseDaoHelper.DB.CreateConnection, SqlClient.SqlConnection)
                 ' SqlBulkCopy given a SqlConnection needs that connection open before
                 ' WriteToServer.
                 If conn.State <> ConnectionState.Open Then conn.Open()
@@ -155,7 +155,7 @@ Partial Public Class SwitchSync
                     sqlBC.BatchSize = 500
                     sqlBC.WriteToServer(data)
                 End Using
-                conn.Dispose()
+                End Using
             Else
                 Using da As DbDataAdapter = Me.BaseDaoHelper.GetAdapterWithCommandBuilder
                     ' Rows must still be in the Added state for the adapter to insert them. With
@@ -356,7 +356,7 @@ Partial Public Class SwitchSync
                 Dim colName As String = column.ColumnName
                 If colName = "GUID" Then colName = syncData.ComparisonTblName & "GUID"
 
-                If switchRow.Item(colName) Is DBNull.Value AndAlso matchRow(colName) IsNot DBNull.Value Then
+                If switchRow.Item(colName) Is DBNull.Value AndAlso matchRow(column.ColumnName) IsNot DBNull.Value Then
                     'check if column is one of those to compare internally, if not, fill in switch record.
                     If Not syncData.InternalColumnsToCompare.Contains(colName) Then
                         switchRow.Item(colName) = matchRow(column.ColumnName)
