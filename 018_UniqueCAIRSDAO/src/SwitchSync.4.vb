@@ -508,7 +508,7 @@ Partial Public Class SwitchSync
 
                     Next
 
-                    _dr.AcceptChanges()
+                    dtDropDownSiteTree.AcceptChanges()
                 End If
             End If
         Else
