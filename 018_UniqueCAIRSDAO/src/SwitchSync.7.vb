@@ -339,9 +339,10 @@ Partial Public Class SwitchSync
         Display.Properties.ColumnDataFormat(dsSwitchSync.Tables(0).Columns(Schema.SwitchSyncSchedule.Fields.NextDateTime.ToString)) = Global.Unique.CoreBase.Binding.ADONet.Properties.DataFormat.DateAndTime
 
         Dim existingSchedule As Boolean = True
-        ' Clear removes every input key and the SwitchType just added. Callers get only
-        ' existingSchedule, which is always True, and DataSet.
+        ' Clear removes every input key, so SwitchType is added again. Callers get only
+        ' SwitchType, existingSchedule, which is always True, and DataSet.
         p_modelState.HashTable.Clear()
+        p_modelState.HashTable.Add("SwitchType", switchType)
         p_modelState.HashTable.Add("existingSchedule", existingSchedule)
         p_modelState.HashTable("DataSet") = ds
 
