@@ -302,7 +302,7 @@ Partial Public Class SwitchSync
             Return outOfSyncCount
 
         Catch ex As UniqueException
-            p_modelState.HashTable.Add("ErrorMsg", ex.Message)
+            p_modelState.HashTable.Item("ErrorMsg") = ex.Message
             ' ErrorMsg is put in the model state before rethrowing, with the original as the
             ' inner exception. A UniqueException stays a UniqueException so callers can still
             ' catch it apart from other errors. OutofSyncCount is not set on failure.
