@@ -199,13 +199,16 @@ Partial Public Class SwitchSync
             Dim strBegin As String = ""
             Dim strEnd As String = ""
             ' Range bounds and the set number are converted with CInt, so they must all be
-            ' numeric. For "1000&&1999", a set "1500" passes and "2000" fails. Without "&&" the
-            ' set must equal the whole text exactly.
+            ' numeric. For "1000&&1999", a set "1500" passes and "2000" fails. Without "&&", or
+            ' with an empty end part, the set must equal the start text exactly. An empty set
+            ' never falls within a range.
             Dim intKey As Integer = InStr(dumpRange, "&&")
             Dim flgResult As Boolean = False
             If intKey > 0 Then
                 strBegin = Left(dumpRange, intKey - 1)
                 strEnd = Mid(dumpRange, intKey + 2)
+                If strEnd = "" Then Return strHiPathNumber = strBegin
+                If strHiPathNumber = "" Then Return flgResult
                 If CInt(strHiPathNumber) < CInt(strBegin) Then Return flgResult
                 If CInt(strHiPathNumber) > CInt(strEnd) Then Return flgResult
                 flgResult = True
@@ -468,10 +471,10 @@ Partial Public Class SwitchSync
                         Me.PopulateStatusFieldWithMissingFieldInfo(reportResultsRow, directoryNumber, internalName)
                         ' The number is cached with Guid.Empty so later rows for the same hunt
                         ' group number are flagged by the Guid.Empty check above, without another
-                        ' lookup or insert. This row still receives the freshly generated GUID,
-                        ' although no hunt group row was inserted for it.
+                        ' lookup or insert. This row receives Guid.Empty as well, since no hunt
+                        ' group row was inserted for it.
                         Me.HuntGroups.Add(huntGroupNumber, Guid.Empty)
-                        reportResultsRow(internalName) = huntGroupGuid
+                        reportResultsRow(internalName) = Guid.Empty
                         Exit Sub
                     End If
 
