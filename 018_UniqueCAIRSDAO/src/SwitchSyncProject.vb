@@ -132,6 +132,8 @@ Public Class SwitchSyncProject
         Dim cBld As Root.DAOCore.ICommandBuilder = cnx.CreateCommandBuilder()
         cBld.AddRawSQLText("DELETE FROM ")
         cBld.AddRawSQLText("SwitchSyncAdvancedDefault")
+        cBld.AddRawSQLText(" WHERE ")
+        cBld.AddSQLExpression("SwitchSyncProjectGUID", "=", projectGuid, DbType.Guid)
 
         Using cmd As System.Data.Common.DbCommand = cBld.BuildDbCommand(True)
             cnx.ExecutionManager.ExecuteNonQuery(cmd)
