@@ -195,7 +195,7 @@ Partial Public Class SwitchSync
                                 LCMD_CAIRS = Trim(drFound(0).Item(objHuntGroupView.Fn(View.SwitchSyncHuntGroupList.Fields.Directory_Number)))
                             End If
                             'Extension check
-                            If InStrRev(LCMD_SD, LCMD) > 0 Then
+                            If Right(LCMD_SD, Len(LCMD)) = LCMD Then
                                 matched_difLCMD = True
                             Else
                                 errrorMsg = "Directory Number different. Directory in Switch: " & LCMD_SD & ", Directory in Cairs: " & LCMD
@@ -278,7 +278,7 @@ Partial Public Class SwitchSync
             Me.UpdateSwitchSyncDataHuntGroup(dtSwitchSyncData)
             Return outOfSyncCount
         Catch uExcp As UniqueException
-            p_modelState.HashTable.Add("ErrorMsg", uExcp.Message)
+            p_modelState.HashTable.Item("ErrorMsg") = uExcp.Message
             Throw New UniqueException("Error in Do_EWSD_Sync_PerformHuntGroupSync, throwing error to WinServiceController", uExcp)
         Catch ex As Exception
             p_modelState.HashTable.Add("ErrorMsg", ex.Message)
@@ -369,6 +369,7 @@ Partial Public Class SwitchSync
                     Throw New UniqueException("Cannot assign Hunt Group: " & hgid & "; Directory Number: " & LCMD & ", does not exist on any dial plans for this switch.")
                 End If
             End If
+            NumberPlanListingguid = dtNumberPlanListing_SwitchGUID_DirNum.Rows(0).Item(objNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False))
         Else
             Dim dr As DataRow = dtNumberPlanListing_SwitchGUID_DirNum.Rows(0)
             NumberPlanListingguid = dr.Item(objNumberPlanListing.Fn(Common.Schema.NumberPlanListing.Fields.GUID, False))
