@@ -358,6 +358,7 @@ Public Class SystemSettings
         ' It is opened here because ExecuteNonQuery on a command, unlike the adapter's Fill,
         ' needs an open connection.
         conn.Open()
+        Try
 
         updateCommand.AddRawSQLText("DELETE ")
         updateCommand.AddRawSQLText(" FROM " & schSettings.TableName)
@@ -368,7 +369,9 @@ Public Class SystemSettings
         adapter.DeleteCommand = updateCommand.BuildDbCommand()
         adapter.DeleteCommand.Connection = conn
         adapter.DeleteCommand.ExecuteNonQuery()
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
 
     End Sub
 
