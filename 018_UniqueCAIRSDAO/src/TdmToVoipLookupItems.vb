@@ -195,7 +195,9 @@ Public Class TdmToVoipLookupItems
         ' association set references this table.
         If LookupItemsInUse(associationSets) = False Then
             DeleteLookupItems(lookupMainGuid)
-            lookupMain.Delete()
+            If lookupMain IsNot Nothing Then
+                lookupMain.Delete()
+            End If
         End If
     End Sub
 
