@@ -160,7 +160,7 @@ Public Class TdmToVoipProjectItems
                 End While
             End Using
         Catch ex As Exception
-            Dim msg = ex.Message
+            Throw
         End Try
         Return returnDictionary
     End Function
@@ -243,7 +243,7 @@ Public Class TdmToVoipProjectItems
     ''' </summary>
     Private Sub GetExistingItemsListForCheckbox(ByVal ms As ModelState)
         Dim itemsTable As DataTable = CType(ms.HashTable("DataTable"), DataTable)
-        If itemsTable.Rows.Count > 0 Then
+        If itemsTable IsNot Nothing AndAlso itemsTable.Rows.Count > 0 Then
             ' All rows are taken to belong to one project, so the target switch is read from
             ' the first row only. An empty table does nothing.
             Dim voipSwitchGuid = GetToSwitchGuidFromProjectId(CType(itemsTable.Rows(0).Item("ProjectGuid"), Guid))
@@ -318,6 +318,11 @@ Public Class TdmToVoipProjectItems
 
     Private Sub FindAndRemoveDeletedTdmNumbersInProject(ByVal ms As ModelState)
         Dim toVspProjectGuid As Guid = CType(ms.HashTable("GUID"), Guid)
+        Dim deletedSetItems = TDMToVoipProjectItem.Fetch($"WHERE {NameOf(Common.Schema.TDMToVoipProjectItems.Fields.ProjectGuid)} = @0 AND {NameOf(Common.Schema.TDMToVoipProjectItems.Fields.SetMainGuid)} NOT IN (SELECT {NameOf(Common.Schema.View.PrimaryNumberOnSet.Fields.GUID)} FROM {NameOf(Common.Schema.View.PrimaryNumberOnSet)}) ",
+                                                         toVspProjectGuid)
+        For Each deletedSetItem In deletedSetItems
+            DeleteFromProjectItemErrors(deletedSetItem.GUID)
+        Next
         Dim helper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim cmdBuilder = New DAOHelper.DAOCommandBuilder(helper)
         cmdBuilder = RemoveDeletedTdmNumbersInProjectQuery(cmdBuilder, toVspProjectGuid)
