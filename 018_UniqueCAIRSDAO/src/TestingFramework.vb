@@ -66,9 +66,10 @@ Public Class TestingFramework
 
     Private Sub DoCheckProgress(p_modelState As ModelState)
         SyncLock m_LockObject
-            ' There is no timeout. The wait returns only when a progress event is raised after
-            ' this call began, and it then returns that event's arguments.
-            Monitor.Wait(m_LockObject)
+            ' The wait returns when a progress event is raised after this call began, or after a
+            ' minute without one (no run active, or the run has ended), and it then returns the
+            ' latest event's arguments.
+            Monitor.Wait(m_LockObject, TimeSpan.FromMinutes(1))
             p_modelState.HashTable.Item("ReturnValue") = QueryTestEventArgs
         End SyncLock
 
