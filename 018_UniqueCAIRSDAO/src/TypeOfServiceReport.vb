@@ -107,7 +107,7 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(tos.Fn(Schema.TypeOfService.Fields.Description) + ",")
             c.AddRawSQLText(bh.Fn(Schema.BilledHistory.Fields.Bill_From_Date))
 
-            c.AddRawSQLText(" UNION ")
+            c.AddRawSQLText(" UNION ALL ")
 
             c.AddRawSQLText(" Select ")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.Account_Number, True) & ",")
