@@ -57,7 +57,7 @@ Public Class UCECollectionMonitor : Inherits DAOBase
 
 
 		For Each stateDR As DataRow In stateTable.Rows
-			Dim stateGuid = stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.UCECollectionMonitorGUID))
+			Dim stateGuid = stateDR(stateSchema.Fn(Common.Schema.UCEState.Fields.SwitchGUID))
 			'iterate through the collection monitor rules and check "start time" and "end time" to see if the current time is within the time frame
 			'if within the time frame, check the last client ping and throw an event if the time since the last client ping is greater than the interval specified in the monitor
 			Dim ms2 As New Utilities.ModelState("UCECollectionMonitor.LIST")
