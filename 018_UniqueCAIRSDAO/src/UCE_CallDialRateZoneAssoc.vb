@@ -659,13 +659,13 @@ Public Class UCE_CallDialRateZoneAssoc
   Private Sub RepairMissingCallDialRateZoneAssociation_FixZoneTimeDates(p_modelState As Utilities.ModelState, myCmdRepair As RepairMissingCommands)
 
     Dim sdaTemp As New Schema.UCE_ZoneTimes
-    Dim myDAO As New DAOHelper(Nothing, Nothing, Nothing)
+    Using myDAO As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cb As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(myDAO)
 
 
     cb.AddRawSQLText("Select " & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.GUID) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.Start_Time) & "," & sdaTemp.Fn(Schema.UCE_ZoneTimes.Fields.End_Time))
     cb.AddRawSQLText(" FROM " & sdaTemp.TableName)
-    Dim dbCmd As DbCommand = cb.BuildDbCommand(True)
+    Using dbCmd As DbCommand = cb.BuildDbCommand(True)
     Dim dsData As New DataSet
     dsData = myDAO.DB.ExecuteDataSet(dbCmd)
     ' An empty table means nothing is updated.
@@ -694,6 +694,8 @@ Public Class UCE_CallDialRateZoneAssoc
 
     ' Dispose Data
     dsData = Nothing
+    End Using
+    End Using
 
   End Sub
 
@@ -705,7 +707,7 @@ Public Class UCE_CallDialRateZoneAssoc
 
     ' Load a datatable with all the UCE_CallDialRateZoneAssoc rows
     Dim sdaTemp As New Schema.UCE_CallDialRateZoneAssoc
-    Dim myDAO As New DAOHelper(Nothing, Nothing, Nothing)
+    Using myDAO As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cb As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(myDAO)
 
     ' DISTINCT checks each dial code and group pair once, even when it is linked under many
@@ -713,7 +715,7 @@ Public Class UCE_CallDialRateZoneAssoc
     cb.AddRawSQLText("Select DISTINCT " & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodesGroupGUID) & "," & sdaTemp.Fn(Schema.UCE_CallDialRateZoneAssoc.Fields.DialCodeGUID))
     cb.AddRawSQLText(" FROM " & sdaTemp.TableName)
 
-    Dim dbCmd As DbCommand = cb.BuildDbCommand(True)
+    Using dbCmd As DbCommand = cb.BuildDbCommand(True)
 
     Dim dsData As New DataSet
     dsData = myDAO.DB.ExecuteDataSet(dbCmd)
@@ -750,6 +752,8 @@ Public Class UCE_CallDialRateZoneAssoc
     End If
     ' Dispose Data
     dsData = Nothing
+    End Using
+    End Using
   End Sub
 
   ''' <summary>
@@ -762,7 +766,7 @@ Public Class UCE_CallDialRateZoneAssoc
     Dim sdaCallDialRateZoneAssoc As New Schema.UCE_CallDialRateZoneAssoc
 
     ' Load a datatable with all the CallDialRateGroup rows
-    Dim myDAO As New DAOHelper(Nothing, Nothing, Nothing)
+    Using myDAO As New DAOHelper(Nothing, Nothing, Nothing)
     Dim cb As New Unique.CAIRS.DAO.DAOHelper.DAOCommandBuilder(myDAO)
 
     cb.AddRawSQLText("Select " & sdaCallDialRateGroup.Fn(Schema.UCE_CallPricingGroup.Fields.Guid))
@@ -779,6 +783,7 @@ Public Class UCE_CallDialRateZoneAssoc
 
     cb.AddRawSQLText("Select " & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.GUID) & "," & sdaCallDialRateZone.Fn(Schema.UCE_DialCodes.Fields.DialCodesGroupGUID))
     cb.AddRawSQLText(" FROM " & sdaCallDialRateZone.TableName)
+    dbCmd.Dispose()
     dbCmd = cb.BuildDbCommand(True)
 
     Dim dsData2 As New DataSet
@@ -827,6 +832,8 @@ Public Class UCE_CallDialRateZoneAssoc
     ' Dispose Data
     dsData = Nothing
     dsData2 = Nothing
+    dbCmd.Dispose()
+    End Using
   End Sub
 
 #End Region
