@@ -136,6 +136,7 @@ Public Class UFSummaryProject
             searchGroup.AddGroupToSearch(SiteSearchGroup(dtProjects))
         End If
         dt = DoSelectWithoutDisplay(ufs.ViewName, searchGroup, True, " ORDER BY " & strFields)
+        If name IsNot Nothing Then dt.TableName = name
         Dim ds As New DataSet
         ds.Tables.Add(dt)
 
