@@ -86,6 +86,10 @@ Public Class UpdateSoftware
                                                   ByVal installFile As String, _
                                                   ByVal requestedSize As Long)
         Dim updateFileSize = GetSizeOfFile(updatePath, installFile)
+        If updateFileSize <> requestedSize Then
+            Throw New UniqueException("The file being downloaded has changed on the server during the current download.  " &
+                                      "Please attempt to update your software again to get the latest version.")
+        End If
         Dim fullFileName As String = FileHelperFunctions.CombinePathAndFileName(updatePath, installFile)
 
         If p_modelState.HashTable.Contains("UpdateKeys_UpdateBytes") Then
