@@ -357,7 +357,7 @@ Public Class UserActivityLog
         If p_dataset IsNot Nothing Then
             If p_dataset.Tables.Count > 0 Then
                 If p_dataset.Tables(0).Rows.Count > 0 Then
-                    ReDim relatedGuid(p_dataset.Tables(0).Rows.Count)
+                    ReDim relatedGuid(p_dataset.Tables(0).Rows.Count - 1)
                     For k As Integer = 0 To p_dataset.Tables(0).Rows.Count - 1
                         relatedGuid(k) = p_dataset.Tables(0).Rows(k)(Schema.UserActivityLogRelatedGUID.Fields.RelatedGUID.ToString())
                     Next
@@ -391,7 +391,7 @@ Public Class UserActivityLog
         ' under the limit. It stops after dayIndex reaches MinDays+1, so entries no older than
         ' MinDays+1 days are never removed for size. For example, with MaxDays 30 and MinDays 7
         ' the cutoffs tried are 29, 28, ... 8, and the size is re-measured before each pass.
-        Do While (GetSumOfThreeLogTables() > m_MaxDBSize) And (dayIndex > m_MinDays)
+        Do While (GetSumOfThreeLogTables() > CLng(m_MaxDBSize) * 1024 * 1024) And (dayIndex > m_MinDays)
             DoArchiveDaysBefore(dayIndex)
             dayIndex = dayIndex - 1
         Loop
@@ -478,7 +478,14 @@ Public Class UserActivityLog
         CreateDir(strGBPath)
         ' Separators, colons and spaces from the culture-formatted date and time are removed so
         ' the result is usable as a file name.
-        DsTmpNewTable.WriteXml(strGBPath & "/" & MakeLegalFolderName(Now.ToShortDateString & Now.ToLongTimeString & ".xml"))
+        Dim strBaseName As String = strGBPath & "/" & MakeLegalFolderName(Now.ToShortDateString & Now.ToLongTimeString)
+        Dim strFileName As String = strBaseName & ".xml"
+        Dim fileIndex As Integer = 1
+        Do While System.IO.File.Exists(strFileName)
+            strFileName = strBaseName & "_" & fileIndex.ToString() & ".xml"
+            fileIndex = fileIndex + 1
+        Loop
+        DsTmpNewTable.WriteXml(strFileName)
 
         'Need to delete the records ouside of here
         Do_DeleteLogRecordsFromList(newLogTable)
@@ -518,7 +525,7 @@ Public Class UserActivityLog
         Dim LogTable As New Schema.UserActivityLog
         Dim logModeState As New Schema.UserActivityLogModelState
         Dim logRelatedGuid As New Schema.UserActivityLogRelatedGUID
-        GetSumOfThreeLogTables = GetSizeOfTable(LogTable.TableName) + GetSizeOfTable(logModeState.TableName) + GetSizeOfTable(logRelatedGuid.TableName)
+        GetSumOfThreeLogTables = GetSizeOfTable(LogTable.TableName) + GetSizeOfTable(logModeState.TableName) + GetSizeOfTable(logRelatedGuid.TableName) + CalculateTableSize_GetTotalModStateBytes()
     End Function
     Private Sub GetAllFromSystemSetting()
         Dim SysSettng As New Schema.SystemSettings
@@ -621,14 +628,11 @@ Public Class UserActivityLog
         'Space_required_by_Log_Table
         Dim reqLogTableBytes As Long = 8192 * numPagesLogTable
         Dim LogTableMB As Long = 0
-        ' The shift divides by 8. For example, 20 pages give 8192 * 20 = 163840 bytes, and 163840
-        ' >> 3 = 20480.
-        LogTableMB = CInt(reqLogTableBytes >> 3)
+        ' The page total is kept in bytes. For example, 20 pages give 8192 * 20 = 163840 bytes.
+        LogTableMB = reqLogTableBytes
 
 
-        Dim TotalModStateBytes As Long = CalculateTableSize_GetTotalModStateBytes()
-
-        GetSizeOfTable = TotalModStateBytes + LogTableMB
+        GetSizeOfTable = LogTableMB
 
     End Function
     Private Function CalculateTableSize_GetTotalModStateBytes() As Integer
@@ -652,7 +656,9 @@ Public Class UserActivityLog
         ddAdapter.SelectCommand = sqlText.BuildDbCommand(True)
         ddAdapter.SelectCommand.Connection = dbConn
         ddAdapter.Fill(ds)
-        toalModStateSize = ds.Tables(0).Rows(0)(0).ToString()
+        If Not IsDBNull(ds.Tables(0).Rows(0)(0)) Then
+            toalModStateSize = ds.Tables(0).Rows(0)(0).ToString()
+        End If
 
         Return toalModStateSize
     End Function
@@ -729,18 +735,19 @@ Public Class UserActivityLog
                     Max_Var_Size = Max_Var_Length_Col.MaxLength
                     ' we need to count it as a varible length column
                     num_Of_Var_Cols = num_Of_Var_Cols + 1
+                    num_Non_Null_cols = num_Non_Null_cols + 1
                 Else
                     num_Of_Var_Cols = num_Of_Var_Cols + 1
                     num_Non_Null_cols = num_Non_Null_cols + 1
                 End If
 
             ElseIf dc.DataType.ToString() = GetType(Integer).ToString() Then
-                'Integer 256 bits long
-                GUIDColLength = GUIDColLength + 256
+                'Integer 4 bytes long
+                GUIDColLength = GUIDColLength + 4
                 num_Non_Null_cols = num_Non_Null_cols + 1
             ElseIf dc.DataType.ToString() = GetType(DateTime).ToString() Then
-                'Date 64 bits long
-                GUIDColLength = GUIDColLength + 64
+                'Date 8 bytes long
+                GUIDColLength = GUIDColLength + 8
                 num_Non_Null_cols = num_Non_Null_cols + 1
             Else
                 'incase I fallout of the if conditions for Guid, Var, Int, Date
@@ -759,7 +766,11 @@ Public Class UserActivityLog
         Dim dbConn As Data.Common.DbConnection = dh.DB.CreateConnection
         ' The connection is opened once and shared by every DELETE issued for this list.
         dbConn.Open()
-        DeleteNonRootWorkFlowField(p_dt, ddAdapter, dh, dbConn)
+        Try
+            DeleteNonRootWorkFlowField(p_dt, ddAdapter, dh, dbConn)
+        Finally
+            dbConn.Dispose()
+        End Try
 
     End Sub
 
