@@ -150,7 +150,6 @@ Public Class UserActivityLogConversionTask
                     Catch ex As Exception
                         ' Failed to convert the line item to field detail; Now we need to keep the record in the UserActivityLogModelState table so that we could resume the conversion task later.
 
-                        rowsConvertedToFieldDetails -= 1
                         ' Any failure turns the final message into "Completed with errors".
                         ' The loop then continues with the next record.
                         rowsFailed_During_Conversion += 1
