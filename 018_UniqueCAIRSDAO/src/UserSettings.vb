@@ -73,8 +73,7 @@ Public Class UserSettings
         emailSettings.CopyToModelState(p_modelState, "SoundTroubleWC")
     End Sub
     ''' <summary>
-    ''' Only the four Email values are saved by this action; the Notify and Sound values are
-    ''' read but not written here.
+    ''' All twelve Email, Notify and Sound values are saved by this action.
     ''' </summary>
     Private Sub Do_UpdateSettings(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim userGuid As Guid = m_UserPrivs.UserGUID
@@ -83,6 +82,14 @@ Public Class UserSettings
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailOrderWC")
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailTroubleMe")
         DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "EmailTroubleWC")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "NotifyOrderMe")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "NotifyOrderWC")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "NotifyTroubleMe")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "NotifyTroubleWC")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "SoundOrderMe")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "SoundOrderWC")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "SoundTroubleMe")
+        DoInsertOrUpdateEmailSetting(updateManager, p_modelState, "SoundTroubleWC")
     End Sub
     Private Sub DoInsertOrUpdateEmailSetting(ByVal updateManager As Framework.User.UserSettingsUpdateManager, ByVal p_modelState As Unique.Utilities.ModelState, ByVal p_settingName As String)
         ' The category must match the one Do_ReadSettings loads, or saved values will not be
