@@ -73,6 +73,7 @@ Public Class Users
     End Sub
 
     Protected Overrides Sub DoList(p_modelState As ModelState)
+        m_settings.Displays.List = "User.List"
         MyBase.DoList(p_modelState)
     End Sub
 
@@ -214,17 +215,19 @@ Public Class Users
         Dim rowsUpdated As Integer = 0
         Dim myDAOHelper As New DAOHelper(Nothing, Nothing, Nothing)
         Dim als As New Schema.UserProfileAssociation
-        Dim da As Data.Common.DbDataAdapter = myDAOHelper.GetAdapterWithCommandBuilder()
-        Dim cn As Data.Common.DbConnection = myDAOHelper.DB.CreateConnection()
-        Dim dbc As New DAOHelper.DAOCommandBuilder(myDAOHelper)
-        ' The command builder derives the insert, update and delete commands from this select,
-        ' so it must cover the whole association table.
-        dbc.AddRawSQLText("Select * from " & als.TableName)
-        da.SelectCommand = dbc.BuildDbCommand(True)
-        da.SelectCommand.Connection = cn
-        ' Applies every pending added, changed or deleted row in the model's dataset; rows
-        ' left unchanged are not written.
-        rowsUpdated = da.Update(p_modelState.HashTable("DataSet"))
+        Using da As Data.Common.DbDataAdapter = myDAOHelper.GetAdapterWithCommandBuilder()
+            Using cn As Data.Common.DbConnection = myDAOHelper.DB.CreateConnection()
+                Dim dbc As New DAOHelper.DAOCommandBuilder(myDAOHelper)
+                ' The command builder derives the insert, update and delete commands from this select,
+                ' so it must cover the whole association table.
+                dbc.AddRawSQLText("Select * from " & als.TableName)
+                da.SelectCommand = dbc.BuildDbCommand(True)
+                da.SelectCommand.Connection = cn
+                ' Applies every pending added, changed or deleted row in the model's dataset; rows
+                ' left unchanged are not written.
+                rowsUpdated = da.Update(p_modelState.HashTable("DataSet"))
+            End Using
+        End Using
     End Sub
     ''' <summary>
     ''' Loads the user's existing profile links into the model's "DataSet" entry; the caller
