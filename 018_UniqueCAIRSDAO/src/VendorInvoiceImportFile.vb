@@ -66,7 +66,7 @@ Public Class VendorInvoiceImportFile
         Dim uploadFolderPath As String
         Dim uploadFileName As String
 
-        Dim lstFiles As New List(Of String)
+        Dim lstFiles As New List(Of Tuple(Of String, String))
         Dim lorvebexUploadFolderPath As String = ObjectToCStr(Framework.SystemSetting.LoadStandard.GetString("Bill Distribution Folder Path from LORVEBEX"))
 
 
@@ -74,15 +74,18 @@ Public Class VendorInvoiceImportFile
         For Each dr As DataRow In dt.Rows
             uploadFolderPath = ObjectToCStr(dr(fieldName_UploadFolderPath, DataRowVersion.Original))
             uploadFileName = ObjectToCStr(dr(fieldName_UploadFileName, DataRowVersion.Original))
-            If Not lstFiles.Contains(uploadFileName) Then
-                lstFiles.Add(uploadFileName)
+            Dim fileEntry = Tuple.Create(uploadFolderPath, uploadFileName)
+            If Not lstFiles.Contains(fileEntry) Then
+                lstFiles.Add(fileEntry)
             End If
         Next dr
 
         MyBase.DoDelete(p_ModelState)
 
         If Not String.IsNullOrEmpty(lorvebexUploadFolderPath) Then
-            DoDelete_DeleteUploadFiles(lorvebexUploadFolderPath, uploadFolderPath, lstFiles)
+            For Each deleteEntry In lstFiles
+                DoDelete_DeleteUploadFiles(lorvebexUploadFolderPath, deleteEntry.Item1, New List(Of String) From {deleteEntry.Item2})
+            Next deleteEntry
         End If
 
     End Sub
@@ -488,7 +491,7 @@ Public Class VendorInvoiceImportFile
         Dim lorvebexFolder = ObjectToCStr(Framework.SystemSetting.LoadStandard.GetString("Bill Distribution Folder Path from LORVEBEX"))
         Dim mutualPath As String = "\Import\" & invoiceInfo.InvoiceDate.Year & "\" & invoiceInfo.InvoiceDate.Month.ToString("D2") & "\" & invoiceInfo.InvoiceNumber & "\"
 
-        Dim fileContents As Byte() = LoadFileContents(lorvebexFolder & mutualPath & fileInfo.FileName)
+        Dim fileContents As Byte() = LoadFileContents(lorvebexFolder & mutualPath & ValidateFileNameOnly(fileInfo.FileName))
         DoTransferFile_InsertIntoDatabase(fileInfo.VendorInvoiceGUID, mutualPath, fileInfo.FileName, fileContents)
         Using cmdUpdate As New DAODataCommand.StandardUpdate(Of DTO.Table.VendorInvoiceImportFile.DTOBasic)
             fileInfo.Status = 2
@@ -557,7 +560,7 @@ Public Class VendorInvoiceImportFile
     Private Function NumberOfRecordsFromFile(templateInfo As DTO.Table.VendorMediaImportTemplate.DTOBasic, fullFilePath As String) As Integer
         Dim uploadLineCount As Integer = 0
 
-        If templateInfo.MediaType = 3 Then 'Excel
+        If templateInfo IsNot Nothing AndAlso templateInfo.MediaType = 3 Then 'Excel
             Try
                 Dim uploadXls As New DataFile.XLSX.Reader.TransferToDataset()
 
@@ -587,6 +590,7 @@ Public Class VendorInvoiceImportFile
         Dim invFileInfo = DAODataCommand.CommonQuery(Of DTO.Table.VendorInvoiceImportFile.DTOBasic).TrySingle(relatedGuid, "GUID")
 
         p_modelState.HashTable("DTOSingle") = invFileInfo
+        If invFileInfo Is Nothing Then Exit Sub
 
         Dim invoiceInfo = DAODataCommand.CommonQuery(Of DTO.Table.VendorInvoice.DTOBasic).TrySingle(invFileInfo.VendorInvoiceGUID, "GUID")
         Dim fileName = ValidateFileNameOnly(ObjectToCStr(p_modelState.HashTable("UpdateKeys_UpdateFileName")))
@@ -660,7 +664,7 @@ Public Class VendorInvoiceImportFile
 
         Try
             fInfo = New FileInfo(fullFilePath)
-            If positionInFile = 1 Then 'If this is the first Import call File then we should create it
+            If positionInFile = 0 Then 'If this is the first Import call File then we should create it
                 Return New OpenFileInfo(fInfo, fInfo.Open(FileMode.Create, FileAccess.Write, FileShare.Read))
             Else
                 Return New OpenFileInfo(fInfo, fInfo.Open(FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.Read))
