@@ -10,7 +10,7 @@ Imports Unique.CoreBase.ActionBase
 
 ''' <summary>
 ''' Data access for vendor media import projects. It adds listing, "ever imported" and "ever billed"
-''' checks and a background rollback on top of the base DAO actions.
+''' checks and a rollback on top of the base DAO actions.
 ''' </summary>
 Public Class VendorMediaImportProject
 	Inherits DAOBase
@@ -259,12 +259,12 @@ Public Class VendorMediaImportProject
 #Region "ForgotTODoAsyc"
   ''' <summary>
   ''' The model state is kept in a field because the worker delegate takes no arguments. The worker
-  ''' reads the field when it runs, so the field must not be replaced before then. The caller
-  ''' returns before the rollback has finished and gets no result back.
+  ''' reads the field when it runs, so the field must not be replaced before then. The rollback
+  ''' runs on the calling thread, so an exception from any step reaches the caller.
   ''' </summary>
   Private Sub Do_RollBack(ByVal p_modelState As Utilities.ModelState)
     m_ModStatRollBack = p_modelState
-    Do_RollBackAsync()
+    Do_RollBack()
   End Sub
   Private Sub Do_RollBackAsync()
     Dim worker As New DoAsyncRollBack(AddressOf Do_RollBack)
