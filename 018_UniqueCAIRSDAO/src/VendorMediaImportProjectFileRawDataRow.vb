@@ -25,8 +25,8 @@ Public Class VendorMediaImportProjectFileRawDataRow
    End Function
 
    ''' <summary>
-   ''' Returns as soon as the load is queued. The copy runs later on a thread-pool thread through
-   ''' the delegate's BeginInvoke.
+   ''' Returns when the load has finished. The copy runs on a thread-pool thread through
+   ''' the delegate's BeginInvoke, and any error from it reaches the caller.
    ''' </summary>
    Protected Overrides Sub DoInsert(ByVal p_modelState As Utilities.ModelState)
       ' Kept in a field because the delegate takes no arguments.
@@ -39,6 +39,7 @@ Public Class VendorMediaImportProjectFileRawDataRow
       Dim delImport = New DoAsyncImport(AddressOf Do_Insert)
       Dim callback As System.AsyncCallback = New System.AsyncCallback(AddressOf doWhenItsDone)
       Dim result As System.IAsyncResult = delImport.BeginInvoke(callback, Nothing)
+      delImport.EndInvoke(result)
    End Sub
 
    Private Sub Do_Insert()
@@ -51,8 +52,11 @@ Public Class VendorMediaImportProjectFileRawDataRow
       dbConnect.Open()
       ' SqlBulkCopy works only with SQL Server, so the provider connection must be a
       ' SqlConnection.
-      CopyData(fDataTable, CType(dbConnect, Data.SqlClient.SqlConnection))
-      dbConnect.Close()
+      Try
+         CopyData(fDataTable, CType(dbConnect, Data.SqlClient.SqlConnection))
+      Finally
+         dbConnect.Close()
+      End Try
    End Sub
 
    Private Sub CopyData(sourceTbl As DataTable, dstConn As Data.SqlClient.SqlConnection)
