@@ -165,7 +165,7 @@ Public Class VendorMediaImportProjectGroupList
    ''' <summary>
    ''' The optional column names and their values are added under identical conditions. The two If
    ''' pairs must stay in step, or columns and values misalign. Any exception from the insert is
-   ''' returned as False rather than thrown.
+   ''' passed on to the caller.
    ''' </summary>
    Private Function InsertNewVendorMediaImportProject(ByVal prjGUID As Guid, ByVal vendorGUID As Guid, ByVal Import_Name As String, ByVal exchangeRateGUID As Object, ByVal p_Month As Byte, ByVal FiscalYear As String, ByVal newInstallDate As Nullable(Of Date)) As Boolean
 
@@ -228,18 +228,20 @@ Public Class VendorMediaImportProjectGroupList
       Try
          ' Success is judged only by the absence of an exception. The affected row count is not
          ' checked.
-         Dim iRecAffctd As Integer = dataHelper.DB.ExecuteNonQuery(commandBuilder.BuildDbCommand(True))
+         Using command As Data.Common.DbCommand = commandBuilder.BuildDbCommand(True)
+            Dim iRecAffctd As Integer = dataHelper.DB.ExecuteNonQuery(command)
+         End Using
 
          Return True
       Catch ex As Exception
          ' Did NOT Insert the VendorMediaImportProject
-         Return False
+         Throw
       End Try
 
    End Function
 
    ''' <summary>
-   ''' Links the group to its project and template. Unlike the project insert, exceptions here
+   ''' Links the group to its project and template. As with the project insert, exceptions here
    ''' propagate to the caller.
    ''' </summary>
    Private Sub InsertNewVendorMediaImportProjectGroup(ByVal grpGUID As Guid, ByVal projectGUID As Guid, ByVal templateGUID As Guid)
@@ -270,7 +272,9 @@ Public Class VendorMediaImportProjectGroupList
       commandBuilder.AddSQLParameter(todb_fn.Fn(todb_fn.Fields.VendorMediaTemplateGUID, False), templateGUID, DbType.Guid)
       commandBuilder.AddRawSQLText(")")
 
-      Dim iRecAffctd As Integer = dataHelper.DB.ExecuteNonQuery(commandBuilder.BuildDbCommand(True))
+      Using command As Data.Common.DbCommand = commandBuilder.BuildDbCommand(True)
+         Dim iRecAffctd As Integer = dataHelper.DB.ExecuteNonQuery(command)
+      End Using
 
    End Sub
 
