@@ -250,6 +250,9 @@ Public Class VendorMediaImportTemplate
       Dim mainGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
       mainGroup.Items.Add(srch_FldVal)
 
+      Dim clientGroup As Utilities.Search.Group = DoList_GetClientCodeSearchGroup(p_modelState)
+      If Not clientGroup Is Nothing Then mainGroup.AddGroupToSearch(clientGroup)
+
       Dim listKey As String = "VendorMediaImportTemplate.List"
       Dim fds As DataSet = DoList_WithSearch(p_modelState, mainGroup, listKey, " ORDER BY " & strNAME, Nothing)
       p_modelState.HashTable("DataSet") = fds
