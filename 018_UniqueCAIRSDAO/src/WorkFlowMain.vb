@@ -648,13 +648,16 @@ Public Class WorkFlowMain
         Dim myCmd As System.Data.Common.DbCommand = dah.BuildDbCommand(True)
 
         Dim i As Integer
-        ' Any failure gives 0, including the case with no work-centre rows. There Min returns NULL
-        ' and CInt of DBNull throws. A result of 0 therefore means "time frame 0", "nothing found"
-        ' or "query failed" alike.
+        ' A failed query is passed on to the caller. With no work-centre rows Min returns NULL,
+        ' and 0 is returned as before: there is no time frame to start in.
         Try
-            i = CInt(doHelper.DB.ExecuteScalar(myCmd))
+            Dim result As Object = doHelper.DB.ExecuteScalar(myCmd)
+            If result Is Nothing OrElse result Is DBNull.Value Then
+                Return 0
+            End If
+            i = CInt(result)
         Catch ex As Exception
-            i = 0
+            Throw
         End Try
 
         Return i
