@@ -792,14 +792,17 @@ Public Class WorkOrder
         ' ExecuteNonQuery needs an open connection, unlike DbDataAdapter.Fill, which opens and
         ' closes a closed connection itself.
         dbCmd.Connection.Open()
-        Dim cnt As Integer = dbCmd.ExecuteNonQuery()
-        ' Zero rows deleted means the component was not linked to this order, and that is
-        ' raised as an error.
-        If cnt = 0 Then
-            Throw New Exception(" DELETE Component from Table Name - " & vWorkOrderComponentLog.TableName)
-        End If
-        dbCmd.Connection.Close()
-        dbCmd.Dispose()
+        Try
+            Dim cnt As Integer = dbCmd.ExecuteNonQuery()
+            ' Zero rows deleted means the component was not linked to this order, and that is
+            ' raised as an error.
+            If cnt = 0 Then
+                Throw New Exception(" DELETE Component from Table Name - " & vWorkOrderComponentLog.TableName)
+            End If
+        Finally
+            dbCmd.Connection.Close()
+            dbCmd.Dispose()
+        End Try
     End Sub
 
 #End Region
