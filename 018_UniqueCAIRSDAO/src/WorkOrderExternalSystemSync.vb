@@ -43,10 +43,15 @@ Public Class WorkOrderExternalSystemSync
     End Sub
 
     Private Sub DoListExternalFields(ByVal p_modelState As ModelState)
-        ' GetAPI returns Nothing for any type other than Remedy, so GetFields then throws
-        ' NullReferenceException.
+        ' GetAPI returns Nothing for any type other than Remedy, so an empty field list is
+        ' returned for those types.
         Dim api As DAO.WorkOrderExternalSystem.API = DAO.WorkOrderExternalSystem.APIUtil.GetAPI(p_modelState)
-        Dim fields As IEnumerable(Of String) = api.GetFields()
+        Dim fields As IEnumerable(Of String)
+        If api Is Nothing Then
+            fields = New List(Of String)()
+        Else
+            fields = api.GetFields()
+        End If
 
         ' This assigns through the indexer rather than using Add, so any earlier "ReturnValue"
         ' is overwritten.
