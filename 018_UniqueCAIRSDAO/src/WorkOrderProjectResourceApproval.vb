@@ -255,7 +255,7 @@ Public Class WorkOrderProjectResourceApproval
 
         Dim statusColumn As DataColumn = listDataSet.Tables(pendingApprovalView.ViewName).Columns(pendingApprovalView.FnAdditional(View.WorkProjectRMPendingApproval.AdditionalFields.Resource_Approval_Status))
         CommonUtilities.CopyExtendedProperties(statusColumn, listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1"), True)
-        Properties.ColumnVisible(listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1")) = True
+        Properties.ColumnVisible(listDataSet.Tables(pendingApprovalView.ViewName).Columns("OLD1")) = False
         Dim statusNumber As Integer
         Dim statusDescription As String
         ' Rows are read from the first table, which must be the pending-approval view table
