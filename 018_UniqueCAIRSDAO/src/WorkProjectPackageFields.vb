@@ -651,9 +651,8 @@ Public Class WorkProjectPackageFields
                 Dim dtWOFIELD As DataTable = DoSelectWithoutDisplay(schemaWOField.TableName, group, True, Nothing, 0, "*", Nothing, False, False)
                 Dim iOrdinalNewFieldValue As Integer = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.Value, False)).Ordinal
                 ' If the value is longer than OriginalFieldValue allows, it goes to NewFieldValue
-                ' instead. A MaxLength of -1 is smaller than any length, so an unlimited column
-                ' also sends a non-empty value to NewFieldValue.
-                If dtWOFIELD.Columns(iOrdinalNewFieldValue).MaxLength < fieldvalue.Length Then
+                ' instead. A MaxLength of -1 means no limit, so the value stays in OriginalFieldValue.
+                If dtWOFIELD.Columns(iOrdinalNewFieldValue).MaxLength <> -1 AndAlso dtWOFIELD.Columns(iOrdinalNewFieldValue).MaxLength < fieldvalue.Length Then
                     iOrdinalNewFieldValue = dtWOFIELD.Columns(schemaWOField.Fn(UNI.Schema.WorkOrderField.Fields.ExtendedValue, False)).Ordinal
                 End If
 
@@ -724,7 +723,7 @@ Public Class WorkProjectPackageFields
         'This must be done after DoInsertBegin. 
         '******************************************************************************************  
         Dim blnDisplayTextNOTGuids As Boolean = (guidWORKORDER <> System.Guid.Empty)
-        If blnReadOnly Then
+        If blnReadOnly OrElse blnDisplayTextNOTGuids Then
             If blnDisplayTextNOTGuids Then
                 ' Changing DataColumn.DataType is only allowed while the column holds no data, so
                 ' this has to happen before RowNew is added at the end.
@@ -803,7 +802,7 @@ Public Class WorkProjectPackageFields
 
                     oPortalOriginalValue = drPackageField(iOrdinalSourceValue)
                     oNewFieldValue = oPortalOriginalValue
-                    ' oConfig is declared outside the loop and is only set in this read-only GUID
+                    ' oConfig is declared outside the loop and is set in this read-only GUID
                     ' branch. The display-text branch further down reads it.
                     oConfig = GetValueFromGUID(oPortalOriginalValue, CallBackInfo)
 
@@ -842,6 +841,9 @@ Public Class WorkProjectPackageFields
                     '*******************************************************************************
                 ElseIf GuidHelper.IsItGuid(oNewFieldValue) AndAlso blnDisplayTextNOTGuids Then
                     UNI.Display.Properties.ColumnIsDropdown(dt.Columns(strFieldName)) = False
+                    If Not (blnReadOnly AndAlso strFieldType = GetType(System.Guid).ToString) Then
+                        oConfig = GetValueFromGUID(oNewFieldValue, UNI.Display.Utilities.GetRelatedInfoFromDisplayKeyAndFieldName(CStr(drPackageField(iOrdinalSOURCEDISPLAYKEY)), strFieldName))
+                    End If
                     RowNew.Item(strFieldName) = oConfig
 
                     '************************************************************
@@ -866,8 +868,8 @@ Public Class WorkProjectPackageFields
         dt.AcceptChanges()
 
         For Each column As DataColumn In dt.Columns
-            ' The read-only flag follows the work order test, not the portal flag.
-            UNI.Display.Properties.ColumnReadOnly(column) = blnDisplayTextNOTGuids
+            ' The read-only flag follows the work order test and the portal flag.
+            UNI.Display.Properties.ColumnReadOnly(column) = blnDisplayTextNOTGuids OrElse blnReadOnly
         Next
     End Sub
 
