@@ -341,8 +341,8 @@ Public MustInherit Class BusinessObjectCustomData(Of BO As BusinessObjectCustomD
     If GetType(ITranslatedPropertyDetail).IsAssignableFrom(bpd.GetType()) Then
       If Me.Parent IsNot Nothing AndAlso GetType(BindingList(Of BO)).IsAssignableFrom(Me.Parent.GetType()) Then
         Dim boList As BindingList(Of BO) = DirectCast(Me.Parent, BindingList(Of BO))
-        If boList.Any(Function(item) item.Properties(bpd.PropertyName).ObjectValue IsNot Nothing AndAlso CType(item.Properties(bpd.PropertyName).ObjectValue, IComparable).CompareTo(CType(bpd, IPropertyDetail).ObjectValue) = 0) Then
-          Dim tempParentProp As ITranslatedPropertyDetail = CType(CType(boList.Where(Function(item) item.Properties(bpd.PropertyName).ObjectValue IsNot Nothing AndAlso CType(item.Properties(bpd.PropertyName).ObjectValue, IComparable).CompareTo(CType(bpd, IPropertyDetail).ObjectValue) = 0).First(), BaseObject).Properties(bpd.PropertyName), ITranslatedPropertyDetail)
+        If boList.Any(Function(item) CObj(item) IsNot Me AndAlso item.Properties(bpd.PropertyName).ObjectValue IsNot Nothing AndAlso CType(item.Properties(bpd.PropertyName).ObjectValue, IComparable).CompareTo(CType(bpd, IPropertyDetail).ObjectValue) = 0) Then
+          Dim tempParentProp As ITranslatedPropertyDetail = CType(CType(boList.Where(Function(item) CObj(item) IsNot Me AndAlso item.Properties(bpd.PropertyName).ObjectValue IsNot Nothing AndAlso CType(item.Properties(bpd.PropertyName).ObjectValue, IComparable).CompareTo(CType(bpd, IPropertyDetail).ObjectValue) = 0).First(), BaseObject).Properties(bpd.PropertyName), ITranslatedPropertyDetail)
           CType(bpd, ITranslatedPropertyDetail).SetBusinessObject(tempParentProp.GetBusinessObject())
         Else
           CType(bpd, ITranslatedPropertyDetail).Translate()
