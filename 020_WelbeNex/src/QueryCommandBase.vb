@@ -24,7 +24,7 @@ Public MustInherit Class QueryCommandBase(Of DTO As {New, IDTOBase})
     ''' </summary>
     Protected Overridable Function GetRowNumberOrderBy() As String
         'Default
-        Return String.Empty
+        Return "(select null)"
 
     End Function
 
