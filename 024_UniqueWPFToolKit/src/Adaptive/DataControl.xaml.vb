@@ -205,6 +205,7 @@ Namespace Adaptive
 
         Private Function CreateGridHeader_AddColumn(grdData As Grid, text As String, columnIndex As Integer, minWidth As Double) As ColumnDefinition
             Dim colDef As New ColumnDefinition
+            colDef.MinWidth = minWidth
 
             grdData.ColumnDefinitions.Add(colDef)
             Dim tBlock As New TextBlock
