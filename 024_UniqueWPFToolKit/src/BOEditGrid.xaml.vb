@@ -84,8 +84,14 @@ Partial Public Class BOEditGrid
   <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
   Public Property ParentView As IStandardView
 
+  ''' <summary>
+  ''' The most recently started fetch. Completions of older fetches are ignored.
+  ''' </summary>
+  Private m_pendingLoad As DisplayLoadParams
+
 
   Private Sub ClearDataSource()
+    m_pendingLoad = Nothing
     grdData.ItemsSource = Nothing
     grdData.Columns.Clear()
 
@@ -118,6 +124,7 @@ Partial Public Class BOEditGrid
 
     ' Returning True here means only that the fetch has started. Columns and rows are filled in on
     ' completion.
+    m_pendingLoad = args
     loader.FetchAsync(args, ParentView, AddressOf DisplayLoader_RunWorkerCompletedSuccessfully)
     Return True
   End Function
@@ -136,6 +143,7 @@ Partial Public Class BOEditGrid
 
   Private Sub DisplayLoader_RunWorkerCompletedSuccessfully(sender As Object, e As AsyncCompletedEventArgs)
     Dim args = DirectCast(e.Result, DisplayLoadParams)
+    If args IsNot m_pendingLoad Then Exit Sub
 
     For Each field In args.HeaderInfo
       CreateEditField(field)
