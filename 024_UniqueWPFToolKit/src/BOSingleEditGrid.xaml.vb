@@ -60,7 +60,10 @@ Public Class BOSingleEditGrid
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
   Public Property ParentView() As IStandardView
 
+    Private m_pendingLoad As DisplayLoadParams
+
     Private Sub ClearDataSource()
+        m_pendingLoad = Nothing
         Me.LstItems.Items.Clear()
     End Sub
 
@@ -97,6 +100,7 @@ Public Class BOSingleEditGrid
             Dim loader As New DisplayLoader
             ' The fields are added later, in the completion callback. Right after DataSource
             ' is set, the grid is still empty.
+            m_pendingLoad = boParams
             loader.FetchAsync(boParams, ParentView, AddressOf Me.DisplayLoader_RunWorkerCompletedSuccessfully)
             Return True
         End If
@@ -122,6 +126,7 @@ Public Class BOSingleEditGrid
     Private Sub DisplayLoader_RunWorkerCompletedSuccessfully(sender As System.Object, e As Unique.CoreBase.MVPBase.AsyncCompletedEventArgs)
         ' Result is expected to be the same DisplayLoadParams that was passed to FetchAsync.
         Dim boParams As DisplayLoadParams = CType(e.Result, DisplayLoadParams)
+        If boParams IsNot m_pendingLoad Then Return
         For Each field In boParams.HeaderInfo
             CreateEditField(field, boParams.SingleRecord)
         Next
@@ -171,7 +176,7 @@ Public Class BOSingleEditGrid
         For Each item In Me.LstItems.Items
             Dim singleEdit As BOSingleEditField = TryCast(item, BOSingleEditField)
             If singleEdit Is Nothing Then Continue For
-            singleEdit.Width = newWidth / count - 2
+            singleEdit.Width = Math.Max(newWidth / count - 2, 0)
         Next
     End Sub
 
