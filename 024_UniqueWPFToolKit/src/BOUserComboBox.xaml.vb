@@ -326,7 +326,7 @@ Public Class BOUserComboBox
 
     Private Shared Sub OnTextChanged(d As DependencyObject, e As DependencyPropertyChangedEventArgs)
         Dim cboInstance As BOUserComboBox = d
-        cboInstance.OnTextChanged(e.NewValue.ToString)
+        cboInstance.OnTextChanged(If(e.NewValue, String.Empty).ToString)
     End Sub
 
     Private Sub OnTextChanged(newText As String)
