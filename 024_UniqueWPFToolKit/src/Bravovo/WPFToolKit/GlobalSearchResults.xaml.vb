@@ -146,6 +146,7 @@ Namespace Global.Unique.WPFToolKit
                     RecentSearchQueryList(0) = newRecentSearchQuery
                 Else
                     RecentSearchQueryList.Insert(0, newRecentSearchQuery)
+                    m_lastMaxSearchQuery = Nothing
                     ' Drops the oldest entry from the tail, keeping at most MAX_RECENT_SEARCH.
                     If RecentSearchQueryList.Count > MAX_RECENT_SEARCH Then RecentSearchQueryList.RemoveAt(RecentSearchQueryList.Count - 1)
                     DoRecentSearchVisibility()
