@@ -108,6 +108,10 @@ Public Class SingleRecordEditControl
         Dim bnd As New Binding
         bnd.Path = New PropertyPath(propertyName)
         bnd.Mode = BindingMode.TwoWay
+        Dim boundProp As PropertyInfo = source.GetType.GetProperty(propertyName)
+        If boundProp IsNot Nothing AndAlso boundProp.GetSetMethod() Is Nothing Then
+            bnd.Mode = BindingMode.OneWay
+        End If
         bnd.Source = source
 
         ' Every other control created here is a TextBox, so binding TextProperty covers them.
