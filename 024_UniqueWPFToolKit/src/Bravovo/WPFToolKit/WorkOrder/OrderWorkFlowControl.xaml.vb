@@ -105,6 +105,7 @@ Namespace Global.Unique.WPFToolKit.WorkOrder
         End Sub
 
         Private Sub btnConfigure_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs)
+            If m_workflow Is Nothing Then Return
             Dim frmConfig As New WorkOrder.Child.FrmConfigureWorkFlow
             frmConfig.DataContext = m_workflow.GetWorkCenterList
             frmConfig.Show()
