@@ -113,6 +113,7 @@ Friend Class DropdownLoadManager
     End Sub
 
     Private Sub TotalLoader_RunWorkerCompletedSuccessfully(sender As Object, e As AsyncCompletedEventArgs)
+        If CboInput.Text <> SearchText Then Return
         LstPaged.TotalPages = ConvHelper.TryInteger(e.Result)
     End Sub
 
