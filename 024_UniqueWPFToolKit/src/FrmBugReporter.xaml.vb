@@ -10,6 +10,7 @@ Imports System.Windows.Input
 Public Class FrmBugReporter
     Dim mailManager As New Unique.Framework.Email.Data.EmailManager
     Dim message As New System.Net.Mail.MailMessage
+    Private yourEmailCleared As Boolean = False
 
     Public Sub New()
 
@@ -41,11 +42,13 @@ Public Class FrmBugReporter
     ''Email Sender's adress
     Private Sub YourEmail_PreviewMouseLeftButtonDown(sender As Object, e As MouseButtonEventArgs) Handles YourEmail.PreviewMouseLeftButtonDown
 
-        ' This runs on every left click, not only the first, so text the user has typed is cleared
-        ' too.
-        YourEmail.Text = ""
-        YourEmail.SelectionStart = 0
-        YourEmail.Foreground = Media.Brushes.Black
+        ' This clears the field only on the first left click, so text the user has typed is kept.
+        If Not yourEmailCleared Then
+            yourEmailCleared = True
+            YourEmail.Text = ""
+            YourEmail.SelectionStart = 0
+            YourEmail.Foreground = Media.Brushes.Black
+        End If
     End Sub
 
     Private Sub YourEmail_GotFocus(sender As Object, e As RoutedEventArgs) Handles YourEmail.GotFocus
