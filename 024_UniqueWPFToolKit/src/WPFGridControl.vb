@@ -272,6 +272,7 @@ Public Class WPFGridControl : Inherits ListView : Implements IDataSourceTarget
     Private Sub CreateColumns_ForItemProperty(ByVal newBindingObject As Object, relatedView As GridView)
 
         Dim myProperty = newBindingObject.GetType().GetProperty("Item")
+        If myProperty Is Nothing Then Exit Sub
         Dim columnList = myProperty.PropertyType.GetProperties()
 
         For Each pi As Reflection.PropertyInfo In columnList
