@@ -96,7 +96,7 @@ Namespace WorkOrder
         '****************************************************************************************************
         Public Function Convert(value As Object, targetType As System.Type, parameter As Object, culture As System.Globalization.CultureInfo) As Object Implements IValueConverter.Convert
             ' Input that is not a ViewStyleValue leaves here before the comparison.
-            If TypeOf value IsNot ComponentViewModel.ViewStyleValue Then Return False
+            If TypeOf value IsNot ComponentViewModel.ViewStyleValue Then Return Visibility.Collapsed
             If CType(value, ComponentViewModel.ViewStyleValue) = Me.SelectedStyle Then
                 Return Visibility.Visible
             Else
