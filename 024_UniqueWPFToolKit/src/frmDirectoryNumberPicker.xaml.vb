@@ -239,7 +239,7 @@ Public Class FrmDirectoryNumberPicker
                     ' This is a substring match, e.g. "55" becomes DirectoryNumber like
                     ' '*55*'. Quotes are doubled so that O'Neil becomes 'O''Neil' inside the
                     ' expression literal.
-                    dv.RowFilter = String.Format("{0} like '*{1}*'", CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumber.ToString(), filter.Replace("'", "''"))
+                    dv.RowFilter = String.Format("{0} like '*{1}*'", CAIRS.Common.Schema.View.DirectoryNumberBySwitchAndSiteForVoIp.Fields.DirectoryNumber.ToString(), EscapeLikeValue(filter))
                 End If
             End If
             If dv IsNot Nothing Then
@@ -247,6 +247,21 @@ Public Class FrmDirectoryNumberPicker
             End If
         End If
     End Sub
+
+    Private Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder(value.Length)
+        For Each c As Char In value
+            Select Case c
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
 
     Private Sub btn_clearText(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs)
         txtSearch.Text = String.Empty
