@@ -60,6 +60,8 @@ Public Class FrmNewTutorial
         Root.Position.FormPositionManager.PositionForm(frm)
         If (Not frm.Hidden.hiddenList.Count.Equals(frm.FeaturesList.Count) And frm.Hidden.DontShow = False) Then
             frm.Show()
+        Else
+            frm.CloseDocuments()
         End If
     End Sub
 
@@ -79,6 +81,7 @@ Public Class FrmNewTutorial
     ''' </summary>
     Private Sub LoadFileNameList()
         For i = 0 To (FeaturesList.Count - 1)
+            LeftOff = i
 
             If (Not Hidden.hiddenList.Contains(FeaturesList(i).fileName)) Then
                 FileNames.Add(FeaturesList(i))
@@ -126,11 +129,11 @@ Public Class FrmNewTutorial
 
     End Sub
     ''' <summary>
-    ''' List_counter is not changed here, so the arrows and the wheel carry on from the last
-    ''' position they set.
+    ''' List_counter is set to the chosen page, so the arrows and the wheel carry on from it.
     ''' </summary>
     Private Sub CbFeatureOptions_DropDownClosed(sender As Object, e As EventArgs) Handles cbFeatureOptions.DropDownClosed
         Dim SelectedItem As FileInformation = CType(cbFeatureOptions.SelectedItem, FileInformation)
+        List_counter = FileNames.IndexOf(SelectedItem)
         Me.dv.Document = SelectedItem.xpsDocument.GetFixedDocumentSequence
         Me.AnnouncementLabel.Content = SelectedItem.ItemName
     End Sub
@@ -214,6 +217,7 @@ Public Class FrmNewTutorial
                     Exit For
                 End If
             Next
+            If List_counter.Equals(FileNames.Count) Then List_counter -= 1
 
         End If
 
@@ -222,6 +226,14 @@ Public Class FrmNewTutorial
         StorageManager.Save(Hidden)
     End Sub
     Private NeedMoreFeatures As Integer
+    Private Sub CloseDocuments()
+        For Each feature As FileInformation In FeaturesList
+            feature.xpsDocument.Close()
+        Next
+    End Sub
+    Private Sub FrmNewTutorial_Closed(sender As Object, e As EventArgs) Handles Me.Closed
+        CloseDocuments()
+    End Sub
     Private Sub Uncheck_box()
         If hide.IsChecked Then hide.IsChecked = False
     End Sub
