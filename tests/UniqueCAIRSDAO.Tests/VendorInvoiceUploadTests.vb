@@ -3,8 +3,8 @@ Imports Unique.Utilities
 Imports WindowsServiceController
 
 ''' <summary>
-''' An invoice's import file sent to the server in chunks (CoreClientUploadManager) and the check for a
-''' file already on the server, in the bill distribution folder of the system setting.
+''' An invoice's import file sent to the server in chunks (CoreClientUploadManager), the check for a
+''' file already on the server and the files' rows deleted, in the bill distribution folder of the system setting.
 ''' </summary>
 Public Class VendorInvoiceUploadTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
@@ -40,9 +40,9 @@ Public Class VendorInvoiceUploadTests
         Return file
     End Function
 
-    ''' <summary>Where a file of the invoice lies once uploaded.</summary>
-    Private Function ServerFile() As String
-        Return Path.Combine(m_folder, "Import", "2024", "03", "INV-7", "calls.txt")
+    ''' <summary>Where a file of the invoice (or of another invoice number) lies once uploaded.</summary>
+    Private Function ServerFile(Optional invoiceNumber As String = "INV-7") As String
+        Return Path.Combine(m_folder, "Import", "2024", "03", invoiceNumber, "calls.txt")
     End Function
 
     ''' <summary>One chunk as DownloadUpload_GetFileChunk sends it: the 0-based offset, the end byte and the bytes.</summary>
@@ -88,5 +88,33 @@ Public Class VendorInvoiceUploadTests
         Assert.True(CBool(ms.HashTable("FileExists")))
         Assert.Equal(2, CInt(ms.HashTable("NumberOfImported")))
         Assert.True(System.IO.File.Exists(ServerFile()))
+    End Sub
+
+    <Fact>
+    Public Sub TheFilesOfRowsOfTwoInvoicesDeletedTogetherAreRemoved()
+        Dim rows As New DataTable("VendorInvoiceImportFile")
+        rows.Columns.Add("GUID", GetType(Guid)) : rows.Columns.Add("File_Name") : rows.Columns.Add("Mutual_Import_Path")
+        For Each number In {"INV-7", "INV-8"}
+            Dim file As Guid = Guid.NewGuid
+            Run($"INSERT INTO VendorInvoiceImportFile (GUID, VendorInvoiceGUID, File_Name, Status, Mutual_Import_Path) VALUES ('{file}', '{m_invoice}', 'calls.txt', 2, '\Import\2024\03\{number}\')")
+            rows.Rows.Add(file, "calls.txt", "\Import\2024\03\" & number & "\")
+            Directory.CreateDirectory(Path.GetDirectoryName(ServerFile(number)))
+            System.IO.File.WriteAllText(ServerFile(number), "0001 5551000" & vbLf)
+        Next
+        rows.AcceptChanges()
+        For Each row In rows.Rows.Cast(Of DataRow).ToList
+            row.Delete()
+        Next
+        Dim sent As New DataSet
+        sent.Tables.Add(rows)
+
+        Dim ms As New ModelState("VendorInvoiceImportFile.DELETE")
+        ms.HashTable("DataSet") = sent
+        ms.HashTable("LoadOnDemand_DisplayKeyForSave") = "VendorInvoiceImportFile.List"
+        WinServiceController.TransferControl(ms, True, False)
+
+        Assert.Null(ms.Exception)
+        Assert.False(System.IO.File.Exists(ServerFile("INV-7")))
+        Assert.False(System.IO.File.Exists(ServerFile("INV-8")))
     End Sub
 End Class
