@@ -239,7 +239,7 @@ Public Class UGrid
         ' Quotes are doubled for the filter literal, so O'Brien becomes 'O''Brien'.
         Dim searchValue As String = valueArr(1).Replace("'", "''")
         If valueArr(0).Trim = String.Empty Then 'no operator specified; substring search
-            Return String.Format("LIKE '%{0}%'", searchValue)
+            Return String.Format("LIKE '%{0}%'", searchValue.Replace("[", "[[]"))
         Else 'an explicit operator is specified
             ' Any operator character produces equality; the character itself is not used.
             Return String.Format("= '{0}'", searchValue)
