@@ -179,15 +179,14 @@ Public Class FrmVendorMediaGroupListMain
 
     ''' <summary>
     ''' A whole-project rollback is refused once anything has been billed. Otherwise it starts after
-    ''' a second confirmation. The message says it runs asynchronously, so the refresh that follows
-    ''' may not reflect it yet.
+    ''' a second confirmation.
     ''' </summary>
     Private Sub Do_RollBack_Project()
         ' never been billed and in active call list  
         If Has_Ever_Been_Billed() Then
             DisplayMessage.ShowMessage("Already been billed.... Cannot roll back", MsgBoxStyle.OkOnly, Nothing)
         Else
-            If DisplayMessage.ShowMessage("Never been billed.... OK to roll back. The rollback will perform asynchronously." & vbCrLf & _
+            If DisplayMessage.ShowMessage("Never been billed.... OK to roll back." & vbCrLf & _
                                           "Are you sure you want to roll back?", _
                                           MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
                 Do_DeleteAllImports()

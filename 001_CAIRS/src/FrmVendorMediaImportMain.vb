@@ -186,7 +186,7 @@ Partial Public Class FrmVendorMediaImportMain
             Return
         End If
 
-        Select Case DisplayMessage.ShowMessage("Never been billed.... OK to roll back. The rollback will perform asynchronously." & vbNewLine & "Are you sure you want to roll back?", MsgBoxStyle.YesNo)
+        Select Case DisplayMessage.ShowMessage("Never been billed.... OK to roll back." & vbNewLine & "Are you sure you want to roll back?", MsgBoxStyle.YesNo)
             Case MsgBoxResult.Yes
                 Do_DeleteAllImports()
         End Select
