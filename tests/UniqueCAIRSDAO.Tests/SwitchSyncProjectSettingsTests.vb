@@ -10,13 +10,15 @@ Imports WindowsServiceController
 Public Class SwitchSyncProjectSettingsTests
     Implements IClassFixture(Of DaoTestDatabase), IDisposable
 
+    Private ReadOnly m_db As DaoTestDatabase
     Private ReadOnly m_project As Guid = Guid.NewGuid
 
     Public Sub New(db As DaoTestDatabase)
+        m_db = db
         Unique.Utilities.BaseClass.WinMemoryGroup.Instance().Session.RemoveFromCache("PrivilegeSessionKey")
         Unique.CoreBase.Root.CoreManager.Value = New Unique.CoreBase.Root.BaseWebCoreManager With {.Memory = Unique.Utilities.BaseClass.WinMemoryGroup.Instance()}
         db.CreateTables("User_Main", "ProfileDisplayGroup", "UserProfileAssoc", "DisplayCustomization", "UserDisplayCustomization", "SystemSettings", "Site", "SitePath", "FieldCustomization", "CustomDropdownField", "UserBetaFeature", "UserSettings",
-                        "SwitchSyncFieldAssociation", "SwitchSyncRecurrenceMain", "SwitchSyncDaily", "SwitchSyncWeekly", "SwitchSyncMonthly", "SwitchSyncYearly")
+                        "SwitchSyncFieldAssociation", "SwitchSyncRecurrenceMain", "SwitchSyncDaily", "SwitchSyncWeekly", "SwitchSyncMonthly", "SwitchSyncYearly", "SwitchSyncAdvancedDefault")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -83,6 +85,24 @@ Public Class SwitchSyncProjectSettingsTests
         Dim removed As ModelState = Run("SwitchSyncRecurrenceMain.DELETE", "DataSet", reopened, "GUID", m_project)
         Assert.Null(removed.HashTable("ErrorMsg"))
         Assert.Empty(DirectCast(Run("SwitchSyncRecurrenceMain.SELECT", "GUID", m_project).HashTable("DataSet"), DataSet).Tables(srm.TableName).Rows)
+    End Sub
+
+    <Fact>
+    Public Sub SavingOneProjectsAdvancedDefaultsKeepsAnotherProjects()
+        ' The Advanced window's options saved as defaults (SwitchSyncProject.UPDATE.AdvancedDefaults), first for another project, then for this one.
+        Dim other As Guid = Guid.NewGuid
+        For Each project As Guid In {other, m_project}
+            Dim t As New DataTable("SwitchSyncAdvancedInstance")
+            t.Columns.Add("GUID", GetType(Guid))
+            t.Columns.Add("SwitchSyncLogGUID", GetType(Guid))
+            t.Columns.Add("Advanced_Sync_Option", GetType(String))
+            t.Rows.Add(Guid.NewGuid, project, "SkipDeletes")
+            Dim ds As New DataSet
+            ds.Tables.Add(t)
+            Assert.Null(Run("SwitchSyncProject.UPDATE.AdvancedDefaults", "GUID", project, "DataSet", ds).Exception)
+        Next
+
+        Assert.Equal(1, CInt(DaoTestDatabase.Execute(m_db.ConnectionString, "SELECT COUNT(*) FROM SwitchSyncAdvancedDefault WHERE SwitchSyncProjectGUID = '" & other.ToString & "'")))
     End Sub
 
 End Class
