@@ -100,4 +100,46 @@ Public Class SwitchSyncScheduleSaveTests
         Assert.NotEqual(DayOfWeek.Sunday, nextRun.DayOfWeek)
     End Sub
 
+    <Fact>
+    Public Sub AnEveryTwoWeeksScheduleStartedWeeksAgoRunsNextWithinTwoWeeks()
+        ' Weekly, every 2 weeks, on Wednesday, from the Sunday six weeks before this week's at 10:00.
+        Dim ds As DataSet = Schedules()
+        Dim row As DataRow = ds.Tables(SwitchSyncSchedule.TblName).Rows(0)
+        row("StartDateTime") = Date.Today.AddDays(1 - Weekday(Date.Today, FirstDayOfWeek.Sunday) - 42).AddHours(10)
+        row("RecurrenceInterval") = CByte(DataSync.RecurrenceInterval.Weekly)
+        row("DailyWeeklyMonthlyCount") = CByte(2)
+        For Each d As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
+            row(d.ToString) = (d = DayOfWeek.Wednesday)
+        Next
+
+        Assert.Null(Save(ds).Exception)
+
+        Dim nextRun As Date = CDate(Schedules().Tables(SwitchSyncSchedule.TblName).Rows(0)("NextDateTime"))
+        Assert.Equal(DayOfWeek.Wednesday, nextRun.DayOfWeek)
+        Assert.InRange(nextRun, Now, Now.AddDays(15))
+    End Sub
+
+    <Fact>
+    Public Sub ALastDayOfTheMonthScheduleRunsOnTheLastDayOfAMonthBeforeAShorterOne()
+        ' Monthly, every month, on "the last day" (MonthInterval 1, week order 4, day type 0), from the 31st of
+        ' the next month that a shorter month follows, at 10:00: that day is the next run.
+        Dim start As Date = Date.Today.AddDays(1 - Date.Today.Day)
+        Do
+            start = start.AddMonths(1)
+        Loop Until Date.DaysInMonth(start.Year, start.Month) = 31 AndAlso Date.DaysInMonth(start.AddMonths(1).Year, start.AddMonths(1).Month) < 31
+        start = start.AddDays(30).AddHours(10)
+        Dim ds As DataSet = Schedules()
+        Dim row As DataRow = ds.Tables(SwitchSyncSchedule.TblName).Rows(0)
+        row("StartDateTime") = start
+        row("RecurrenceInterval") = CByte(DataSync.RecurrenceInterval.Monthly)
+        row("DailyWeeklyMonthlyCount") = CByte(1)
+        row("MonthInterval") = CByte(1)
+        row("MonthTheWeekOrder") = CByte(4)
+        row("MonthTheWeekDayType") = CByte(0)
+
+        Assert.Null(Save(ds).Exception)
+
+        Assert.Equal(start, CDate(Schedules().Tables(SwitchSyncSchedule.TblName).Rows(0)("NextDateTime")))
+    End Sub
+
 End Class
