@@ -47,4 +47,26 @@ Public Class TypeOfServiceReportTests
         Assert.Equal("Voice service", CStr(row("TSDesc")))
         Assert.Equal(12.5D, CDec(row("Charge")))
     End Sub
+
+    <Fact>
+    Public Sub EquipmentAndCallChargesOfEqualSumOnOneServiceAreBothCounted()
+        Dim bill As Guid = Guid.NewGuid, account As Guid = Guid.NewGuid, tos As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BillingAccount (GUID, Account_Number, Account_Type) VALUES ('" & account.ToString & "', 'A-2', 1)")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BilledHistory (GUID, BillingAccountGUID, Bill_From_Date) VALUES ('" & bill.ToString & "', '" & account.ToString & "', '2024-02-01')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO TypeOfService (GUID, Type_Of_Service_Name, Type_Of_Service_ID, Description) VALUES ('" & tos.ToString & "', 'Long distance', 'LD', 'Long distance')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO EquipmentServiceBilledOneTime (GUID, EquipmentServiceAssignedItemGUID, BilledHistoryGUID, One_Time_Charge, TypeOfServiceGUID) VALUES (NEWID(), NEWID(), '" & bill.ToString & "', 10, '" & tos.ToString & "')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO UCE_CallTypes (GUID, Call_Type, TypeOfServiceGUID) VALUES (NEWID(), 'LD', '" & tos.ToString & "')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO CallRecord (GUID, BilledHistoryGUID, Call_Type, Cost) VALUES (NEWID(), '" & bill.ToString & "', 'LD', 10)")
+
+        Dim group As New Search.Group(Search.SearchOperator.AND)
+        group.AddItemToSearch(New Search.Item("BilledHistoryGUID", "=", "'" & bill.ToString & "'", DbType.String, "", Search.SimpleSqlFunctionType.None))
+        group.AddItemToSearch(New Search.Item("Account_Number", "=", "'" & account.ToString & "'", DbType.String, "", Search.SimpleSqlFunctionType.None))
+        Dim ms As New ModelState("TypeOfServiceReport.LIST")
+        ms.HashTable("SearchController_SearchGroup") = group
+        WinServiceController.TransferControl(ms, True, False)
+
+        ' The equipment's 10 and the call's 10 are two charges, not one.
+        Dim row As DataRow = DirectCast(ms.HashTable("DataSet"), DataSet).Tables("TypeServiceSummary").Rows.Cast(Of DataRow).Single
+        Assert.Equal(20D, CDec(row("Charge")))
+    End Sub
 End Class
