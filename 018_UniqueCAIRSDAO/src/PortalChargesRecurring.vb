@@ -55,7 +55,7 @@ Partial Public Class PortalChargesRecurring
 
         ' Column formats are applied only when the data set has rows; with no rows the method
         ' ends here.
-        If Utilities.ADOMod.IsDatasetWithRows(ds) = False Then Exit Sub
+        If dtEquip Is Nothing OrElse Utilities.ADOMod.IsDatasetWithRows(ds) = False Then Exit Sub
 
         Dim equipSchema As New EquipmentServiceBilledRecurring
         Properties.ColumnDataFormat(dtEquip.Columns(equipSchema.Fn(EquipmentServiceBilledRecurring.Fields.Quantity))) = DataFormat.Integer
