@@ -307,14 +307,9 @@ Partial Public Class SwitchSync
 
 
 	Private Sub UpdateSyncStatusAsync(ByVal details As String, ByVal syncProjectGuid As Guid, ByVal status As Integer)
-		' These Shared fields are common to all instances; the worker thread gets its own
-		' copies of the values, taken when this method is called.
-		m_syncProjectGuid = syncProjectGuid
-		m_status = status
 		' For example "Compared" becomes "Compared " plus the current date and time plus a
 		' CRLF.
 		Dim statusDetails As String = details + " " + Now.ToString + vbCrLf
-		m_details = statusDetails
 
 		Dim t As System.Threading.Thread = New System.Threading.Thread(New System.Threading.ThreadStart(Sub() DoUpdateSyncStatusAsync(status, syncProjectGuid, statusDetails)))
 		' A background thread does not keep the process alive, so the status write may not

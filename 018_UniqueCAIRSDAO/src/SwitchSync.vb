@@ -39,9 +39,6 @@ Partial Public Class SwitchSync
 #End Region
 #Region "CS2100 PORT Data Sync"
 
-    Private Shared m_syncProjectGuid As Guid
-    Private Shared m_status As Integer
-    Private Shared m_details As String
     Private m_FeatureInfo As String
 
     Friend Sub Do_CS2100_PerformPortSync(ByVal modState As ModelState, ByVal userPrivileges As Common.Privileges)

@@ -258,8 +258,7 @@ Public Class VendorMediaImportProject
 #Region "Roll Back"
 #Region "ForgotTODoAsyc"
   ''' <summary>
-  ''' The model state is kept in a field because the worker delegate takes no arguments. The worker
-  ''' reads the field when it runs, so the field must not be replaced before then. The rollback
+  ''' The model state is kept in a field, which the parameterless Do_RollBack reads. The rollback
   ''' runs on the calling thread, so an exception from any step reaches the caller.
   ''' </summary>
   Private Sub Do_RollBack(ByVal p_modelState As Utilities.ModelState)
