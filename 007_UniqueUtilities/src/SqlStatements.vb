@@ -1,4 +1,4 @@
-' Gap file: SqlStatements, the SQL words the schema views (SetTypeList, SetTypeBySwitchGUID,
+' SqlStatements, the SQL words the schema views (SetTypeList, SetTypeBySwitchGUID,
 ' View.82) append one after another into their query text, each with its own spaces, and the
 ' SELECT clause they build from a view's fields.
 

@@ -1,4 +1,4 @@
-' Gap file: ConnectionString.ConnectionString, the text ConnectionStringBuilder shows and tests
+' ConnectionString.ConnectionString, the text ConnectionStringBuilder shows and tests
 ' with: the string of the last BuildConnectionString, or the one passed to New(connectionString)
 ' while nothing has been built since.
 Partial Public Class ConnectionString

@@ -1,4 +1,4 @@
-' Gap file: the column names the account-association lists of the data layer read as FnX
+' The column names the account-association lists of the data layer read as FnX
 ' properties (the account dropdown: account GUID and number, the account's organizations and its
 ' most recent status). Names that several joined tables share come with their table; the others
 ' are bare, so they also serve as column aliases.

@@ -1,4 +1,4 @@
-' Gap file: members that the classes of AccountByTCODirectAssoc.vb use and that none of their parts declares:
+' Members that the classes of AccountByTCODirectAssoc.vb use and that none of their parts declares:
 ' the name of their view (their field collection is BaseAccountConsolidation's).
 
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: DeliveryMethod, the ways a bill reaches its account. Each method has its own preference
+' DeliveryMethod, the ways a bill reaches its account. Each method has its own preference
 ' column (Mail_Delivery_Preference, EMail_Delivery_Preference, read as DTO.Table.BillingAccount.DeliveryOption)
 ' and its own delivery date on the bill; a copy has neither preference and is always the entire
 ' bill. Bill delivery sends by mail, then email, then to the folder; the distribution settings name

@@ -1,4 +1,4 @@
-' Gap file: the choices the billing run form (001 FrmBillingRunDetail) puts in the Calculation_Logic
+' The choices the billing run form (001 FrmBillingRunDetail) puts in the Calculation_Logic
 ' and CallcostLogic criteria of its aggregate lists; the first commit names them nowhere else, so the
 ' values run from 0 in the order the names read.
 

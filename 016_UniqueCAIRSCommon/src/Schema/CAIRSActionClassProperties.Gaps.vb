@@ -1,4 +1,4 @@
-' Gap file: CAIRSActionClassProperties, the action classes whose names the global search views
+' CAIRSActionClassProperties, the action classes whose names the global search views
 ' (GlobalSearchBuilding, GlobalSearchOrganization, GlobalSearchSite), LandRadioSimpleList and
 ' CiscoGatewayEndpointAndDomain add to their metadata's ActionClass list.
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: CairsClassFactory.ClsFactoryDisplayClassName, the display class names that the views of
+' CairsClassFactory.ClsFactoryDisplayClassName, the display class names that the views of
 ' View.23.vb give, by member name, as the action classes of their meta properties and as the
 ' classes their custom relationships point to.
 

@@ -1,4 +1,4 @@
-' Gap file: members that the classes of ClsDBSchemaSetDevice.vb use and that none of their parts declares: the
+' Members that the classes of ClsDBSchemaSetDevice.vb use and that none of their parts declares: the
 ' related schemas the Proposed classes keep, SetButtonFeatureBase's own Fields enum and the members its subclass overrides
 ' (declared as SetMainBase and SetFeatureGroupBase declare theirs), the
 ' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO

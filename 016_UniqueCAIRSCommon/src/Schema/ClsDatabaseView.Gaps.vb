@@ -1,4 +1,4 @@
-' Gap file: ClsDatabaseView, the SQL words that the views of View.32.vb join into their query
+' ClsDatabaseView, the SQL words that the views of View.32.vb join into their query
 ' text. Each carries its own spaces, as View's private constants of the same names do, so pieces
 ' can be appended one after another.
 

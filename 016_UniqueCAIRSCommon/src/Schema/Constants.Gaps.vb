@@ -1,4 +1,4 @@
-' Gap file: Constants.Text, the pieces of SQL text that the fill-percentage views
+' Constants.Text, the pieces of SQL text that the fill-percentage views
 ' (BuildingFillPercentage.vb, ConnectionFillPercentage.vb) append one after another into their
 ' query text. The _1x1 names carry one space on each side.
 

@@ -1,4 +1,4 @@
-' Gap file: the row of PreventiveMaintenanceJobMain as it stood before
+' The row of PreventiveMaintenanceJobMain as it stood before
 ' Conversions.ConvertPreventiveMaintenanceJobActionTypeField ran: today's columns plus the old
 ' Preventive_Maintenance_Action (Byte) column that the conversion reads and then drops.
 Namespace Global.Unique.DTO.Obsolete.Table.PreventiveMaintenanceJobMain

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum and the view members of CustomerCodeExpectedChargeSummary that none of its
+' The Fields enum and the view members of CustomerCodeExpectedChargeSummary that none of its
 ' parts declares. The columns and their order are those of Unique.DTO.View.CustomerCodeExpectedChargeSummary:
 ' the customer code, item, vendor, organization and fiscal year of CustomerCodeExpectedChargeDetail, then
 ' its Total_Amount spread over the months of the fiscal year (Oct to Sep) by the pivot that the class's

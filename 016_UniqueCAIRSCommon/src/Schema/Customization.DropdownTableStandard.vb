@@ -1,4 +1,4 @@
-' Gap file: the dropdown table definition that Schema.Utility.DropdownTableStandard builds on.
+' The dropdown table definition that Schema.Utility.DropdownTableStandard builds on.
 Imports Unique.Meta
 
 Namespace Schema.Customization

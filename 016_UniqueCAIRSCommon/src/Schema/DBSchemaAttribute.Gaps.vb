@@ -1,4 +1,4 @@
-' Gap file: the schema metadata attribute that Schema\PartnerTableSchema.vb puts on its tables and
+' The schema metadata attribute that Schema\PartnerTableSchema.vb puts on its tables and
 ' their Fields members as Meta.DBSchema(kind, values...): ("Tables", group, table name),
 ' ("Description", text) and ("Link", linked table name). Inside namespace Unique.CAIRS.Common.Schema
 ' the name Meta finds the namespace Unique.Meta before that file's import alias, so the attribute

@@ -1,4 +1,4 @@
-' Gap file: DataClassType, the action class names that the billing views of
+' DataClassType, the action class names that the billing views of
 ' View.BillingCertifiedPeriodList.vb, View.BillingAccountFundingList.vb and
 ' View.BillingAccountNotesView.vb add to their meta properties (the names of the action classes
 ' BillingAccount, BilledAssignmentAccount and BillingCertifiedBills).

@@ -1,4 +1,4 @@
-' Gap file: EN_Switch.ActionClassSwitch, the action class that the switch call pickup and
+' EN_Switch.ActionClassSwitch, the action class that the switch call pickup and
 ' intercom group schemas list in their metadata: the Switch action class.
 
 Namespace Schema

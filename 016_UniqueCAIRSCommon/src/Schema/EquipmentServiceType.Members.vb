@@ -1,4 +1,4 @@
-' Gap file: ImportedChargeBillingPolicy, the choices for the Default_Vendor_Import_Charge_Billing_Policy
+' ImportedChargeBillingPolicy, the choices for the Default_Vendor_Import_Charge_Billing_Policy
 ' and Default_System_Charge_Billing_Policy columns of EquipmentServiceType (and the item's own
 ' Vendor_Import_Charge_Billing_Policy and System_Charge_Billing_Policy of EquipmentServiceMain).
 ' The columns are Byte. Do_Not_Bill is 0, like ZeroCostBillingPolicy.Do_Not_Bill, because the

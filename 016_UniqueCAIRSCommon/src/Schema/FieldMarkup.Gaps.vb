@@ -1,4 +1,4 @@
-' Gap file: markup that schema classes put on their Fields enum members beside
+' Markup that schema classes put on their Fields enum members beside
 ' DBFieldDefinitionAttribute: the special kind of content a field holds (LatePaymentNoticeBody's
 ' HTML document body) and the enum whose values a field stores
 ' (PreventiveMaintenanceJobProcessRecordLog.Record_Type).

@@ -1,4 +1,4 @@
-' Gap file: builds DataTables from schema definitions.
+' Builds DataTables from schema definitions.
 
 Namespace Schema.Helpers
 

@@ -1,4 +1,4 @@
-' Gap file: the Information attribute that View.29.vb puts on a member: a note on what the member
+' The Information attribute that View.29.vb puts on a member: a note on what the member
 ' does, who wrote it and when, kept with the member for readers of its metadata.
 
 Namespace Schema

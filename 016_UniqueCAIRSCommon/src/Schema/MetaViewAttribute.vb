@@ -1,4 +1,4 @@
-' Gap file: the MetaView attribute that views put on their class, and the ObjectClass names it takes.
+' The MetaView attribute that views put on their class, and the ObjectClass names it takes.
 Namespace Schema
 
     ''' <summary>The action classes (records) a view's data belongs to, named as in MetaSchemaProperties.ActionClass.</summary>

@@ -1,4 +1,4 @@
-' Gap file: the column size of a metadata key, which SystemMetadataMain, ChartDetailByUser and
+' The column size of a metadata key, which SystemMetadataMain, ChartDetailByUser and
 ' MetadataStatistics give their MetadataKey columns. The tables that point at
 ' SystemMetadataMain.MetadataKey (SystemMetadataProfileAssoc, SystemMetadataUserAssoc,
 ' SystemMetadataLastRunDate) size theirs 150.

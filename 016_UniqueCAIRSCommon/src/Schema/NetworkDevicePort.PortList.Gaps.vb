@@ -1,4 +1,4 @@
-' Gap file: the port query that NetworkDevicePort.DropdownWithStatus (Schema/NetworkDevicePort.vb)
+' The port query that NetworkDevicePort.DropdownWithStatus (Schema/NetworkDevicePort.vb)
 ' reads through Framework.NetworkDevice: a device's ports of one mode, each with the cross connect
 ' that uses it (CrossNetworkDevicePort), if any.
 Imports Unique.CoreBase.Root.DAOCore

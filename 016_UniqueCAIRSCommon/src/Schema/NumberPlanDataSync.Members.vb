@@ -1,4 +1,4 @@
-' Gap file: members that the class of NumberPlanDataSync.vb uses and that none of its parts declares: the
+' Members that the class of NumberPlanDataSync.vb uses and that none of its parts declares: the
 ' name of its table (the one Unique.DTO gives for it).
 
 Namespace Schema

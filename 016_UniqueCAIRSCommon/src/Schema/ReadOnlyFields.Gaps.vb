@@ -1,4 +1,4 @@
-' Gap file: ReadOnlyFields.ActionClassEnum, the action class names that View.78's views add to their
+' ReadOnlyFields.ActionClassEnum, the action class names that View.78's views add to their
 ' metadata's ActionClass list (a set of names, as the other views add "BillingAccount" and
 ' "Subscribers"), so the members hold the names themselves.
 Namespace Schema

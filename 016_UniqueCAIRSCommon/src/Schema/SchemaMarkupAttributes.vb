@@ -1,4 +1,4 @@
-' Gap file: markup that schema classes put on their Fields enum members and view classes, beside
+' Markup that schema classes put on their Fields enum members and view classes, beside
 ' DBFieldDefinitionAttribute: the type a field's dropdown is filled from, the schema class a field
 ' relates to, and whether a view's field names are set up from its Fields enum.
 Namespace Schema

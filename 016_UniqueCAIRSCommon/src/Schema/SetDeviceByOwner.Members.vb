@@ -1,4 +1,4 @@
-' Gap file: members that the class of SetDeviceByOwner.vb uses and that none of its parts declares: the
+' Members that the class of SetDeviceByOwner.vb uses and that none of its parts declares: the
 ' field collection its GetFields fills, and the name of its view (the one Unique.DTO gives for it).
 
 Namespace Schema

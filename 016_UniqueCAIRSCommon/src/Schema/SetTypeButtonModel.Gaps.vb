@@ -1,4 +1,4 @@
-' Gap file: Unique.Framework.Switches.Model.SetTypeButtonModel, the list of set type button types
+' Unique.Framework.Switches.Model.SetTypeButtonModel, the list of set type button types
 ' that Schema/SetTypeVirtualButton.vb offers for virtual buttons.
 Imports System.Text.RegularExpressions
 Imports Unique.DTO.Table.SetTypeButton

@@ -1,4 +1,4 @@
-' Gap file: the description texts that the Fields enums of Site, SiteLevel and SPMenuManagement
+' The description texts that the Fields enums of Site, SiteLevel and SPMenuManagement
 ' name in their Description attributes. Each text is the one the class's GetFields gives the same
 ' column (SiteLevel.Level_Number, which GetFields gives none, takes its member's summary).
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: Statics.Statements, the SQL words that View.28.vb and View.81.vb join into their query
+' Statics.Statements, the SQL words that View.28.vb and View.81.vb join into their query
 ' text (Statics.Statements.FROM ...). Each carries its own spaces, as View's private constants of
 ' the same names do, so pieces can be appended one after another.
 Namespace Global.Unique.Utilities

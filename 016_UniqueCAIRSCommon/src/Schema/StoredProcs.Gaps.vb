@@ -1,4 +1,4 @@
-' Gap file: StoredProcs.ActionClasses, the action classes whose names the vendor media import schema
+' StoredProcs.ActionClasses, the action classes whose names the vendor media import schema
 ' classes (VendorMediaImportProject, VendorMediaImportTemplateCallType,
 ' VendorMediaImportTemplateRowFilterAlternateMapping) add to their metadata's ActionClass list.
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: members of SwitchFeatureCode that the manufacturer feature name dropdown of
+' Members of SwitchFeatureCode that the manufacturer feature name dropdown of
 ' View.FeatureKeyMapFeaturesDetailed (View.113.vb) reads and that none of its parts declares: the
 ' key column it selects first (the column the dropdown then renames from "GUID" to ValueKEY) and
 ' the table it selects from.

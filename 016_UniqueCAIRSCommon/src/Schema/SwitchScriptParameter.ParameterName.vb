@@ -1,4 +1,4 @@
-' Gap file: the switch script parameters the client looks up by name (the dump range a script
+' The switch script parameters the client looks up by name (the dump range a script
 ' reads, its start and its end); the client compares the Name column with these names (ToString).
 
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: SwitchScriptTableAssoc.DataRowState, the change a switch script is written for. It is
+' SwitchScriptTableAssoc.DataRowState, the change a switch script is written for. It is
 ' stored as a Byte in SwitchScriptMain.DataRowState and matched against the change a caller passes
 ' as "RowState" (SwitchSync, the script lookups of 018 and the set screens of 001). Not the
 ' ADO.NET System.Data.DataRowState. No stored value is shown by any caller: numbered in order.

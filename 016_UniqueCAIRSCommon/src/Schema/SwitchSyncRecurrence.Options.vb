@@ -1,4 +1,4 @@
-' Gap file: the option enums of the switch sync recurrence tables (SwitchSyncRecurrenceMain and its
+' The option enums of the switch sync recurrence tables (SwitchSyncRecurrenceMain and its
 ' Daily / Weekly / Monthly / Yearly pattern tables) that the client's recurrence dialog
 ' (001 Frm_RecurrenceMain) writes into their Byte columns and reads back. Member names are the
 ' ones the dialog uses; the values are the codes it documents (the day codes 0 to 6 are Sunday to

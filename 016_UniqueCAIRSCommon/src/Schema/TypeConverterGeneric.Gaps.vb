@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-' Gap file: TypeConverterGeneric(Of T), the TypeConverter that the schema classes
+' TypeConverterGeneric(Of T), the TypeConverter that the schema classes
 ' ConfiguredSetDataSyncView, ConfiguredSetSwitchHuntGroup, MinAndMaxBtnNumberPerSetPerSwitch and
 ' PendingScriptsSets name in their TypeConverter attribute: it shows an instance of T as an
 ' expandable object (its public properties, as ExpandableObjectConverter lists them) where a

@@ -1,4 +1,4 @@
-' Gap file: members that the classes of View.2.vb lack and their callers name.
+' Members that the classes of View.2.vb lack and their callers name.
 
 Namespace Schema
     Partial Class View

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum that BilledAssignmentAccountByMostRecentBilling of View.50.vb names.
+' The Fields enum that BilledAssignmentAccountByMostRecentBilling of View.50.vb names.
 ' Its GetFields takes every column of BilledAssignmentAccounts; the members are those columns as
 ' Unique.DTO.View.BilledAssignmentAccountByMostRecentBilling lists them.
 

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum of CircuitByActiveAccount.OuterApplySubQuery; the members are the columns
+' The Fields enum of CircuitByActiveAccount.OuterApplySubQuery; the members are the columns
 ' its GetFields (Bravovo\CAIRS\Common\Schema\View.vb) adds, which View.57.vb reads through DBFieldItem.
 
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: the button kinds stored in a configured set button's type column (the client's
+' The button kinds stored in a configured set button's type column (the client's
 ' ConfiguredSet keeps the same values: Number 0, Feature 1, Intercom 2, CPU 3). None, for a row
 ' whose type is not set, was appended.
 

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum of PortalInventoryCellPhone. Its GetFields takes every CellPhone column
+' The Fields enum of PortalInventoryCellPhone. Its GetFields takes every CellPhone column
 ' and adds the billing dates, customer code and account; the members are the view's columns as
 ' Unique.DTO.View.PortalInventoryCellPhone lists them.
 

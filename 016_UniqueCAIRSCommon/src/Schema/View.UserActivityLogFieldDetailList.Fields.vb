@@ -1,4 +1,4 @@
-' Gap file: the Fields enum of UserActivityLogFieldDetailList; the members are the columns its
+' The Fields enum of UserActivityLogFieldDetailList; the members are the columns its
 ' GetFields adds, in that order (the PermNames UserActivityLogRecordDetailList copies by).
 
 Namespace Schema

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum of UserActivityLogRecordDetailList. Its GetFields copies the columns of
+' The Fields enum of UserActivityLogRecordDetailList. Its GetFields copies the columns of
 ' UserActivityLogFieldDetailList whose names are members here and adds RelatedGUID; the members are
 ' the view's columns as Unique.DTO.View.UserActivityLogRecordDetailList lists them.
 

@@ -1,4 +1,4 @@
-' Gap file: the Fields enum of VendorInvoiceImportedChargeDetailAll.OuterApplySubQuery; the members
+' The Fields enum of VendorInvoiceImportedChargeDetailAll.OuterApplySubQuery; the members
 ' are the columns its GetFields adds (the account, organization, subscriber, customer code and
 ' funding of each charge), which View.40.vb to View.42.vb read through DBFieldItem.
 

@@ -1,4 +1,4 @@
-' Gap file: the attributes VIEW_Port.vb puts on its port views and their members: Index names the
+' The attributes VIEW_Port.vb puts on its port views and their members: Index names the
 ' key field a member looks up by, MetaProperties the meta-properties context a view belongs to, and
 ' UndocumentedView marks a helper view that is left out of the data dictionary (see the remarks in
 ' VIEW_Port.vb). They hold what they are given for readers of the views' metadata.

@@ -1,4 +1,4 @@
-' Gap file: the table names that NetworkDeviceConnection, NetworkDevicePort and NetworkDevicePortType
+' The table names that NetworkDeviceConnection, NetworkDevicePort and NetworkDevicePortType
 ' take for their TblName (the names Unique.DTO and the menus give those tables).
 Namespace Schema
     Public NotInheritable Class cSchemaTableNames

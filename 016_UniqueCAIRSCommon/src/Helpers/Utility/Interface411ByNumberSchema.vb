@@ -1,4 +1,4 @@
-' Gap file: the schemas of the tables a 411 interface template (by number) maps its columns from, and
+' The schemas of the tables a 411 interface template (by number) maps its columns from, and
 ' the alias of the listing subscriber join (the 411 list query and the template's column mapping name it).
 Namespace Helpers.Utility.Interface411
 

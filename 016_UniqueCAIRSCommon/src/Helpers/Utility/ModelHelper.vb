@@ -1,4 +1,4 @@
-' Gap file: model-state helpers that the schema dropdowns, the DAO helpers and the DAO layer call
+' Model-state helpers that the schema dropdowns, the DAO helpers and the DAO layer call
 ' (primary table, warnings, the dropdown GUID filter).
 Imports Unique.Utilities.Search
 

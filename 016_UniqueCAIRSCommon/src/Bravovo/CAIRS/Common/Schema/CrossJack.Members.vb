@@ -1,4 +1,4 @@
-' Gap file: members that CrossJack.vb uses and that none of its parts declares: the field collection its
+' Members that CrossJack.vb uses and that none of its parts declares: the field collection its
 ' GetFields fills, and the name of its table (the one Unique.DTO gives for the class).
 
 Namespace Global.Unique.CAIRS.Common.Schema
