@@ -50,7 +50,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class BuildingTerminalConnectionPathHelper
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public Site As Site
                 Public Building As Building
@@ -69,7 +69,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class BuildingTerminalConnectionPathRange
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public BuildingTerminalConnectionPathHelper As BuildingTerminalConnectionPathHelper
             End Class

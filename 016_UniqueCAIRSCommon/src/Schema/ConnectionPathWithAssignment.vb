@@ -10,7 +10,7 @@ Namespace Schema
         Partial Public Class ConnectionPathWithAssignment
             Implements IClsDataDefinition, IClsDatabaseView
 
-            ' The tables the query reads; its constructor (Bravovo\CAIRS\Common\Schema\View.vb)
+            ' The tables the query reads; its constructor (View.QuerySchemas.vb)
             ' creates them.
             Partial Private Class QuerySchema
                 Public ConnectPath As ConnectionPath

@@ -15,7 +15,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class ConnectivityListView
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class TheSchema
                 Public ConnectionPath As ConnectionPath
                 Public ConnectionGroup As ConnectionGroup

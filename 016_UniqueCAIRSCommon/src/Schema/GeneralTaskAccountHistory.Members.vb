@@ -15,7 +15,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class GeneralTaskAccountHistory
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class ViewSchema
                 Public GeneralTaskMain As GeneralTaskMain
                 Public GeneralTaskType As GeneralTaskType

@@ -15,7 +15,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class GeneralTaskNoteList
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public Main As GeneralTaskMain
                 Public Type As GeneralTaskType

@@ -19,7 +19,7 @@ Namespace Schema
             Private m_DbFields As DBFieldCollection
 
             ' The tables the query reads: the AS5300 set, its assignment and cross connect (created by
-            ' the constructor in Bravovo\CAIRS\Common\Schema\View.vb).
+            ' the constructor in View.QuerySchemas.vb).
             Private Class ViewSchema
                 Public AS5300Phone As AS5300Phone
                 Public Assignment As Assignment
@@ -37,7 +37,7 @@ Namespace Schema
 
             ' The tables the query reads: the Cisco set, its buttons and directory numbers, their
             ' number plan listing, and the set's assignment and cross connect (created by the
-            ' constructor in Bravovo\CAIRS\Common\Schema\View.vb).
+            ' constructor in View.QuerySchemas.vb).
             Private Class ViewSchema
                 Public CiscoPhone As CiscoPhone
                 Public CiscoButton As CiscoButton
@@ -53,7 +53,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class DirectoryLinePhoneBookLookup
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public DirectoryLine As DirectoryLine
                 Public SetMain As SetMain

@@ -24,7 +24,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class GeneralTaskOrderList
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public Main As GeneralTaskMain
                 Public Type As GeneralTaskType
@@ -42,7 +42,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class PreventiveMaintenanceJobList
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class ViewSchema
                 Public Main As PreventiveMaintenanceJobMain
                 Public Type As PreventiveMaintenanceJobType

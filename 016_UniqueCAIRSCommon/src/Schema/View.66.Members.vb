@@ -24,7 +24,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class PreventiveMaintenanceJobCellPhones
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
             End Class
         End Class

@@ -14,7 +14,7 @@ End Namespace
 Namespace Schema
     Partial Class View
         Partial Class PhoneBookSwitchDirectoryDifference
-            ' The tables its constructor (Bravovo\CAIRS\Common\Schema\View.vb) creates.
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
             Partial Class QuerySchema
                 Public DirectoryLine As DirectoryLine
                 Public SetMain As SetMain
