@@ -33,7 +33,7 @@ Partial Public Class IntercomGroupsBySet
 		''' </summary>
 		''' <remarks></remarks>
 		Intercom_Group_Name
-		' Columns of the GetFields in Schema.6.vb (names as in Unique.DTO.View.IntercomGroupsBySet).
+		' Columns of the GetFields in Schema.CustomerCodeAndStandardDirectoryViews.vb (names as in Unique.DTO.View.IntercomGroupsBySet).
 		GUID
 		Button_Number
 		Intercom_Name

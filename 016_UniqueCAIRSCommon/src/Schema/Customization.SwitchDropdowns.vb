@@ -1,4 +1,4 @@
-' The switch drop-downs of the TDM to VoIP project view (View.17.vb,
+' The switch drop-downs of the TDM to VoIP project view (View.CallPickupGroups.vb,
 ' View.TdmToVoipProjectToSwitch): the switch a project converts from lists the TDM switches, the
 ' switch it converts to lists the VoIP switches. The VoIP switch types are the conversion targets
 ' of the TDM to VoIP framework (Unique.Framework.TdmToVoip: Unified Communications Manager and

@@ -1,4 +1,4 @@
-' The table setting the global search views of View.28.vb give each table instance
+' The table setting the global search views of View.GlobalSearchCellPhoneTaskAndCircuit.vb give each table instance
 ' they join (With {.DBTableOwnership = 0}). The instances in a view's GetFields and in its
 ' CreateViewSelectQueryText are built with the same value. Nothing else reads it.
 

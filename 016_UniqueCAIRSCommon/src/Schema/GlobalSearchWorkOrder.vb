@@ -95,7 +95,7 @@ Partial Public Class View
             'FW : US 4222 : Remedy Work Order - -Facet on ProjectName under Attributes in GlobalSearch
             'FW:CWN-31220: Settings as field Not Searchable as this is secondary field and care is taken to avoid searching through any property other than Sarch field
             SecondarySearchField_Project_Name
-            ' Columns of the GetFields in View.29.vb that the members above do not name.
+            ' Columns of the GetFields in View.GlobalSearchSubscriberAndWorkOrder.vb that the members above do not name.
             PrimarySearchField_Order_Number
             SecondarySearchField_Description
             SecondarySearchField_Current_Status

@@ -280,7 +280,7 @@ Namespace Schema
     End Class
 End Namespace
 
-' Schema/Schema.5.vb
+' Schema/Schema.SettingsAndAutoNumber.vb
 Namespace Schema
     Partial Class AutoNumberSchema
         Private m_DbFields As DBFieldCollection

@@ -17,7 +17,7 @@ Namespace Schema
         FeatureKeyBitMap
         ClassOfServiceFeature
         SwitchName
-        ' Columns of the GetFields in View.109.vb, named after the view columns it adds.
+        ' Columns of the GetFields in View.SwitchSyncSetDevices.vb, named after the view columns it adds.
         DirectoryLineGUID
         NumberPlanListingGUID
         SiteGUID

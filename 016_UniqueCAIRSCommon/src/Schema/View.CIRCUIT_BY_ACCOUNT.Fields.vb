@@ -1,5 +1,5 @@
 ' The Fields enum of CircuitByActiveAccount.OuterApplySubQuery; the members are the columns
-' its GetFields (View.QuerySchemas.vb) adds, which View.57.vb reads through DBFieldItem.
+' its GetFields (View.QuerySchemas.vb) adds, which View.CircuitViews.vb reads through DBFieldItem.
 
 Namespace Schema
     Partial Class View

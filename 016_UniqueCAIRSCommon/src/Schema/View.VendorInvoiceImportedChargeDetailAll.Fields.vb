@@ -1,6 +1,6 @@
 ' The Fields enum of VendorInvoiceImportedChargeDetailAll.OuterApplySubQuery; the members
 ' are the columns its GetFields adds (the account, organization, subscriber, customer code and
-' funding of each charge), which View.40.vb to View.42.vb read through DBFieldItem.
+' funding of each charge), which View.VendorImportFieldCollections.vb to View.VendorInvoiceChargeSummaries.vb read through DBFieldItem.
 
 Namespace Schema
     Partial Class View

@@ -1,40 +1,36 @@
 using System;
-using Unique.CoreBase.DTO;
-using Unique.CoreBase.Root.DAOCore.DAODataCommand;
+using NPoco = Unique.Lib.NPoco;
 using Unique.Utilities.DTO.Reflection;
+using Unique.CoreBase.DTO;
 
 namespace Unique.DTO.Table.GeneralTaskType
 {
-    /// <summary>
-    /// This file defines only the column-name classes for GeneralTaskType.
-    /// </summary>
-    public class SchemaDef
-    {
-        public const string TableOrViewName = "GeneralTaskType";
-        public const string FdGUID = "GUID";
-        public const string FdGeneralTaskType = "General_Task_Type";
-    }
+	/// <summary>
+	/// NPoco maps only members marked NPoco.Column; both Column attributes on a member must name
+	/// the same column.
+	/// </summary>
+	[Serializable]
+	[TableOrView("GeneralTaskType")]
+	[NPoco.TableName("GeneralTaskType")]
+	[NPoco.PrimaryKey("GUID")]
+	[NPoco.ExplicitColumns]
+	public class DTOBasic : IDTOBase, GUIDField
+	{
 
-    public class SchemaName
-    {
-        public string TableOrViewName() { return "GeneralTaskType"; }
-        public string FnGUID(bool includeTableName=false) {
-            String res = "GUID";
-            if (includeTableName){
-                res = "GeneralTaskType." + res;
-            }
-            return res;
-        }
-        /// <summary>
-        /// FnGeneralTaskType(true) gives "GeneralTaskType.General_Task_Type". The literal repeats
-        /// SchemaDef.
-        /// </summary>
-        public string FnGeneralTaskType(bool includeTableName=false) {
-            String res = "General_Task_Type";
-            if (includeTableName){
-                res = "GeneralTaskType." + res;
-            }
-            return res;
-        }
-    }
+		[PrimaryKey]
+		[Column("GUID")]
+		[NPoco.Column("GUID")]
+		public Guid GUID { get; set; }
+
+		[Column("General_Task_Type")]
+		[NPoco.Column("General_Task_Type")]
+		public string GeneralTaskType { get; set; }
+
+	/// <summary>
+	/// Shallow member copy; string and Guid values are immutable.
+	/// </summary>
+	public DTOBasic Copy() { return (DTOBasic)MemberwiseClone(); }
+
+	}
+
 }

@@ -1,102 +1,59 @@
-namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected
-{
-	using System;
+using System;
+using Unique.Lib.NPoco;
+using Unique.CoreBase.DTO;
+using Unique.Utilities.DTO.Reflection;
 
-    /// <summary>
-    /// Database names for the DynamicEnhancedBilledVendorCallRejected view. It has billing account
-    /// and fiscal year columns where the unbilled views have invoice columns, and it adds
-    /// Total_Cost beside Total_Calls. The values are const and compiled into referencing
-    /// assemblies.
-    /// </summary>
-    public class SchemaDef
-    {
+namespace Unique.DTO.View.DynamicEnhancedBilledVendorCallRejected {
+	/// <summary>
+	/// Maps rows of the DynamicEnhancedBilledVendorCallRejected view. ExplicitColumns makes NPoco
+	/// map only properties marked Column. The view name is a literal repeated in both class
+	/// attributes, so change both together.
+	/// </summary>
+	[Serializable]
+	[TableOrViewAttribute("DynamicEnhancedBilledVendorCallRejected")]
+	[TableName("DynamicEnhancedBilledVendorCallRejected")]
+	[ExplicitColumns]
+	public class DTOBasic: IDTOBase
+	{
 
-        #region Table Detail
+		#region Schema column to property map
 
-		public const String TableOrViewName = "DynamicEnhancedBilledVendorCallRejected";
+		[Unique.Lib.NPoco.Column("BillingAccountGUID")]
+      [Unique.Utilities.DTO.Reflection.Column("BillingAccountGUID")]
+		public System.Guid? BillingAccountGUID { get; set; }
 
-		#endregion // Table Detail
+		[Unique.Lib.NPoco.Column("Item_Number_or_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Item_Number_or_Name")]
+		public string ItemNumberorName { get; set; }
 
-        #region Column Name
+		[Unique.Lib.NPoco.Column("Fiscal_Year_Name")]
+      [Unique.Utilities.DTO.Reflection.Column("Fiscal_Year_Name")]
+		public string FiscalYearName { get; set; }
 
-		public const String FdBillingAccountGUID = "BillingAccountGUID";
-		public const String FdItemNumberorName = "Item_Number_or_Name";
-		public const String FdFiscalYearName = "Fiscal_Year_Name";
+		[Unique.Lib.NPoco.Column("Billing_Start_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_Start_Date")]
+		public System.DateTime BillingStartDate { get; set; }
+
+		[Unique.Lib.NPoco.Column("Billing_End_Date")]
+      [Unique.Utilities.DTO.Reflection.Column("Billing_End_Date")]
+		public System.DateTime BillingEndDate { get; set; }
+
+		[Unique.Lib.NPoco.Column("Total_Calls")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Calls")]
+		public int? TotalCalls { get; set; }
+
+		[Unique.Lib.NPoco.Column("Total_Cost")]
+      [Unique.Utilities.DTO.Reflection.Column("Total_Cost")]
+		public decimal? TotalCost { get; set; }
+		#endregion Schema column to property map
+
 		/// <summary>
-		/// The billing period is stored as separate start and end columns, so a date-range filter
-		/// has to name both.
+		/// Shallow copy. Every member is a value, a nullable value or an immutable string, so the
+		/// copy shares nothing mutable with the original.
 		/// </summary>
-		public const String FdBillingStartDate = "Billing_Start_Date";
-		public const String FdBillingEndDate = "Billing_End_Date";
-		public const String FdTotalCalls = "Total_Calls";
-		public const String FdTotalCost = "Total_Cost";
-        #endregion // Column Name
-    }
+		public DTOBasic Copy() {
+			return (DTOBasic) this.MemberwiseClone();
+		}
+	} //End Of Class DTOBasic
 
-    /// <summary>
-    /// With true the view name and a dot are prepended without brackets or quotes, e.g.
-    /// FnFiscalYearName(true) gives "DynamicEnhancedBilledVendorCallRejected.Fiscal_Year_Name".
-    /// </summary>
-    public class SchemaName
-    {
-
-        #region Table Detail
-
-		public String TableOrViewName() {	return  SchemaDef.TableOrViewName;}
-
-		#endregion // Table Detail
-
-        #region Column Name
-
-		public String FnBillingAccountGUID(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdBillingAccountGUID;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnItemNumberorName(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdItemNumberorName;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnFiscalYearName(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdFiscalYearName;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnBillingStartDate(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdBillingStartDate;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnBillingEndDate(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdBillingEndDate;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnTotalCalls(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdTotalCalls;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-		public String FnTotalCost(Boolean includeTableName = false)
-		{
-			String fieldName = SchemaDef.FdTotalCost;
-			if (includeTableName)
-				fieldName = SchemaDef.TableOrViewName + "." + fieldName;
-			return fieldName;
-		}
-        #endregion // Column Name
-    }
 }

@@ -1,5 +1,0 @@
-Namespace Schema
-Partial Public Class View
-
-End Class
-End Namespace

@@ -1,0 +1,19 @@
+' The Fields / AdditionalFields enums that the classes of View.CallPickupGroups.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.LookupTable.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class TdmToVoipProjectToSwitch
+            Public Enum Fields
+                From_SwitchGuid
+                To_SwitchGuid
+                GUID
+                Project_Name
+                Association_Set_For_New
+                Association_Set_For_Existing
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,28 @@
+' Members that the classes of View.CiscoViews.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoEquipmentServicesView
+            Public Const ViewNameShared As String = "CiscoEquipmentServicesView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CiscoButtonSwitchView
+            Public Const ViewNameShared As String = "CiscoButtonSwitchView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PrimaryNumberOnSetCisco
+            Public Const ViewNameShared As String = "PrimaryNumberOnSetCisco"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,39 @@
+' Members that the classes of View.ConfiguredSetButtonsAndFeatures.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfiguredSetDeviceProperties
+            Public Const ViewNameShared As String = "ConfiguredSetDeviceProperties"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfiguredSetButtonProperties
+            Public Const ViewNameShared As String = "ConfiguredSetButtonProperties"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfiguredSetButtons
+            Public Const ViewNameShared As String = "ConfiguredSetButtons"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConfiguredSetFeatures
+            Public Const ViewNameShared As String = "ConfiguredSetFeatures"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

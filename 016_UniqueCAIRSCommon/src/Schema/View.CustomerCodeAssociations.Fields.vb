@@ -1,0 +1,17 @@
+' The Fields / AdditionalFields enums that the classes of View.CustomerCodeAssociations.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.LookupTable.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountByFiscalYearDropdown
+            Public Enum Fields
+                GUID
+                FiscalYearGUID
+                Account_Number
+                Fiscal_Year_Name
+            End Enum
+        End Class
+    End Class
+End Namespace

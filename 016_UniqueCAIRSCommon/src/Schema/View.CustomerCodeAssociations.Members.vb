@@ -1,0 +1,49 @@
+' Members that the classes of View.CustomerCodeAssociations.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeBilledAssignmentAssocEditView
+            Public Const ViewNameShared As String = "CustomerCodeBilledAssignmentAssocEditView"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeOrganizationAssocEditView
+            Public Const ViewNameShared As String = "CustomerCodeOrganizationAssocEditView"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BillingAccountByFiscalYearDropdown
+            Public Const ViewNameShared As String = "BillingAccountByFiscalYearDropdown"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeEnhancedBilledAssignmentSearch
+            Public Const ViewNameShared As String = "CustomerCodeEnhancedBilledAssignmentSearch"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class CustomerCodeTCORelationship
+            Public Const ViewNameShared As String = "CustomerCodeTCORelationship"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,36 @@
+' Members that the classes of View.EquipmentServiceAssignedViewWithoutSetButton.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceAssignedViewWithoutSetButton
+            Public Const ViewNameShared As String = "EquipmentServiceAssignedViewWithoutSetButton"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceItemImportLookup
+            Public Const ViewNameShared As String = "EquipmentServiceItemImportLookup"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class BilledAssignmentItemLastRunDate
+            Public Const ViewNameShared As String = "BilledAssignmentItemLastRunDate"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceItemLastBilledList
+            Public Const ViewNameShared As String = "EquipmentServiceItemLastBilledList"
+        End Class
+    End Class
+End Namespace

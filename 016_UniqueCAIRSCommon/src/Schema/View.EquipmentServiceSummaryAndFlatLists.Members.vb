@@ -1,0 +1,39 @@
+' Members that the classes of View.EquipmentServiceSummaryAndFlatLists.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceSummaryList
+            Public Const ViewNameShared As String = "EquipmentServiceSummaryList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceSummaryListDynamic
+            Public Const ViewNameShared As String = "EquipmentServiceSummaryListDynamic"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceFlatList
+            Public Const ViewNameShared As String = "EquipmentServiceFlatList"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class EquipmentServiceFlatListDynamic
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

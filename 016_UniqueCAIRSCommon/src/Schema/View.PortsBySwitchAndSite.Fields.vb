@@ -1,0 +1,27 @@
+' The Fields / AdditionalFields enums that the classes of View.PortsBySwitchAndSite.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.LookupTable.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class PortAvailBySwitchAndSite_Unrsrv
+            Public Enum Fields
+                GUID
+                PortGroupGUID
+                Port_Name
+                Card_Type
+                Card_Name
+                SwitchGUID
+                Start_Option
+                Bad
+                SiteGUID
+                Multi_Mode_Service_Type
+                Reusable
+                Channel
+                Notes
+                Reserved
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,32 @@
+' Members that the classes of View.PreventiveMaintenanceJobCircuitsAndCellPhones.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobCircuits
+            Public Const ViewNameShared As String = "PreventiveMaintenanceJobCircuits"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobCellPhones
+            Public Const ViewNameShared As String = "PreventiveMaintenanceJobCellPhones"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobCellPhones
+            ' The tables its constructor (View.QuerySchemas.vb) creates.
+            Partial Class QuerySchema
+            End Class
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+' Members that the classes of View.PreventiveMaintenanceJobCiscoAS5300AndLandRadio.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobCisco
+            Public Const ViewNameShared As String = "PreventiveMaintenanceJobCisco"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobAS5300
+            Public Const ViewNameShared As String = "PreventiveMaintenanceJobAS5300"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class PreventiveMaintenanceJobLandRadio
+            Public Const ViewNameShared As String = "PreventiveMaintenanceJobLandRadio"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,13 @@
+' Members that the classes of View.SwitchRequestParameterDetailed.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchRequestParameterDetailed
+            Public Const ViewNameShared As String = "SwitchRequestParameterDetailed"
+            Private m_DbFields As DBFieldCollection
+        End Class
+    End Class
+End Namespace

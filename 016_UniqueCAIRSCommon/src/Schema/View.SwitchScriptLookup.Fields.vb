@@ -1,0 +1,23 @@
+' The Fields / AdditionalFields enums that the classes of View.SwitchScriptLookup.vb use and that none of
+' their parts declares. Each member is a column name; the members and their order are the ones
+' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
+' that no caller names a member of holds None, as TerminalType.LookupTable.vb's does.
+
+Namespace Schema
+    Partial Class View
+        Partial Class SwitchScriptLookup
+            Public Enum Fields
+                GUID
+                SetCategory
+                SwitchType
+                ScriptTable
+                RelatedCAIRSTable
+                RelatedCAIRSField
+                Ignore_On_Changes
+                RowState
+                Needs_Original_Value
+                AddAtEnd
+            End Enum
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,36 @@
+' Members that the classes of Views.ConnectionGroupsAndPaths.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionGroupCrossImportDetailList
+            Public Const ViewNameShared As String = "ConnectionGroupCrossImportDetailList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionGroupUnionSite
+            Public Const ViewNameShared As String = "ConnectionGroupUnionSite"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionGroupSiteView
+            Public Const ViewNameShared As String = "ConnectionGroupSiteView"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class ConnectionPathAssignmentList
+            Public Const ViewNameShared As String = "ConnectionPathAssignmentList"
+        End Class
+    End Class
+End Namespace

@@ -1,0 +1,28 @@
+' Members that the classes of Views.WorkProjectRMApprovals.vb use and that none of their parts declares: the
+' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
+' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
+' table the other schema classes' foreign keys to User.Fields.GUID name).
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkProjectRMApprovalList
+            Public Const ViewNameShared As String = "WorkProjectRMApprovalList"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkProjectRMApprovalStatus
+            Public Const ViewNameShared As String = "WorkProjectRMApprovalStatus"
+        End Class
+    End Class
+End Namespace
+
+Namespace Schema
+    Partial Class View
+        Partial Class WorkPackageRMApprovalDetailList
+            Public Const ViewNameShared As String = "WorkPackageRMApprovalDetailList"
+        End Class
+    End Class
+End Namespace
