@@ -1,4 +1,4 @@
-' The Fields / AdditionalFields enums that the classes of CAIRSViewDef.Xxx.vb use and that none of
+' The Fields / AdditionalFields enums that the classes of CAIRSViewDef.ConnectivityViews.vb use and that none of
 ' their parts declares. Each member is a column name; the members and their order are the ones
 ' the class's own GetFields (and the other parts' uses of Class.Fields.X) name. An ExtraFields enum
 ' that no caller names a member of holds None, as TerminalType.LookupTable.vb's does.

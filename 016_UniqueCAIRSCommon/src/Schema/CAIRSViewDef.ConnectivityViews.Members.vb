@@ -1,4 +1,4 @@
-' Members that the classes of CAIRSViewDef.Xxx.vb use and that none of their parts declares: the
+' Members that the classes of CAIRSViewDef.ConnectivityViews.vb use and that none of their parts declares: the
 ' field collection their GetFields fills, and the name of their table or view (the one Unique.DTO
 ' gives for the class where it has it, otherwise the class's own name; User's is User_Main, the
 ' table the other schema classes' foreign keys to User.Fields.GUID name).
