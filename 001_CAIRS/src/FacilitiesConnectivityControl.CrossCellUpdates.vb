@@ -444,7 +444,7 @@ Partial Public Class FacilitiesConnectivityControl
 
 	''' <summary>
 	''' Returns a default result (no cascade) when the path cell has no dropdown selection, the
-	''' selection has no frame key, or the selected terminal is the source row's own terminal.
+	''' selection has no building, or the selected terminal is the source row's own terminal.
 	''' </summary>
 	Private Function AutoSelectNextBuildingFromCable(ByVal cellCable As UltraGridCell) As BuildingSelectionInfo
 		Dim selectedItemRetVal As New BuildingSelectionInfo
@@ -452,12 +452,12 @@ Partial Public Class FacilitiesConnectivityControl
 		If DDS Is Nothing Then Return selectedItemRetVal
 		If Not DDS.HasSelectedRow Then Return selectedItemRetVal
 		Dim schCable As New Unique.CAIRS.Common.Schema.View.ConnectivityConnectionPickList
-		Dim FNSITE_KEY, FNFRAME_KEY As Guid
-		Dim NEXT_SITE_KEY As Guid
-		FNSITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.SiteGUID)))
-		FNFRAME_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.BuildingGUID)))
-		If FNFRAME_KEY = Guid.Empty Then Return selectedItemRetVal
-		NEXT_SITE_KEY = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.TerminalGUID)))
+		Dim siteGuid, buildingGuid As Guid
+		Dim nextTerminalGuid As Guid
+		siteGuid = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.SiteGUID)))
+		buildingGuid = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.BuildingGUID)))
+		If buildingGuid = Guid.Empty Then Return selectedItemRetVal
+		nextTerminalGuid = GuidHelper.ObjectToGuid(DDS.ValueInSelectedRow(schCable.Fn(ConnectivityConnectionPickList.Fields.TerminalGUID)))
 		' blank dropdown is not dirty case, or it was dirty but was set to blank
 		Dim sch As New ConnectivityTerminalList
 		Dim colSite As String = sch.Fn(ConnectivityTerminalList.Fields.SiteGUID)
@@ -472,9 +472,9 @@ Partial Public Class FacilitiesConnectivityControl
 		Dim justAddedSiteRowToCopy As Boolean = False
 		' With no next terminal key, no row is added and the site and building values go into
 		' whatever row follows.
-		If NEXT_SITE_KEY <> Guid.Empty Then
+		If nextTerminalGuid <> Guid.Empty Then
 			' check for self connections
-			If NEXT_SITE_KEY = GuidHelper.ObjectToGuid(sourceRow.Cells(colFrame).Value) Then
+			If nextTerminalGuid = GuidHelper.ObjectToGuid(sourceRow.Cells(colFrame).Value) Then
 				Return selectedItemRetVal
 			End If
 
@@ -486,9 +486,9 @@ Partial Public Class FacilitiesConnectivityControl
 				Dim newRow As DataRow = dataRowTerminalList.Table.NewRow
 				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.GUID)) = Guid.NewGuid() 'give unique value
 				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.CrossConnectGUID)) = amcDetails.CurrentFieldValue("GUID", True, False, False)
-				newRow.Item(colSite) = FNSITE_KEY
-				newRow.Item(colBuilding) = FNFRAME_KEY
-				newRow.Item(colFrame) = NEXT_SITE_KEY
+				newRow.Item(colSite) = siteGuid
+				newRow.Item(colBuilding) = buildingGuid
+				newRow.Item(colFrame) = nextTerminalGuid
 				newRow.Item(sch.Fn(ConnectivityTerminalList.Fields.Position)) = dataRowTerminalList.Table.Rows.Count
 				dataRowTerminalList.Table.Rows.Add(newRow)
 				' The new row is fetched again because the template add row is not the row
@@ -511,8 +511,8 @@ Partial Public Class FacilitiesConnectivityControl
 				' The added row was cleared out and the drop downs were blanked.
 				' ---Past comment from HD 74929---
 				' Computer must set values after the update dropdown comand.
-				.SiteCell.Value = FNSITE_KEY
-				.BuildingCell.Value = FNFRAME_KEY
+				.SiteCell.Value = siteGuid
+				.BuildingCell.Value = buildingGuid
 			End If
 		End With
 		Return selectedItemRetVal

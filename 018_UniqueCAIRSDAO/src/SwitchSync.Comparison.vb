@@ -390,11 +390,11 @@ Partial Public Class SwitchSync
 		End If
 
 		DBCommand.AddRawSQLText(" ORDER BY " & sort)
-		Dim SJR_TABLE As New DataTable(tableName)
+		Dim syncTable As New DataTable(tableName)
 
 		Dim _SQL_COMMAND As DbCommand = DBCommand.BuildDbCommand(True)
-		SJR_TABLE.Load(MyDAOHelper.DB.ExecuteReader(_SQL_COMMAND))
-		Return SJR_TABLE
+		syncTable.Load(MyDAOHelper.DB.ExecuteReader(_SQL_COMMAND))
+		Return syncTable
 	End Function
 
 	Friend Shared Sub SetRecordToInSync(ByVal recordGuid As Guid, ByVal tableName As String)

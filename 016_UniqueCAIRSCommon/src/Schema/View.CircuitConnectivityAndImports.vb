@@ -498,7 +498,7 @@ Namespace Schema
                 Get
 
                     Dim _crossImportRaw As New CrossImportRawDetail
-                    Dim _circuit As New View.AssignmentListByType
+                    Dim _assignmentList As New View.AssignmentListByType
                     Dim _site As New Site
                     Dim _building As New Building
                     Dim _crossConnect As New CrossConnect
@@ -528,7 +528,7 @@ Namespace Schema
                         _pathusage.TableName, _pathusage.Fn(PathUsage.Fields.GUID)))
                     'JOIN TT 11192 for bulk import
                     _sql.Append(ADOMod.SQLLeftOuterJoin(_crossConnect.TableName, _crossConnect.Fn(CrossConnect.Fields.AssignmentGUID), _
-                                                          _circuit.ViewName, _circuit.Fn(View.AssignmentListByType.Fields.GUID)))
+                                                          _assignmentList.ViewName, _assignmentList.Fn(View.AssignmentListByType.Fields.GUID)))
 
                     'TT 11192 - can not rely on cross GUID because it will be the same for all imports.
                     ' But the location parameters should be the same as the cross connect 
@@ -574,16 +574,16 @@ Namespace Schema
 
             Private Function GetFields() As DBFieldCollection
                 Dim _crossImportRaw As New CrossImportRawDetail
-                Dim _circuit As New View.AssignmentListByType
+                Dim _assignmentList As New View.AssignmentListByType
                 Dim _site As New Site
                 Dim _building As New Building
                 Dim _crossConnect As New CrossConnect
                 Dim _crossJack As New CrossJack
                 Dim _pathusage As New PathUsage
 
-                ' This runs before any field is read from _circuit. Those fields are selected
-                ' against the joined view _circuit.ViewName, so they must resolve against it.
-                Utility.UpdateDbFieldsToReferenceCurrentTable(_circuit)
+                ' This runs before any field is read from _assignmentList. Those fields are selected
+                ' against the joined view _assignmentList.ViewName, so they must resolve against it.
+                Utility.UpdateDbFieldsToReferenceCurrentTable(_assignmentList)
                 m_DbFields = New DBFieldCollection
                 With m_DbFields
 
@@ -592,15 +592,15 @@ Namespace Schema
 
                     .Add(_crossImportRaw.DBFieldItem(CrossImportRawDetail.Fields.CrossConnectGUID), _
                               Fn(ConnectivityImportRawDetail.Fields.CrossConnectGUID))
-                    .Add(_circuit.ViewFieldItem(View.AssignmentListByType.Fields.Circuit_Name), _
+                    .Add(_assignmentList.ViewFieldItem(View.AssignmentListByType.Fields.Circuit_Name), _
                              Fn(ConnectivityImportRawDetail.Fields.Circuit_Name))
-                    .Add(_circuit.ViewFieldItem(View.AssignmentListByType.Fields.Segment_Number), _
+                    .Add(_assignmentList.ViewFieldItem(View.AssignmentListByType.Fields.Segment_Number), _
                              Fn(ConnectivityImportRawDetail.Fields.Segment_Number))
 
-                    .Add(_circuit.ViewFieldItem(View.AssignmentListByType.Fields.Directory_Number), _
+                    .Add(_assignmentList.ViewFieldItem(View.AssignmentListByType.Fields.Directory_Number), _
                              Fn(ConnectivityImportRawDetail.Fields.Directory_Number))
 
-                    .Add(_circuit.ViewFieldItem(View.AssignmentListByType.Fields.Port_Name), _
+                    .Add(_assignmentList.ViewFieldItem(View.AssignmentListByType.Fields.Port_Name), _
                              Fn(ConnectivityImportRawDetail.Fields.Port_Name))
 
                     ' This field is built by hand on the AltSiteTable alias, so its type is given
@@ -710,20 +710,20 @@ Namespace Schema
 
                     ' The join goes through the Connectivity view rather than the cross connect
                     ' table. The cross connect GUID then links to the import detail rows.
-                    Dim _circuit As New View.AssignmentListByType
+                    Dim _assignmentList As New View.AssignmentListByType
                     'TT 11192 not working fro bulk imports
-                    Dim _crosscon As New View.Connectivity
-                    Dim _connection As New CrossImportDetail
+                    Dim _connectivity As New View.Connectivity
+                    Dim _crossImportDetail As New CrossImportDetail
 
                     Dim _sql As New StringBuilder(1500)
                     _sql.Append(CreateSelectClause(Me.ViewFields, databaseType))
                     _sql.Append(FROM)
                     ' TT 11192
-                    _sql.Append((ADOMod.SQLInnerJoin(_crosscon.ViewName, _crosscon.Fn(View.Connectivity.Fields.AssignmentGUID), _
-                                                    _circuit.ViewName, _circuit.Fn(View.AssignmentListByType.Fields.GUID), True)))
+                    _sql.Append((ADOMod.SQLInnerJoin(_connectivity.ViewName, _connectivity.Fn(View.Connectivity.Fields.AssignmentGUID), _
+                                                    _assignmentList.ViewName, _assignmentList.Fn(View.AssignmentListByType.Fields.GUID), True)))
                     'JOIN to the cross connect GUID
-                    _sql.Append((ADOMod.SQLInnerJoin(_crosscon.ViewName, _crosscon.Fn(View.Connectivity.Fields.GUID), _
-                                                    _connection.TableName, _connection.Fn(CrossImportDetail.Fields.CrossConnectGUID))))
+                    _sql.Append((ADOMod.SQLInnerJoin(_connectivity.ViewName, _connectivity.Fn(View.Connectivity.Fields.GUID), _
+                                                    _crossImportDetail.TableName, _crossImportDetail.Fn(CrossImportDetail.Fields.CrossConnectGUID))))
                     Return _sql.ToString()
                 End Get
 

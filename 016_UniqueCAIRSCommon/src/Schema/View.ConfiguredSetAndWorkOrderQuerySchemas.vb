@@ -328,10 +328,10 @@ Partial Public Class View
                 argsa.OrderByClause = View.ORDERBY & osch.Fn(ConnectionGroupSiteView.Fields.Connection_Name)
                 argsa.SourceTableName = osch.ViewName
 
-                Dim cgascheResultsTable As DataTable = dropArgs.FillTablePointer(argsa)
+                Dim connectionGroupsTable As DataTable = dropArgs.FillTablePointer(argsa)
                 ' Removes the length limit on the Site column (-1 means unlimited). This lets the
                 ' longer mislinked label below fit in a column whose limit came from the database.
-                cgascheResultsTable.Columns(osch.Fn(ConnectionGroupSiteView.Fields.Site)).MaxLength = -1
+                connectionGroupsTable.Columns(osch.Fn(ConnectionGroupSiteView.Fields.Site)).MaxLength = -1
 
                 ' The mislinked check runs only when the table behind the dropdown column has
                 ' rows. Otherwise only the site's own groups are returned.
@@ -392,24 +392,24 @@ Partial Public Class View
                                     ' This assumes every GUID in templist exists in
                                     ' ConnectionGroup. An empty result makes Rows(0) throw.
                                     Dim drCG As DataRow = ResultsCG.Rows(0)
-                                    Dim dr As DataRow = cgascheResultsTable.NewRow
+                                    Dim dr As DataRow = connectionGroupsTable.NewRow
                                     dr(osch.Fn(ConnectionGroupSiteView.Fields.GUID)) = drCG(tempCG.Fn(ConnectionGroup.Fields.GUID))
                                     dr(osch.Fn(ConnectionGroupSiteView.Fields.Connection_Name)) = drCG(tempCG.Fn(ConnectionGroup.Fields.Connection_Name))
                                     ' The mislinked rows are added after the name-sorted results,
                                     ' so they show at the end rather than in name order.
                                     dr(osch.Fn(ConnectionGroupSiteView.Fields.Site)) = "<Mislinked: This connection is not assigned to the same site as this building>"
-                                    cgascheResultsTable.Rows.Add(dr)
+                                    connectionGroupsTable.Rows.Add(dr)
                                 Next
                                 ' Marks the added rows as unchanged so the table holds no pending
                                 ' inserts.
-                                cgascheResultsTable.AcceptChanges()
+                                connectionGroupsTable.AcceptChanges()
 
                             End If
                         End If
                     End With
                 End If
 
-                Return cgascheResultsTable
+                Return connectionGroupsTable
             End Function
         End Class
 

@@ -120,7 +120,7 @@ Namespace Schema
           Dim sa As New Unique.DTO.Table.BilledAssignment.SchemaName
           Dim assign As New Unique.DTO.Table.Assignment.SchemaName
           ' This alias is used in the select list and in the OUTER APPLY, and all uses must agree.
-          Dim mc_tnPreLegacy As String = "LastAccount"
+          Dim lastAccountAlias As String = "LastAccount"
 
           Dim sb As New System.Text.StringBuilder(1024)
           ' Column order and count here must match the other set views, because SP_AllSets
@@ -128,15 +128,15 @@ Namespace Schema
           sb.Append([SELECT])
           sb.Append(cp.FnGUID(True) & ", ")
 
-          sb.Append(mc_tnPreLegacy & "." & san.FnSiteGUID() & ", ")
-          sb.Append(mc_tnPreLegacy & "." & san.FnOrganizationGUID() & ", ")
+          sb.Append(lastAccountAlias & "." & san.FnSiteGUID() & ", ")
+          sb.Append(lastAccountAlias & "." & san.FnOrganizationGUID() & ", ")
           sb.Append(ct.FnBuildingGUID(True) & ", ")
           sb.Append(ct.FnFloor(True) & ", ")
           sb.Append(ct.FnRoom(True) & ", ")
           sb.Append(ct.FnJack(True) & ", ")
           ' The alias must stay Primary_Number to match the field name given in GetFields.
           sb.Append(scd.FnDirectoryNumber(True) & " AS Primary_Number, ")
-          sb.Append(mc_tnPreLegacy & "." & san.FnSubscriberGUID() & ", ")
+          sb.Append(lastAccountAlias & "." & san.FnSubscriberGUID() & ", ")
           sb.Append(cp.FnSwitchGUID(True))
           sb.Append(FROM)
           ' This is a nested join. The RIGHT OUTER JOIN opened here is only closed by the ON
@@ -164,7 +164,7 @@ Namespace Schema
           sb.Append(String.Format(" {0} = {1} ", sa.FnGUID(True), san.FnBilledAssignmentGUID(True)))
           sb.Append(ORDERBY)
           sb.Append(san.FnBillingStartDate(True) & " DESC")
-          sb.Append(") as " & mc_tnPreLegacy)
+          sb.Append(") as " & lastAccountAlias)
 
           sb.Append(WHERE)
           ' The value is compared as the text literal '12'. Rows with no matching billed

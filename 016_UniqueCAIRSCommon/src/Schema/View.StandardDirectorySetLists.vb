@@ -476,14 +476,14 @@ Partial Public Class View
                 Dim strSQL As String
                 ' The SELECT part comes from the schema-built field list and the FROM part from
                 ' these literals. The two must name the same tables.
-                Dim hookOne As String = "StandardButton"
-                Dim hookTwo As String = "StandardSetDevice"
-                Dim hookThree As String = "StandardSetCiscoPhoneAssoc"
-                Dim hookFour As String = "CiscoPhone"
+                Dim standardButtonTable As String = "StandardButton"
+                Dim standardSetDeviceTable As String = "StandardSetDevice"
+                Dim ciscoPhoneAssocTable As String = "StandardSetCiscoPhoneAssoc"
+                Dim ciscoPhoneTable As String = "CiscoPhone"
                 ' A plain JOIN is inner, so a set missing a switch, a Cisco phone association or a
                 ' Cisco phone is left out. Only SetType uses a LEFT JOIN.
-                Dim hookFive As String = "Switch"
-                Dim hookSix As String = "SetType"
+                Dim switchTable As String = "Switch"
+                Dim setTypeTable As String = "SetType"
 
                 ' Table and column names here are literal strings, not taken from QuerySchema, so
                 ' a rename in the schema does not reach this text. Each join takes five arguments:
@@ -499,31 +499,31 @@ Partial Public Class View
                             "                            JOIN {17} on {18}.{19} = {20}.{21}" & vbCrLf &
                             "                            LEFT JOIN {22} on {23}.{24} = {25}.{26} ",
                             CreateSelectClause(Me.ViewFields, databaseType),
-                            hookOne,
-                            hookTwo,
-                                hookOne,
+                            standardButtonTable,
+                            standardSetDeviceTable,
+                                standardButtonTable,
                                 "StandardSetDeviceGUID",
-                                hookTwo,
+                                standardSetDeviceTable,
                                 "GUID",
-                            hookThree,
-                                hookTwo,
+                            ciscoPhoneAssocTable,
+                                standardSetDeviceTable,
                                 "GUID",
-                                hookThree,
+                                ciscoPhoneAssocTable,
                                 "StandardSetDeviceGUID",
-                            hookFour,
-                                hookThree,
+                            ciscoPhoneTable,
+                                ciscoPhoneAssocTable,
                                 "CiscoPhoneGuid",
-                                hookFour,
+                                ciscoPhoneTable,
                                 "GUID",
-                            hookFive,
-                                hookTwo,
+                            switchTable,
+                                standardSetDeviceTable,
                                 "SwitchGUID",
-                                hookFive,
+                                switchTable,
                                 "GUID",
-                            hookSix,
-                                hookTwo,
+                            setTypeTable,
+                                standardSetDeviceTable,
                                 "SetTypeGUID",
-                                hookSix,
+                                setTypeTable,
                                 "GUID"
                             )
 

@@ -447,8 +447,8 @@ Partial Public Class View
         'NumberPlanMain.Base_Digits FROM NumberPlanMain INNER JOIN NumberPlanSwitchAssociation ON NumberPlanMain.GUID = NumberPlanSwitchAssociation.NumberPlanGUID
 
 
-        Dim ontable As New NumberPlanMain
-        Dim onassociationtable As New NumberPlanSwitchAssociation
+        Dim numberplanmaintable As New NumberPlanMain
+        Dim numberplanswitchassociationtable As New NumberPlanSwitchAssociation
 
         Dim field As DBField
         Dim first As Boolean
@@ -466,8 +466,8 @@ Partial Public Class View
           first = True
         Next
 
-        strSQL.Append(FROM & ontable.TableName & INNERJOIN & onassociationtable.TableName & [ON])
-        strSQL.Append(ontable.Fn(NumberPlanMain.Fields.GUID, True) & EQUAL & onassociationtable.Fn(NumberPlanSwitchAssociation.Fields.NumberPlanGUID, True))
+        strSQL.Append(FROM & numberplanmaintable.TableName & INNERJOIN & numberplanswitchassociationtable.TableName & [ON])
+        strSQL.Append(numberplanmaintable.Fn(NumberPlanMain.Fields.GUID, True) & EQUAL & numberplanswitchassociationtable.Fn(NumberPlanSwitchAssociation.Fields.NumberPlanGUID, True))
 
         Return strSQL.ToString
       End Get
@@ -583,7 +583,7 @@ Partial Public Class View
         '   PortDetail On SetButton.PortGUID = PortDetail.GUID
         '	
         Dim strSQL As New StringBuilder(1024)
-        Dim portable As New PortDetail
+        Dim porttable As New PortDetail
         Dim directorylinetable As New DirectoryLine
         Dim setbuttontable As New SetButton
         Dim setmaintable As New SetMain
@@ -596,7 +596,7 @@ Partial Public Class View
         ' setbutton inner join directoryline
         strSQL.Append(ADOMod.SQLInnerJoin(setbuttontable.TableName, setbuttontable.Fn(SetButton.Fields.GUID), directorylinetable.TableName, directorylinetable.Fn(DirectoryLine.Fields.SetButtonGUID), False))
         ' setmain left outer join port detail
-        strSQL.Append(ADOMod.SQLLeftOuterJoin(setmaintable.TableName, setmaintable.Fn(SetMain.Fields.PortGUID), portable.TableName, portable.Fn(PortDetail.Fields.GUID), False))
+        strSQL.Append(ADOMod.SQLLeftOuterJoin(setmaintable.TableName, setmaintable.Fn(SetMain.Fields.PortGUID), porttable.TableName, porttable.Fn(PortDetail.Fields.GUID), False))
 
         Return strSQL.ToString
       End Get

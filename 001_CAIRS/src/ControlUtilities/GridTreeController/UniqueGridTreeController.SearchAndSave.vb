@@ -23,7 +23,7 @@ Partial Public Class UniqueGridTreeController
     Implements ICAIRSDataForm
 
 #Region " Variables "
-    Private ev As Boolean
+    Private m_suppressLoadDataErrorMessages As Boolean
 
 #End Region
 
@@ -696,7 +696,7 @@ Partial Public Class UniqueGridTreeController
             End If
 
         Catch ex As System.Exception
-            Me.ManageCellDataRequested_LoadData_HandleException(ex, multiBandLoaded, row, Me.ev)
+            Me.ManageCellDataRequested_LoadData_HandleException(ex, multiBandLoaded, row, Me.m_suppressLoadDataErrorMessages)
         Finally
             m_loadingFromCellDataRequest = False
 
@@ -711,7 +711,7 @@ Partial Public Class UniqueGridTreeController
                 args.UniqueBand = multiBandLoaded
                 RaiseEvent AfterDataBlockLoaded(Me, args)
             Catch ex As System.Exception
-                Me.ManageCellDataRequested_LoadData_HandleException(ex, multiBandLoaded, row, Me.ev)
+                Me.ManageCellDataRequested_LoadData_HandleException(ex, multiBandLoaded, row, Me.m_suppressLoadDataErrorMessages)
             End Try
         End Try
 
