@@ -31,6 +31,7 @@ Public Class ViewGroupingTests
         Dim order As List(Of String) = Nothing
         Utility.TableCreationManagement.ReturnAllCAIRSViews(Unique.Utilities.DBField.EnumDBType.SQLServer, order, New List(Of String), New List(Of String))
         Assert.True(order.IndexOf(View.WorkPackageList.ViewNameShared) < order.IndexOf(View.WorkProjectRMApprovalList.ViewNameShared))
+        Assert.True(order.IndexOf(View.SitePath.ViewNameShared) < order.IndexOf(View.PhoneBookSwitchDirectoryDifference.ViewNameShared))
     End Sub
 
 End Class

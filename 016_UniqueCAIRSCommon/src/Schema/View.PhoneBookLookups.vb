@@ -337,7 +337,7 @@ Namespace Schema
         End Class
 
         Partial Public Class PhoneBookSwitchDirectoryDifference
-            Implements IClsDatabaseView, IClsDataDefinition
+            Implements IClsDatabaseView, IClsDataDefinition, IClsDependentViews
 
             Public Sub New()
             End Sub
@@ -347,6 +347,13 @@ Namespace Schema
                 ' Ties this view to the Organization action class.
                 retVal.ActionClass.Add(CAIRSActionClassProperties.Organization.ToString)
                 Return retVal
+            End Function
+
+            ' Its compare subqueries read SitePath by name, and no field of the view names it.
+            Public Function DependentViews() As List(Of IClsDatabaseView) Implements IClsDependentViews.DependentViews
+                Dim views As New List(Of IClsDatabaseView)
+                views.Add(New SitePath)
+                Return views
             End Function
 
         End Class
