@@ -495,9 +495,9 @@ Partial Friend Class BillExecution
         ' Only the bill (billed history) GUID and the account GUID are selected. Their ordinals are passed so
         ' rows are read by position.
         Dim dtView As DataTable = MyBase.DoSelectWithoutDisplay(schView.ViewName, sFilter, False, Nothing, 0, schView.Fn(View.BillingCycleHistoryDetailList.Fields.BilledHistoryGUID) & "," & schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingAccountGUID), Nothing, False)
-        Dim dto As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BilledHistoryGUID)).Ordinal
-        Dim hgo As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingAccountGUID)).Ordinal
-        DoRollbackFromDataTable(p_ModelState, dtView, dto, hgo)
+        Dim billedHistoryOrdinal As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BilledHistoryGUID)).Ordinal
+        Dim billingAccountOrdinal As Integer = dtView.Columns(schView.Fn(View.BillingCycleHistoryDetailList.Fields.BillingAccountGUID)).Ordinal
+        DoRollbackFromDataTable(p_ModelState, dtView, billedHistoryOrdinal, billingAccountOrdinal)
 
         ' Even if the cycle history row is missing, the detail bills above have still been rolled
         ' back.

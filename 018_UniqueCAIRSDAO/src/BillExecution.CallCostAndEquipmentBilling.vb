@@ -45,7 +45,7 @@ Partial Class BillExecution
 
                 'SELECT
                 .AddRawSQLText("SELECT ")
-                Dim callRecordFNDurb As String
+                Dim callRecordFNCallType As String
                 ' The two sources are summed the opposite way. For the CallRecord table, mission
                 ' funding (account and type both funded) selects a literal 0 and direct funding
                 ' sums the charge. For the list view, mission funding sums and direct funding
@@ -77,7 +77,7 @@ Partial Class BillExecution
                     ' Only rows that carry a reimbursable value are counted.
                     .AddSQLExpression(tblCallRecord.Fn(Schema.CallRecord.Fields.Reimbursable), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Type, True)
+                    callRecordFNCallType = tblCallRecord.Fn(Schema.CallRecord.Fields.Call_Type, True)
                 Else
                     If isAccountFunded AndAlso isTypeFunded Then
                         'Mission Funded
@@ -104,7 +104,7 @@ Partial Class BillExecution
                     ' Only rows that carry a billed charge are counted.
                     .AddSQLExpression(tblCallRecordList.Fn(View.CallRecordList.Fields.CallChargeBilled), " IS NOT ", DBNull.Value)
 
-                    callRecordFNDurb = tblCallRecordList.Fn(View.CallRecordList.Fields.Call_Type, True)
+                    callRecordFNCallType = tblCallRecordList.Fn(View.CallRecordList.Fields.Call_Type, True)
                 End If
 
                 'Look for Special Call Types

@@ -553,12 +553,12 @@ Partial Public Class SwitchSync
             l_SwHuntGroupMemberDT = GetSwitchHuntGroupMember_directoryHuntGroupGUID(l_pilotDirHuntGroupGUID)
             If l_SwHuntGroupMemberDT.Rows.Count > 0 Then
                 'check if member exists?
-                Dim l_membways As Integer
+                Dim l_memberPosition As Integer
                 For Each l_SwHGMRow In l_SwHuntGroupMemberDT.Rows
-                    l_membways = CType(l_SwHGMRow(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)), Integer)
+                    l_memberPosition = CType(l_SwHGMRow(l_ObjSwithcHuntGroupMember.Fn(Common.Schema.SwitchHuntGroupMember.Fields.Position)), Integer)
                     ' Duplicates are detected by position alone. A second device at an existing
                     ' position is refused even if the device differs.
-                    If l_membways = l_HuntGroupPos Then
+                    If l_memberPosition = l_HuntGroupPos Then
                         l_HuntGroupMemberExists = True
                         If importMultiRec Then
                             Return success

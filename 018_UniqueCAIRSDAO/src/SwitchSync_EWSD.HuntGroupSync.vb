@@ -60,7 +60,7 @@ Partial Public Class SwitchSync
 
             Dim objSwitchSync_HuntGroup As New Unique.CAIRS.Common.Schema.SwitchSync_EWSD_HuntGroup
             Dim drSwitchSyncData As DataRow
-            Dim newGyuid As Guid
+            Dim newRowGuid As Guid
 
             'Check 1
             Dim drCairs As DataRow
@@ -113,9 +113,9 @@ Partial Public Class SwitchSync
                         If drFounds.Length > 0 Then matched = True
 
                         If matched = False Then
-                            newGyuid = Guid.NewGuid
+                            newRowGuid = Guid.NewGuid
                             drSwitchSyncData = dtSwitchSyncData.NewRow
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newRowGuid
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = DBNull.Value
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid
@@ -127,9 +127,9 @@ Partial Public Class SwitchSync
                             outOfSyncCount += 1
                         End If
                     Else
-                        newGyuid = Guid.NewGuid
+                        newRowGuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newRowGuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = DBNull.Value
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid
@@ -208,9 +208,9 @@ Partial Public Class SwitchSync
                         End If
 
                         If matched = True Then
-                            newGyuid = Guid.NewGuid
+                            newRowGuid = Guid.NewGuid
                             drSwitchSyncData = dtSwitchSyncData.NewRow
-                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
+                            drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newRowGuid
                             drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                             ' Matched rows are saved too, with Partial True and an empty
                             ' message. Only rows whose numbers differ (Partial False) add to
@@ -237,9 +237,9 @@ Partial Public Class SwitchSync
                         ' three-character element turns 1235551234 into 5551234.
                         LCMD_SD = Mid(LCMD_SD, itemCnt + 1)
 
-                        newGyuid = Guid.NewGuid
+                        newRowGuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newRowGuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         ' Rows that exist only in the switch get Partial False, while rows
                         ' that exist only in CAIRS get DBNull in the first check, so the two
@@ -258,9 +258,9 @@ Partial Public Class SwitchSync
                         itemCnt = Len(element)
                         LCMD_SD = Mid(LCMD_SD, itemCnt + 1)
 
-                        newGyuid = Guid.NewGuid
+                        newRowGuid = Guid.NewGuid
                         drSwitchSyncData = dtSwitchSyncData.NewRow
-                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newGyuid
+                        drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.GUID, False)) = newRowGuid
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.SwitchGUID, False)) = m_SwitchGUID
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.Partial, False)) = False
                         drSwitchSyncData.Item(objSwitchSync_HuntGroup.Fn(SwitchSync_EWSD_HuntGroup.Fields.HGID, False)) = hgid_SD

@@ -449,7 +449,7 @@ Namespace Schema
 
             End Sub
             Private Sub SetPhoneNumberInRelatedRecord(ByVal dbConnection As SqlConnection)
-                Dim basAss As New WorkOrderWorkCenterAssoc
+                Dim workCenterAssoc As New WorkOrderWorkCenterAssoc
                 Dim basAssRels As New WorkOrderRelatedRecords()
 
                 Dim phoneNumb As New View.SetManagementList()
@@ -497,7 +497,7 @@ Namespace Schema
             End Sub
 
             Private Sub SetCircuitNameInRelatedRecord(ByVal dbConnection As SqlConnection)
-                Dim basAss As New WorkOrderWorkCenterAssoc
+                Dim workCenterAssoc As New WorkOrderWorkCenterAssoc
                 Dim basAssRels As New WorkOrderRelatedRecords()
 
                 Dim ckt As New Circuit()
@@ -596,25 +596,25 @@ Namespace Schema
 
             End Sub
             Private Sub SetIsRequiredInTimeFrameFlag(ByVal dbConnection As SqlConnection)
-                Dim basAss As New WorkOrderWorkCenterAssoc
+                Dim workCenterAssoc As New WorkOrderWorkCenterAssoc
                 Dim sql As New Text.StringBuilder
-                Dim isRequiredColumn = basAss.Fn(WorkOrderWorkCenterAssoc.Fields.IsRequiredInWorkFlow)
+                Dim isRequiredColumn = workCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.IsRequiredInWorkFlow)
 
-                sql.Append("UPDATE ").Append(basAss.TableName).Append(" SET ")
+                sql.Append("UPDATE ").Append(workCenterAssoc.TableName).Append(" SET ")
                 ' Rows that already hold 1 are written again with the same value, so rerunning the
                 ' step is harmless.
                 sql.Append(isRequiredColumn).Append(" = 1")
                 sql.Append(" WHERE ")
 
-                sql.Append(basAss.Fn(WorkOrderWorkCenterAssoc.Fields.Time_Frame)).Append(" = 0 ")
+                sql.Append(workCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.Time_Frame)).Append(" = 0 ")
                 sql.Append(" AND ")
-                sql.Append(basAss.Fn(WorkOrderWorkCenterAssoc.Fields.PositionInTimeFrame)).Append(" = 1")
+                sql.Append(workCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.PositionInTimeFrame)).Append(" = 1")
                 sql.Append(" AND ")
                 ' The parentheses are required because AND binds tighter than OR in SQL. Without
                 ' them, every row with status 6 would be flagged whatever its Time_Frame and
                 ' PositionInTimeFrame.
-                sql.Append("( " & basAss.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status))
-                sql.Append(" = 0 OR ").Append(basAss.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status)).Append(" = 6)")
+                sql.Append("( " & workCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status))
+                sql.Append(" = 0 OR ").Append(workCenterAssoc.Fn(WorkOrderWorkCenterAssoc.Fields.Current_Status)).Append(" = 6)")
 
 
                 Dim command As New SqlCommand(sql.ToString(), dbConnection)

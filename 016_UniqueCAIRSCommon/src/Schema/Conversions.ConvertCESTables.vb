@@ -320,11 +320,11 @@ Namespace Schema
                         Exit Sub
                     End If
                 End Using
-                Dim tben As DataTable
+                Dim monitorTable As DataTable
                 ' if the column is already there, then there is nothing to do
                 Using lt As New DDL.Command.LoadTableSchema(args)
-                    tben = lt.Load(mon.TableName)
-                    If tben.Columns.Contains(mon.Fn(CESMonitor.Fields.Computer_Name, False)) Then
+                    monitorTable = lt.Load(mon.TableName)
+                    If monitorTable.Columns.Contains(mon.Fn(CESMonitor.Fields.Computer_Name, False)) Then
                         Exit Sub
                     End If
                 End Using

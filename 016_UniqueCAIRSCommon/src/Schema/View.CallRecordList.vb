@@ -364,7 +364,7 @@ Partial Public Class View
                 Dim org As New OrgData
                 Dim siteTable As New Site
                 Dim switchTable As New Switch
-                Dim billeid As New BilledHistory
+                Dim billedHistoryTable As New BilledHistory
                 Dim call_charge As New BilledAssignmentCallChargeDetail
                 Dim tos As New TypeOfService
                 Dim call_types As New UCE_CallTypes
@@ -385,7 +385,7 @@ Partial Public Class View
                 strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.SwitchGUID), switchTable.TableName, switchTable.Fn(Switch.Fields.GUID)))
                 strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.OrgGUID), org.TableName, org.Fn(OrgData.Fields.GUID)))
                 strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.SiteGUID), siteTable.TableName, siteTable.Fn(Site.Fields.GUID)))
-                strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.BilledHistoryGUID), billeid.TableName, billeid.Fn(BilledHistory.Fields.GUID)))
+                strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.BilledHistoryGUID), billedHistoryTable.TableName, billedHistoryTable.Fn(BilledHistory.Fields.GUID)))
                 strSQL.Append(SQLLeftOuterJoin(callRecordTable.TableName, callRecordTable.Fn(CallRecord.Fields.Call_Type), call_types.TableName, call_types.Fn(UCE_CallTypes.Fields.Call_Type)))
                 ' This join reads call_types columns, so it must stay after the call_types join.
                 ' If it moved earlier, the ON clause would name a table not yet in the FROM.

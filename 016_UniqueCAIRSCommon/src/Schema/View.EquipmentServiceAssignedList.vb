@@ -224,7 +224,7 @@ Namespace Schema
 
       Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
-          Dim eidb As New BilledAssignmentAccounts()
+          Dim assignmentAccounts As New BilledAssignmentAccounts()
           Dim retval As New System.Text.StringBuilder(1024)
           ' The outer select reads from the derived table and repeats the same field list, so the
           ' view exposes exactly the columns of BilledAssignmentAccounts.
@@ -241,15 +241,15 @@ Namespace Schema
           ' d1 < d2 < d3 get numbers 3, 2 and 1, and only the d3 row survives the filter below.
           ' When start dates tie, which row gets number 1 is not determined by this ordering.
           retval.Append("ROW_NUMBER() OVER (PARTITION BY ")
-          retval.Append(eidb.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID))
+          retval.Append(assignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID))
           retval.Append(",")
-          retval.Append(eidb.Fn(BilledAssignmentAccounts.Fields.ChargeType))
+          retval.Append(assignmentAccounts.Fn(BilledAssignmentAccounts.Fields.ChargeType))
           retval.Append(ORDERBY)
-          retval.Append(eidb.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date))
+          retval.Append(assignmentAccounts.Fn(BilledAssignmentAccounts.Fields.Billing_Start_Date))
           retval.Append(" DESC) AS ")
           retval.Append("RowNumber")
           retval.Append(FROM)
-          retval.Append(eidb.TableName)
+          retval.Append(assignmentAccounts.TableName)
           retval.Append(") AS InnerQuery")
           retval.Append(WHERE)
           ' Keeping only RowNumber 1 leaves one row per assignment and charge type. RowNumber
@@ -310,14 +310,14 @@ Namespace Schema
 
       Public ReadOnly Property CreateViewSelectQueryText(databaseType As DBField.EnumDBType) As String Implements IClsDatabaseView.CreateViewSelectQueryText
         Get
-          Dim eidb As New BillingAccount()
-          Dim eiab As New BilledAssignmentAccounts()
+          Dim account As New BillingAccount()
+          Dim assignmentAccounts As New BilledAssignmentAccounts()
           Dim retval As New System.Text.StringBuilder(1500)
           retval.Append(CreateSelectClause(ViewFields, databaseType))
           retval.Append(FROM)
           ' With an inner join, billing accounts that no assignment uses are dropped. An account
           ' linked to several assignments appears once for each assignment.
-          retval.Append(SQLInnerJoin(eidb.TableName, eidb.Fn(BillingAccount.Fields.GUID), eiab.TableName, eiab.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID), True))
+          retval.Append(SQLInnerJoin(account.TableName, account.Fn(BillingAccount.Fields.GUID), assignmentAccounts.TableName, assignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BillingAccountGUID), True))
           Return retval.ToString
         End Get
       End Property
@@ -340,14 +340,14 @@ Namespace Schema
         End Get
       End Property
       Private Function GetFields() As DBFieldCollection
-        Dim eidb As New BillingAccount()
-        Dim eiab As New BilledAssignmentAccounts()
+        Dim account As New BillingAccount()
+        Dim assignmentAccounts As New BilledAssignmentAccounts()
         ' This also writes the cache field directly, so calling it again replaces whatever
         ' ViewFields had already built.
         m_DbFields = New DBFieldCollection
-        m_DbFields.Add(New DBField(eidb.TableName, eidb.Fn(BillingAccount.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
-        m_DbFields.Add(New DBField(eidb.TableName, eidb.Fn(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString, GetType(String)))
-        m_DbFields.Add(New DBField(eiab.TableName, eiab.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), Fields.BilledAssignmentGUID.ToString, GetType(Guid)))
+        m_DbFields.Add(New DBField(account.TableName, account.Fn(BillingAccount.Fields.GUID), Fields.GUID.ToString, GetType(Guid)))
+        m_DbFields.Add(New DBField(account.TableName, account.Fn(BillingAccount.Fields.Account_Number), Fields.Account_Number.ToString, GetType(String)))
+        m_DbFields.Add(New DBField(assignmentAccounts.TableName, assignmentAccounts.Fn(BilledAssignmentAccounts.Fields.BilledAssignmentGUID), Fields.BilledAssignmentGUID.ToString, GetType(Guid)))
         Return m_DbFields
       End Function
       Public ReadOnly Property ViewFieldItem(ByVal whichField As Fields) As DBField
