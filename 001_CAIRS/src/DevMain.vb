@@ -1,6 +1,6 @@
 Public Class DevMain
 
-    Private Sub btnTestAddressForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestAddressForm.Click, Button3.Click
+    Private Sub btnTestAddressForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestAddressForm.Click
 
         Dim frm As New FrmAddressDetails
         frm.Show()

@@ -235,7 +235,7 @@ Public Class FrmAnalytics
     Private Async Function GetAnalyticBundle(progress As IProgress(Of Status)) As Task(Of Analytics)
         Dim model As ModelState = New ModelState("SystemMetadataMain.SELECT.GetAnalyticBundle")
 
-        model.HashTable("CustomerName") = CustomerNameTextBox.Text
+        model.HashTable("CustomerName") = CStr(Invoke(Function() CustomerNameTextBox.Text))
         Dim status = New Status
         Try
             status.Message = "Gathering data..."

@@ -67,7 +67,7 @@ Partial Public Class FrmAutoNumberDetail
         Dim modelDetails = CoreBase.DTO.Transfer.From.DataTable(Of Unique.DTO.Table.AutoNumberSchema.DTOBasic)(amcMaskProperties.DisplayTable)(0)
         ' Kept so that new rows and the duplicate check use the component of this schema.
         m_componentFromType = CType(modelDetails.Component, Unique.DTO.Table.AutoNumberSchema.Component)
-        Dim treeSearchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.AND)
+        Dim treeSearchGroup As New Utilities.Search.Group(Utilities.Search.SearchOperator.OR)
         treeSearchGroup.AddItemToSearch(New Utilities.Search.Item("From_Component", "=", m_componentFromType, DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
         treeSearchGroup.AddItemToSearch(New Utilities.Search.Item("To_Component", "=", m_componentFromType, DbType.Byte, "", Utilities.Search.SimpleSqlFunctionType.None))
 

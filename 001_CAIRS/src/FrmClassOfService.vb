@@ -48,5 +48,6 @@ Public Class FrmClassOfService
         ' The header caption is set again only after a successful save; a failed save returns
         ' early and leaves it as it was.
         TreeController.m_ultraGridControl.Rows.Band.Columns(Unique.CAIRS.Common.Schema.SwitchClassOfService.Fields.Class_Of_Service.ToString).Header.Caption = m_actionSet.CustomCaption
+        Return returnVal
     End Function
 End Class

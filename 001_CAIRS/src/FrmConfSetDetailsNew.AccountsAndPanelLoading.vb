@@ -502,7 +502,7 @@ Partial Public Class FrmConfSetDetailsNew
                 Me.FacilitiesConnectivityControl1.PortGuid = CType(portGUID, Guid)
             End If
         End If
-        Me.MdiContainer.UpdatePortStatus(CType(portGUID, Guid))
+        Me.MdiContainer.UpdatePortStatus(GuidHelper.ObjectToGuid(portGUID))
     End Sub
 
 #Region "Set Device Identifier"

@@ -194,12 +194,12 @@ Public Class FrmDirectoryPublishedOnly
             ' type, work order info and record guid are passed the same way in each one.
             Select Case confType
                 Case SetManagementDerived.ConfigurationType.SpeedDialGroup, SetManagementDerived.ConfigurationType.SpeedDialGroup
-                    Dim actionSet As New Common.ActionSetBase(New Common.Actions.MultilineHuntGroupManagment)
+                    Dim actionSet As New Common.ActionSetBase(New Common.Actions.SpeedDialGroupManagement)
                     Dim frm As New FrmSetManagementNew(p_callBack, actionSet, SwitchGuid, setSwitchType, confType, False)
                     frm.WorkOrderInfo = Me.m_WorkOrderInfoObject
                     Return frm.ShowForm(mainGuid)
                 Case SetManagementDerived.ConfigurationType.MultiLineHuntPrimary
-                    Dim actionSet As New Common.ActionSetBase(New Common.Actions.SpeedDialGroupManagement)
+                    Dim actionSet As New Common.ActionSetBase(New Common.Actions.MultilineHuntGroupManagment)
                     Dim frm As New FrmSetManagementNew(p_callBack, actionSet, SwitchGuid, setSwitchType, confType, False)
                     frm.WorkOrderInfo = Me.m_WorkOrderInfoObject
                     Return frm.ShowForm(mainGuid)

@@ -626,7 +626,7 @@ Inherits CAIRSMenuForm
         fs.Read(by, 0, by.Length)
         fs.Close()
         Dim s As New Unique.Utilities.Serialize
-        Dim ds As DataSet = CType(s.DeserializeBinary(by), DataSet)
+        Dim ds As DataSet = CType(s.DeserializeBinary(by, New Unique.Utilities.AllowedTypesBinder(GetType(DataSet))), DataSet)
         Return ds
     End Function
     Private Sub WriteDSToPlainXML(ByVal ds As DataSet, ByVal p_fileName As String)

@@ -324,7 +324,7 @@ Partial Public Class Frm_SwitchSyncProjectMain
         End Using
 
         Dim se As Serialize = New Serialize()
-        Dim loadedData As DataTable = DirectCast(se.DeserializeBinary(fileBytes), DataTable)
+        Dim loadedData As DataTable = DirectCast(se.DeserializeBinary(fileBytes, New AllowedTypesBinder(GetType(DataTable))), DataTable)
 
         Dim guidStr As Object = CType(Me.FrmDetailsValueInModelState("DataSet"), DataSet).Tables(0).Rows(0)(Fields.GUID.ToString())
         For x As Integer = 0 To loadedData.Rows.Count - 1

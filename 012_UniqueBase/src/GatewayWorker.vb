@@ -29,6 +29,7 @@ Friend NotInheritable Class GatewayWorker
     End Function
     Private Shared Function DoQueryWork_ResolveSearchCriteria(ByVal search() As Byte) As ISearchCriteria
         Dim ser As New Serialization.Formatters.Binary.BinaryFormatter
+        ser.Binder = New AllowedTypesBinder(GetType(ISearchCriteria), GetType(Group), GetType(Item), GetType(DAOCore.DAODataCommand.SortItem), GetType(DAOCore.DAODataCommand.ISelectField))
         If search IsNot Nothing Then
             Using ms As New IO.MemoryStream(search)
                 Return DirectCast(ser.Deserialize(ms), ISearchCriteria)

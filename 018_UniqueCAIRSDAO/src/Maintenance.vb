@@ -1847,6 +1847,7 @@ Public Class Maintenance
     Private Sub Do_IsSubscriberAuthorized(ByVal p_modelState As Utilities.ModelState)
         Dim strPassword As String
         strPassword = p_modelState.HashTable(SubscriberMain.Fields.Password.ToString).ToString
+        Dim strUserName As String = p_modelState.HashTable(SubscriberMain.Fields.User_Name.ToString).ToString
 
         Dim dbHelper As DAOHelper
         dbHelper = New DAOHelper
@@ -1856,6 +1857,8 @@ Public Class Maintenance
 
         daoHelperCommandBuilder.AddRawSQLText("SELECT COUNT(*) FROM SubscriberMain WHERE ")
         daoHelperCommandBuilder.AddSQLExpression(SubscriberMain.Fields.Password.ToString, "=", strPassword, DbType.String)
+        daoHelperCommandBuilder.AddRawSQLText(" AND ")
+        daoHelperCommandBuilder.AddSQLExpression(SubscriberMain.Fields.User_Name.ToString, "=", strUserName, DbType.String)
         Dim numberOfRows As Integer = 0
 
         Using sqlExecutor As DbCommand = daoHelperCommandBuilder.BuildDbCommand(True)
@@ -1928,7 +1931,9 @@ Public Class Maintenance
 
         Dim strPword As String
         strPword = p_modelState.HashTable(SubscriberMain.Fields.Password.ToString).ToString
-        Dim pwdSearch As New Utilities.Search.Item(schSub.Fn(SubscriberMain.Fields.Password), "=", strPword, DbType.String)
+        Dim pwdSearch As New Utilities.Search.Group(Utilities.Search.SearchOperator.And)
+        pwdSearch.AddItemToSearch(New Utilities.Search.Item(schSub.Fn(SubscriberMain.Fields.Password), "=", strPword, DbType.String))
+        pwdSearch.AddItemToSearch(New Utilities.Search.Item(schSub.Fn(SubscriberMain.Fields.User_Name), "=", p_modelState.HashTable(SubscriberMain.Fields.User_Name.ToString).ToString, DbType.String))
 
         dt = DoSelectWithoutDisplay(schSub.TableName, pwdSearch, True, Nothing, 0, "*")
 

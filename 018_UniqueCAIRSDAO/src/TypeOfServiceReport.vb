@@ -48,6 +48,10 @@ Public Class TypeOfServiceReport
         Dim OrderBy As String = ""
         If modelState.HashTable.Item("OrderByClause") IsNot Nothing Then
             OrderBy = modelState.HashTable.Item("OrderByClause").ToString
+            'Only accept a plain order by clause of column names
+            If Not System.Text.RegularExpressions.Regex.IsMatch(OrderBy, "^\s*order\s+by\s+[\w\.\[\]]+(\s+(asc|desc))?(\s*,\s*[\w\.\[\]]+(\s+(asc|desc))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                OrderBy = ""
+            End If
         End If
         Dim ds As New DataSet
 
@@ -97,8 +101,10 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.GUID, True) & " = " & esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.BilledHistoryGUID))
             c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & ba.Fn(Schema.BillingAccount.Fields.GUID, True) & " = " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID, True))
             c.AddRawSQLText(" INNER JOIN " & tos.TableName & " ON " & tos.Fn(Schema.TypeOfService.Fields.GUID, True) & " = " & esa.Fn(Common.Schema.View.EquipmentServiceAssignedList.Fields.TypeOfServiceGUID))
-            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.GUID, True) & " in (" & billedHistoryStringList & ")")
-            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.GUID, True) & " in (" & accountStringList & ")")
+            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.GUID, True))
+            AddGuidInList(c, "BilledHistoryGUID", billedHistoryStringList)
+            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.GUID, True))
+            AddGuidInList(c, "BillingAccountGUID", accountStringList)
             c.AddRawSQLText(" GROUP BY ")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.Account_Number, True) & ",")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.GUID, True) & ",")
@@ -122,8 +128,10 @@ Public Class TypeOfServiceReport
             c.AddRawSQLText(" INNER JOIN " & bh.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.GUID, True) & " = " & callRecords.Fn(Common.Schema.View.CallRecordList.Fields.BilledHistoryGUID))
             c.AddRawSQLText(" INNER JOIN " & ba.TableName & " ON " & bh.Fn(Schema.BilledHistory.Fields.BillingAccountGUID) & " = " & ba.Fn(Schema.BillingAccount.Fields.GUID, True))
             c.AddRawSQLText(" INNER JOIN " & tos.TableName & " ON " & tos.Fn(Schema.TypeOfService.Fields.GUID, True) & " = " & callRecords.Fn(Common.Schema.View.CallRecordList.Fields.FunctionalityGUID))
-            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.GUID, True) & " in (" & billedHistoryStringList & ")")
-            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.GUID, True) & " in (" & accountStringList & ")")
+            c.AddRawSQLText(" Where " & bh.Fn(Schema.BilledHistory.Fields.GUID, True))
+            AddGuidInList(c, "CallBilledHistoryGUID", billedHistoryStringList)
+            c.AddRawSQLText(" AND " & ba.Fn(Schema.BillingAccount.Fields.GUID, True))
+            AddGuidInList(c, "CallBillingAccountGUID", accountStringList)
             c.AddRawSQLText(" GROUP BY ")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.Account_Number, True) & ",")
             c.AddRawSQLText(ba.Fn(Schema.BillingAccount.Fields.GUID, True) & ",")
@@ -145,6 +153,22 @@ Public Class TypeOfServiceReport
             Return c.BuildDbCommand(True)
         End With
     End Function
+
+    ''' <summary>
+    ''' Writes " in (@name0, @name1, ...)" with one Guid parameter for each entry of the comma
+    ''' separated list, such as "'guid1','guid2'"; the quotes around an entry are dropped, and
+    ''' the entry NULL becomes a null parameter, which matches no row.
+    ''' </summary>
+    Private Shared Sub AddGuidInList(ByVal c As DAOHelper.DAOCommandBuilder, ByVal parameterName As String, ByVal guidList As String)
+        Dim entries() As String = guidList.Split(","c)
+        c.AddRawSQLText(" in (")
+        For index As Integer = 0 To entries.Length - 1
+            Dim entry As String = entries(index).Trim.Trim("'"c).Trim
+            If index > 0 Then c.AddRawSQLText(", ")
+            c.AddSQLParameter(parameterName & index, If(String.Equals(entry, "NULL", StringComparison.OrdinalIgnoreCase), CObj(DBNull.Value), New Guid(entry)), DbType.Guid)
+        Next
+        c.AddRawSQLText(")")
+    End Sub
 
 #End Region
 

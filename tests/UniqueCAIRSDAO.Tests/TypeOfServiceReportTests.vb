@@ -69,4 +69,24 @@ Public Class TypeOfServiceReportTests
         Dim row As DataRow = DirectCast(ms.HashTable("DataSet"), DataSet).Tables("TypeServiceSummary").Rows.Cast(Of DataRow).Single
         Assert.Equal(20D, CDec(row("Charge")))
     End Sub
+
+    <Fact>
+    Public Sub SummaryOfTwoBillsTakesBothGuidListsAndTheClientsOrder()
+        Dim bill1 As Guid = Guid.NewGuid, bill2 As Guid = Guid.NewGuid, account1 As Guid = Guid.NewGuid, account2 As Guid = Guid.NewGuid, tos As Guid = Guid.NewGuid
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BillingAccount (GUID, Account_Number, Account_Type) VALUES ('" & account1.ToString & "', 'A-3', 1), ('" & account2.ToString & "', 'A-4', 1)")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO BilledHistory (GUID, BillingAccountGUID, Bill_From_Date) VALUES ('" & bill1.ToString & "', '" & account1.ToString & "', '2024-03-01'), ('" & bill2.ToString & "', '" & account2.ToString & "', '2024-03-01')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO TypeOfService (GUID, Type_Of_Service_Name, Type_Of_Service_ID, Description) VALUES ('" & tos.ToString & "', 'Data', 'D1', 'Data service')")
+        DaoTestDatabase.Execute(m_db.ConnectionString, "INSERT INTO EquipmentServiceBilledOneTime (GUID, EquipmentServiceAssignedItemGUID, BilledHistoryGUID, One_Time_Charge, TypeOfServiceGUID) VALUES (NEWID(), NEWID(), '" & bill1.ToString & "', 3, '" & tos.ToString & "'), (NEWID(), NEWID(), '" & bill2.ToString & "', 7, '" & tos.ToString & "')")
+
+        Dim group As New Search.Group(Search.SearchOperator.AND)
+        group.AddItemToSearch(New Search.Item("BilledHistoryGUID", "=", "'" & bill1.ToString & "','" & bill2.ToString & "'", DbType.String, "", Search.SimpleSqlFunctionType.None))
+        group.AddItemToSearch(New Search.Item("Account_Number", "=", "'" & account1.ToString & "','" & account2.ToString & "'", DbType.String, "", Search.SimpleSqlFunctionType.None))
+        Dim ms As New ModelState("TypeOfServiceReport.LIST")
+        ms.HashTable("SearchController_SearchGroup") = group
+        ms.HashTable("OrderByClause") = "ORDER BY Charge DESC"
+        WinServiceController.TransferControl(ms, True, False)
+
+        Dim rows = DirectCast(ms.HashTable("DataSet"), DataSet).Tables("TypeServiceSummary").Rows.Cast(Of DataRow).ToList
+        Assert.Equal({"A-4", "A-3"}, rows.Select(Function(r) CStr(r("Account_Number"))).ToArray)
+    End Sub
 End Class

@@ -129,7 +129,10 @@ Namespace UICore.ClientUpdate
                         WriteToEventLog("Software download complete starting installation")
 
                         Dim uploadedFile As New FileInfo(fileInfo.Info.FullName)
-                        If uploadedFile.Extension.ToLower() = ".zip" Then
+                        If uploadedFile.Length <> updateInfo.UpdateFileSize Then
+                            WriteToEventLog("Software download size did not match the size of the update with file path of '" & fileInfo.Info.FullName & "'")
+                            Return False
+                        ElseIf uploadedFile.Extension.ToLower() = ".zip" Then
                             PerformZipUpdate(fileInfo.Info.FullName)
                             Return True
                         ElseIf uploadedFile.Extension.ToLower = ".msi" Then
@@ -221,6 +224,10 @@ Namespace UICore.ClientUpdate
                 UpdateModelState.HashTable.Remove("UpdateKeys_UpdateBytes")
             Loop
 
+            retVal.Info.Refresh()
+            If retVal.Info.Length <> updateFileSize Then
+                Throw New Exception("Update failed because the downloaded CairsClientUpdate program does not have the size of the program on the server. Looking in '" & retVal.Info.FullName & "'")
+            End If
             Return retVal.Info.FullName
             End Using
 
