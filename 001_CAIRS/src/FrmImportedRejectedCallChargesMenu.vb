@@ -99,10 +99,10 @@ Public Class FrmImportedRejectedCallChargesMenu
             ' Any view other than unbilled is resolved against the billed schema.
             If m_lastViewLoaded = MenuViews.UnbilledRejectedImportedCharges Then
                 Dim schemaEnhancedUnbilledVendor As New Unique.CAIRS.Common.Display.Keys.DynamicEnhancedUnbilledVendorRejectedCallCharges.DisplayList
-                Return schemaEnhancedUnbilledVendor.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.DynamicEnhancedUnbilledVendorRejectedBase.Fields.CompanyName)
+                Return schemaEnhancedUnbilledVendor.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.DynamicEnhancedUnbilledVendorRejectedBase.Fields.Directory_Number)
             Else
                 Dim schemaEnhancedUnbilledVendor As New Unique.CAIRS.Common.Display.Keys.DynamicEnhancedBilledVendorCallChargeRejected.DisplayList
-                Return schemaEnhancedUnbilledVendor.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.DynamicEnhancedBilledVendorCallChargeRejected.Fields.CellPhoneNumber)
+                Return schemaEnhancedUnbilledVendor.SchemaRef.Fn(Unique.CAIRS.Common.Schema.View.DynamicEnhancedBilledVendorCallChargeRejected.Fields.Directory_Number)
             End If
         Else    'Not using Customer Codes
             If m_lastViewLoaded = MenuViews.UnbilledRejectedImportedCharges Then

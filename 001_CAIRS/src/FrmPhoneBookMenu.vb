@@ -143,9 +143,10 @@ Partial Public Class FrmPhoneBookMenu
 
     ''' <summary>
     ''' Grouping by a column is not done here; any grouping request reloads the form through
-    ''' InitForm, and the column name is ignored.
+    ''' InitForm, with the column name as the last view loaded.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(columnName As String)
+        m_lastViewLoaded = columnName
         InitForm()
     End Sub
 

@@ -99,8 +99,8 @@ Public Class FrmRequestSchedule
     End Sub
 
     Private Sub treeController_DataLoaded(ByVal sender As Object, ByVal e As ControlUtilities.GridTreeController.UniqueGridTreeController.DataLoadedEventArgs)
-        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.Start_Date.ToString).Format = "MM/dd/yyyy hh:mm:ss"
-        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.EndDate.ToString).Format = "MM/dd/yyyy hh:mm:ss"
+        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.Start_Date.ToString).Format = "MM/dd/yyyy hh:mm:ss tt"
+        TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.EndDate.ToString).Format = "MM/dd/yyyy hh:mm:ss tt"
         TreeController.UltraGridRef.DisplayLayout.Bands(0).Columns(SetMainScriptHistory.Fields.EndDate.ToString).Style = Infragistics.Win.UltraWinGrid.ColumnStyle.DateTime
         ' MinValue is captured once per data load, so the earliest allowed end date is the time of
         ' that load, not the time of editing.

@@ -731,13 +731,13 @@ Public Class FrmWorkFlowDetail
             parentGuid = CType(e.rowManagerForNewRow.ParentRowManager.RelatedDataRow("GUID"), System.Guid)
             e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowTemplateFields.Fields.WorkFlowTemplateGuid.ToString(), parentGuid)
 
-            UpdatePositionFieldForNewRow(WorkFlowTemplateFields.Fields.Position.ToString(), e.rowManagerForNewRow)
+            UpdatePositionFieldForNewRow(m_treeTemplates, WorkFlowTemplateFields.Fields.Position.ToString(), e.rowManagerForNewRow)
 
         ElseIf e.uniqueBand Is m_bandTemplateComponent Then
             parentGuid = CType(e.rowManagerForNewRow.ParentRowManager.RelatedDataRow("GUID"), System.Guid)
             e.rowManagerForNewRow.UpdateFieldIfFound(WorkFlowTemplateDataComponents.Fields.WorkFlowTemplateGuid.ToString(), parentGuid)
 
-            UpdatePositionFieldForNewRow(WorkFlowTemplateDataComponents.Fields.Sort_Order.ToString(), e.rowManagerForNewRow)
+            UpdatePositionFieldForNewRow(m_treeTemplates, WorkFlowTemplateDataComponents.Fields.Sort_Order.ToString(), e.rowManagerForNewRow)
         End If
     End Sub
 
@@ -865,7 +865,7 @@ Public Class FrmWorkFlowDetail
 
                 'Update the position
                 Dim fnPosition As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.PositionInTimeFrame)
-                UpdatePositionFieldForNewRow(fnPosition, e.rowManagerForNewRow)
+                UpdatePositionFieldForNewRow(m_treeWorkFlow, fnPosition, e.rowManagerForNewRow)
 
                 'Updates the required flag
                 Dim FnRequeire As String = schWorkCenter.Fn(WorkFlowWorkCenterAssociation.Fields.NecessaryforClosure, False)
@@ -885,7 +885,7 @@ Public Class FrmWorkFlowDetail
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnEnabled, False)
 
                 Dim fnPosition As String = schComponent.Fn(WorkFlowComponentAssociation.Fields.Position)
-                UpdatePositionFieldForNewRow(fnPosition, e.rowManagerForNewRow)
+                UpdatePositionFieldForNewRow(m_treeWorkFlow, fnPosition, e.rowManagerForNewRow)
 
 
             ElseIf e.uniqueBand Is m_bandWorkFlowFields Then
@@ -899,7 +899,7 @@ Public Class FrmWorkFlowDetail
                 e.rowManagerForNewRow.UpdateFieldIfFound(fnEnabled, False)
 
                 Dim fnPosition As String = schFields.Fn(WorkFlowFieldAssociation.Fields.Position)
-                UpdatePositionFieldForNewRow(fnPosition, e.rowManagerForNewRow)
+                UpdatePositionFieldForNewRow(m_treeWorkFlow, fnPosition, e.rowManagerForNewRow)
 
 
             ElseIf e.uniqueBand Is m_treeWorkFlow.PrimaryBand Then
@@ -1001,7 +1001,7 @@ Public Class FrmWorkFlowDetail
     ''' index 3 after a null gets 4, and index 0 gets 1. Gaps left by earlier deletes carry forward
     ''' until the siblings are renumbered.
     ''' </summary>
-    Private Sub UpdatePositionFieldForNewRow(ByVal fnPosition As String, ByVal rowManagerForNewRow As UniqueRowManager)
+    Private Sub UpdatePositionFieldForNewRow(ByVal tree As UniqueGridTreeController, ByVal fnPosition As String, ByVal rowManagerForNewRow As UniqueRowManager)
         'Add code to deal with updating the position field
         'loop through the parent collection
         Dim parentCollection As Infragistics.Win.UltraWinDataSource.UltraDataRowsCollection = rowManagerForNewRow.RelatedUltraDataRow.ParentCollection
@@ -1011,7 +1011,7 @@ Public Class FrmWorkFlowDetail
         'Only update based on prior row
         If indexCurrentRow > 0 Then
             'Find the olber row
-            Dim priorRowManager As UniqueRowManager = m_treeWorkCenter.GetRowManager(parentCollection(indexCurrentRow - 1))
+            Dim priorRowManager As UniqueRowManager = tree.GetRowManager(parentCollection(indexCurrentRow - 1))
             Dim maxPosVal As Object = priorRowManager.RelatedDataRow(fnPosition)
             If maxPosVal Is System.DBNull.Value Then
                 maxPos = indexCurrentRow

@@ -13,14 +13,14 @@ Public Class SystemByteToPasswordDataFilter
     Public Function Convert(ByVal args As Infragistics.Win.EditorDataFilterConvertArgs) As [Object] Implements Infragistics.Win.IEditorDataFilter.Convert
 
         Select Case args.Direction
-            Case Infragistics.Win.ConversionDirection.DisplayToEditor
+            Case Infragistics.Win.ConversionDirection.EditorToDisplay
                 args.Handled = True
                 If Not (CObj(args.Value).GetType.ToString.Equals(GetType(DBNull).ToString)) Then
                     If String.IsNullOrEmpty(args?.Value?.ToString()) Then
                         m_value = Nothing
                         Return ""
                     Else
-                        ' Keeps the real value so that the EditorToDisplay direction returns it
+                        ' Keeps the real value so that the DisplayToEditor direction returns it
                         ' instead of the asterisks.
                         m_value = args.Value
                         ' Always nine asterisks, so the length of the stored value is never shown.
@@ -30,9 +30,9 @@ Public Class SystemByteToPasswordDataFilter
                     m_value = Nothing
                     Return ""
                 End If
-            Case Infragistics.Win.ConversionDirection.EditorToDisplay
+            Case Infragistics.Win.ConversionDirection.DisplayToEditor
                 args.Handled = True
-                ' Returns the value kept by the last DisplayToEditor conversion, or Nothing if
+                ' Returns the value kept by the last EditorToDisplay conversion, or Nothing if
                 ' that value was DBNull or empty.
                 Return m_value
             Case Else

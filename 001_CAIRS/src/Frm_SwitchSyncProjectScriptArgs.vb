@@ -113,9 +113,9 @@ Public Class Frm_SwitchSyncProjectScriptArgs
         'Pass in the desired data to be saved
         modelState.HashTable.Add("DataSet", ds)
 
-        ' The whole DataSet goes to the save, unchanged rows included. True is returned whatever
-        ' TransferControl reports, and an exception skips AcceptChanges.
-        WinController.TransferControl(modelState)
+        ' The whole DataSet goes to the save, unchanged rows included. A failed save returns False
+        ' and skips AcceptChanges, so the edits stay pending.
+        If Not WinController.TransferControl(modelState) Then Return False
         ' This must follow the transfer, since clearing row states first would hand the save no
         ' pending changes. Afterwards SaveDetails_NeedToSave returns False until the next edit.
         ds.AcceptChanges()

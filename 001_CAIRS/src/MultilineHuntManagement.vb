@@ -309,7 +309,8 @@ Public Class MultilineHuntManagement
             DisplayMessage.Show("Unable to delete this multiline hunt group it is missing information")
             Return False
         End If
-        ' Only records of an already stored set are deleted. A new set is refused.
+        ' Only records of an already stored set are deleted. A new set has none, so there is
+        ' nothing to delete.
         If Not Me.confSet.IsNew Then
             'Describe the deletion of the hunt group.
             If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
@@ -327,9 +328,6 @@ Public Class MultilineHuntManagement
             If Me.confType = Unique.CAIRS.Common.Schema.SetManagementDerived.ConfigurationType.MultiLineHuntPrimary Then
                 WinController.TransferControl(Me.PilotMs)
             End If
-        Else
-            DisplayMessage.Show("Unable to delete this multiline hunt group while it contains members")
-            Return False
         End If
         Return True
     End Function

@@ -69,6 +69,13 @@ Public Class SimpleDropdown
 
 
         Me.Owner = owner
+        ' The owner's grid and the column of its active cell are the ones whose typing filters
+        ' the list; the key-up handler is attached to that grid once.
+        If _uGrid Is Nothing AndAlso _keyUpDelegate IsNot Nothing Then
+            _uGrid = TryCast(owner.Control, UltraGrid)
+            If _uGrid IsNot Nothing Then AddHandler _uGrid.KeyUp, _keyUpDelegate
+        End If
+        If _uGrid IsNot Nothing AndAlso _uGrid.ActiveCell IsNot Nothing Then _column = _uGrid.ActiveCell.Column
 
     End Sub
 

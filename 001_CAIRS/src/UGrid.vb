@@ -239,7 +239,7 @@ Public Class UGrid
         ' Quotes are doubled for the filter literal, so O'Brien becomes 'O''Brien'.
         Dim searchValue As String = valueArr(1).Replace("'", "''")
         If valueArr(0).Trim = String.Empty Then 'no operator specified; substring search
-            Return String.Format("LIKE '%{0}%'", searchValue.Replace("[", "[[]"))
+            Return String.Format("LIKE '%{0}%'", searchValue.Replace("[", "[[]").Replace("*", "[*]").Replace("%", "[%]"))
         Else 'an explicit operator is specified
             ' Any operator character produces equality; the character itself is not used.
             Return String.Format("= '{0}'", searchValue)
@@ -257,9 +257,9 @@ Public Class UGrid
 
             If Regex.IsMatch(val.Trim, searchPattern) Then
                 Dim match As Match = Regex.Match(val.Trim, searchPattern)
-                ' Add throws ArgumentException if the field was already added, either by an
-                ' earlier field term or by a preceding free-text word.
-                dictReturn.Add(match.Groups("fieldName").Value, String.Format("{0}{1}{2}", match.Groups("operator").Value, Convert.ToChar(7), match.Groups("value").Value))
+                ' A field term replaces what an earlier field term or a preceding free-text word
+                ' set for that field.
+                dictReturn(match.Groups("fieldName").Value) = String.Format("{0}{1}{2}", match.Groups("operator").Value, Convert.ToChar(7), match.Groups("value").Value)
             ElseIf val = String.Empty Then
                 'Do nothing
             Else

@@ -630,7 +630,7 @@ Public Class clsWorkOrder
         For Each wc As clsWorkCenter In WorkCenterList
             If wc.TimeFrame = tf Then
                 If wc.WorkCenterStatus <> WorkOrderMain.CurrentStatus.Skipped Then
-                    SetWorkCenterStatus(wc.ControlKeyGUID, WorkOrderMain.CurrentStatus.Skipped)
+                    SetWorkCenterStatus(wc.ControlKeyGUID, WorkOrderMain.CurrentStatus.Pending)
                 End If
             End If
         Next

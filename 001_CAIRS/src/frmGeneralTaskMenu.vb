@@ -73,6 +73,7 @@ Public Class frmGeneralTaskMenu
     ''' views. Every other view uses the default task list.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(columnName As String)
+        m_lastViewLoaded = columnName
         Select Case columnName
             Case CustomViewList.OpenOrders, CustomViewList.AllOrders
                 InitForm("GeneralTask.LIST.ByOrder")
@@ -114,7 +115,7 @@ Public Class frmGeneralTaskMenu
 
             Case CustomViewList.OpenNotes
                 Dim view = (New Unique.CAIRS.Common.Display.Keys.GeneralTaskNotes.DisplayMenuList).SchemaRef
-                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskNoteList.Fields.gtId, False), True))
+                search.AddItemToSearch(Unique.Utilities.Search.Item.NewIsNullSearch(view.Fn(Unique.CAIRS.Common.Schema.View.GeneralTaskNoteList.Fields.Close_Date, False), True))
             Case CustomViewList.AllNotes
 
             Case Else

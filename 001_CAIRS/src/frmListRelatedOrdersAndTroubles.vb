@@ -112,7 +112,7 @@ Public Class frmListRelatedOrdersAndTroubles
             Exit Sub
         End If
 
-        Dim rowGuidObject As Object = activeRow.Cells(SetManagementList.Fields.Address_Guid.ToString).Value
+        Dim rowGuidObject As Object = activeRow.Cells(RelatedOrdersAndTroubles.Fields.Guid.ToString).Value
         Dim rowGuid As Guid = DirectCast(IIf(rowGuidObject Is Nothing, New Guid, rowGuidObject), Guid)
 
         EditRecord_DoEdit(rowGuid)

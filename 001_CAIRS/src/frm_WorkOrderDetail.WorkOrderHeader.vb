@@ -285,8 +285,8 @@ Partial Public Class frm_WorkOrderDetail
 
         amcWorkOrder1.TheGrid.UpdateData()
 
-        ' When the header record fails (an invalid due date), no callback runs and
-        ' m_WorkOrderHeaderIsDirty stays set, yet the function still returns True.
+        ' When the header record fails (an invalid due date), no callback runs,
+        ' m_WorkOrderHeaderIsDirty stays set and the function returns False.
         If UpdateheaderRecord() Then
             'Call the CallBack
             Dim modelState As New ModelState("WorkOrderMain.UPDATE.HEADERONLY")
@@ -315,7 +315,7 @@ Partial Public Class frm_WorkOrderDetail
             m_parentForm.CallBackEnd(adjModelState)
             m_WorkOrderHeaderIsDirty = False
         Else
-            Return True
+            Return False
         End If
 
         Return True

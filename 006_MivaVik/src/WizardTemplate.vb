@@ -149,11 +149,11 @@ Imports System.Windows.Forms.Design
             Return m_lStartItem
         End Get
         Set(ByVal value As Integer)
-            ' The value is clamped to 0..Pages.Count, and it also moves the current page. With 3
-            ' pages, 7 is stored as 3.
+            ' The value is clamped to 0..Pages.Count - 1, and it also moves the current page. With 3
+            ' pages, 7 is stored as 2.
             m_lStartItem = value
             If m_lStartItem >= Pages.Count Then
-                m_lStartItem = Pages.Count
+                m_lStartItem = Math.Max(Pages.Count - 1, 0)
             ElseIf m_lStartItem < 0 Then
                 m_lStartItem = 0
             End If
@@ -218,9 +218,9 @@ Imports System.Windows.Forms.Design
 
     Public Sub GotoPage(ByVal Index As Integer)
         Try
-            ' An index outside 0..Pages.Count leaves the current page unchanged. The exception is
+            ' An index outside 0..Pages.Count - 1 leaves the current page unchanged. The exception is
             ' caught below, so callers see no error.
-            If Index < 0 Or Index > Me.Pages.Count Then
+            If Index < 0 Or Index >= Me.Pages.Count Then
                 Throw New Exception("No panel with that index exists!")
             End If
             m_lCurrentItem = Index

@@ -21,7 +21,7 @@ Public MustInherit Class BusinessBase(Of BO As {BusinessBase(Of BO), IBusinessBa
 
 	''' <summary>
 	''' Passing True lets the constructor be non-public, so a business class can hide New and still
-	''' be built here. That constructor runs the full setup in New below.
+	''' be built here. That constructor adds the rules in New below, but checks no insert right.
 	''' </summary>
 	Public Shared Function Template() As BO
 		Return CType(Activator.CreateInstance(GetType(BO), True), BO)
@@ -59,8 +59,8 @@ Public MustInherit Class BusinessBase(Of BO As {BusinessBase(Of BO), IBusinessBa
 
 
 	''' <summary>
-	''' Every concrete class must override this. New calls it, so the base version makes any
-	''' construction fail.
+	''' Every concrete class must override this. Create calls it, so the base version makes any
+	''' Create fail.
 	''' </summary>
 	Protected Overridable Sub CreateObject(ByVal search As ISearchCriteria)
 		Throw New InvalidOperationException("Create not implemented")
@@ -258,15 +258,14 @@ Public MustInherit Class BusinessBase(Of BO As {BusinessBase(Of BO), IBusinessBa
 
 
 	''' <summary>
-	''' Throws SecurityException when the current user may not insert, so even building a template
-	''' needs insert rights.
+	''' Checks no insert right and loads no defaults: the gateway builds instances here for fetches
+	''' too, so the insert check and CreateObject are left to Create.
 	''' </summary>
 	Public Sub New()
 		CType(Me, BO).IsNew = True
 		Me.AddValidation()
 		Me.AddSecurity()
 		Me.AddBusinessRules()
-		Me.CreateObj()
 	End Sub
 
 	#Region "  Classmethods for Business Actions "

@@ -122,7 +122,7 @@ Public Class BusinessBaseTests
     Public Sub CreatingWithoutInsertRightThrows()
         Person.AllowInsert = False
         Try
-            Assert.Throws(Of System.Security.SecurityException)(Function() New Person())
+            Assert.Throws(Of System.Security.SecurityException)(Function() Person.Create())
         Finally
             Person.AllowInsert = True
         End Try

@@ -121,11 +121,11 @@ Public Class UserSessionTests
     End Sub
 
     <Fact>
-    Public Sub MissingCreatePermissionStopsConstruction()
+    Public Sub MissingCreatePermissionStopsCreate()
         LogIn("Order.Read")
         Order.ActionClass = "Order"
         Try
-            Assert.Throws(Of SecurityException)(Function() New Order())
+            Assert.Throws(Of SecurityException)(Function() Order.Create())
         Finally
             Order.ActionClass = String.Empty
         End Try

@@ -64,4 +64,18 @@ Public Class WizardTemplateTests
             Assert.False(Button(wiz, "btnCancel").Enabled)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StartItemIndexPastTheLastPage_StartsOnTheLastPage()
+        Using form As New Form()
+            Dim first As New WizardPage With {.HeaderCaption = "First"}
+            Dim last As New WizardPage With {.HeaderCaption = "Last"}
+            Dim wiz As WizardTemplate = Wizard(form, first, last)
+
+            wiz.StartItemIndex = 5
+
+            Assert.Same(last, wiz.CurrentPage)
+            Assert.True(last.Visible)
+        End Using
+    End Sub
 End Class

@@ -24,6 +24,7 @@ Public Class CAIRSMenuTreeForm
     ''' <summary>The form's grid, for the forms that reach it under this name.</summary>
     Protected m_grdList As GridControl
     Private m_currentListActionKey As String
+    Private m_viewGrouped As String
 
     Public Sub New()
         Me.New(Nothing, Nothing)
@@ -219,7 +220,8 @@ Public Class CAIRSMenuTreeForm
 
     ''' <summary>A view loads the list again when it needs another list action, else groups the rows.</summary>
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
-        Dim previous As String = m_lastViewLoaded
+        Dim previous As String = m_viewGrouped
+        m_viewGrouped = columnName
         m_lastViewLoaded = columnName
         Dim listKey As String = DetermineListActionForView()
         If m_treeController Is Nothing OrElse listKey <> m_currentListActionKey OrElse (previous = mc_BasicViewKey) <> (columnName = mc_BasicViewKey) OrElse (previous = mc_DefaultCustomGroupByViewName) <> (columnName = mc_DefaultCustomGroupByViewName) Then

@@ -36,13 +36,10 @@ Friend Class WebIdentitySessionMemoryCache : Implements ISessionCache
             session = TryGetSessionByUserName(userName)
             If session IsNot Nothing Then Return session
         End If
-        ' A new dictionary is stored under the last resolved name only when isCertificateUser has
-        ' a value. With Nothing it is returned without being stored, so values written to it are
-        ' not kept.
+        ' A new dictionary is stored under the last resolved name, so values written to it are
+        ' kept.
         session = New Dictionary(Of String, Object)
-        If isCertificateUser.HasValue Then
-            Me.Cache(userName) = session
-        End If
+        Me.Cache(userName) = session
         Return session
     End Function
     Private Function TryGetSessionByUserName(ByVal userName As String) As Dictionary(Of String, Object)

@@ -18,6 +18,7 @@ Public Class SolrRecordCollection
     Private Const NAME As String = "name"
     Private Const ID As String = "id"
     Private Const QUERY As String = "query"
+    Private Const UPDATE As String = "update"
     Private m_xmlDoc As Xml.XmlDocument
 
     Public ReadOnly Property XmlDocument As Xml.XmlDocument
@@ -28,11 +29,12 @@ Public Class SolrRecordCollection
     End Property
 
     ''' <summary>
-    ''' An XmlDocument takes a single root element, so a document with records (an add root) can't
-    ''' also hold deletes (a second, delete root).
+    ''' The add and delete elements go inside one update root, so a document can hold both records
+    ''' and deletes.
     ''' </summary>
     Private Sub ConstructXmlDocument()
         m_xmlDoc = New Xml.XmlDocument
+        m_xmlDoc.AppendChild(m_xmlDoc.CreateElement(SolrRecordCollection.UPDATE))
         ConstructAdd()
         ConstructDelete()
     End Sub
@@ -40,7 +42,7 @@ Public Class SolrRecordCollection
     Private Sub ConstructAdd()
         If Records IsNot Nothing Then
             Dim ndAdd As Xml.XmlElement = m_xmlDoc.CreateElement(SolrRecordCollection.PostType.add.ToString)
-            m_xmlDoc.AppendChild(ndAdd)
+            m_xmlDoc.DocumentElement.AppendChild(ndAdd)
             For Each rcd As SolrRecord In Records
                 Dim ndDoc As Xml.XmlElement = m_xmlDoc.CreateElement(SolrRecordCollection.DOC)
                 ndAdd.AppendChild(ndDoc)
@@ -64,7 +66,7 @@ Public Class SolrRecordCollection
 
     Private Sub ConstructDelete()
         ' The delete element is attached only if it got children, so empty or missing delete lists
-        ' add no root.
+        ' add no delete element.
         Dim ndDelete As Xml.XmlElement = m_xmlDoc.CreateElement(SolrRecordCollection.PostType.delete.ToString)
         If DeleteByGUID IsNot Nothing Then
             For Each delGuid As Guid In DeleteByGUID
@@ -82,7 +84,7 @@ Public Class SolrRecordCollection
             Next
         End If
         If ndDelete.HasChildNodes Then
-            m_xmlDoc.AppendChild(ndDelete)
+            m_xmlDoc.DocumentElement.AppendChild(ndDelete)
         End If
     End Sub
 

@@ -1,9 +1,9 @@
 Namespace RichDocument
 Public class DocumentModel
-    Implements IDocumentModel,IParentElement
+    Implements IDocumentModel,IBlockContainter,IParentElement
     
     #Region "Document Model Items"
-    Public ReadOnly Property Blocks As IList(Of IBlockModel) Implements IDocumentModel.Blocks
+    Public ReadOnly Property Blocks As IList(Of IBlockModel) Implements IDocumentModel.Blocks, IBlockContainter.Blocks
         Get
             Return m_blocks
         End Get

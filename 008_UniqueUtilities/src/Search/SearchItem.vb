@@ -356,7 +356,13 @@ Namespace Search
     Dim dbFieldDataTypeIsAString As Boolean = Me.ParameterDataType = System.Data.DbType.String OrElse Me.ParameterDataType = System.Data.DbType.StringFixedLength OrElse Me.ParameterDataType = System.Data.DbType.Guid
     ' The value is written into the text through ToString, so dates and numbers take the current
     ' culture's format.
-    If ParameterValue Is DBNull.Value Then
+    If Not String.IsNullOrEmpty(CompareToFieldNameInView) Then
+      ' A compare-field item has no value; the field is compared with the compare-to field, and with
+      ' AlsoCheckNullForCompareFieldSearch two nulls also match, as DAOCommandBuilder writes it.
+      Dim compareText As String = ADOMod.SQLCompareFieldExpr(FieldName, CompareToFieldNameInView, TableName, Me.SearchOperator, CompareToFieldTableName)
+      If AlsoCheckNullForCompareFieldSearch Then compareText = $"({compareText} OR ({ADOMod.SQLFn(FieldName, TableName)} IS NULL AND {ADOMod.SQLFn(CompareToFieldNameInView, CompareToFieldTableName)} IS NULL))"
+      Return compareText
+    ElseIf ParameterValue Is DBNull.Value Then
       ' DBNull becomes the word NULL with the string flag off, for use with the IS and IS NOT
       ' operators.
       Return ADOMod.SQLExpr(FieldName, "NULL", False, Me.SearchOperator, False, "", True)

@@ -170,7 +170,7 @@ Public NotInheritable Class Gateway
         Dim ser As New Serialize
         Dim searchBytes() As Byte = ser.SerializeBinary(search)
         Dim gwe As GatewayEntrySoap = GetSoapClient()
-        Dim response() As Byte = gwe.List(GetType(LO).Assembly.GetName.Name, GetType(LO).FullName, searchBytes)
+        Dim response() As Byte = gwe.PagedList(GetType(LO).Assembly.GetName.Name, GetType(LO).FullName, searchBytes, pageNumber, pageSize)
         Return DirectCast(ser.DeserializeBinary(response), LO)
     End Function
 #End Region

@@ -43,6 +43,7 @@ Namespace Schema
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Elapsed_Time.ToString(), False, GetType(Double), , , , , , ""))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Status.ToString(), False, GetType(String), 100, , , , , ""))
             m_DbFields.Add(New Utilities.DBField(TableName, Fields.Error_Message.ToString(), False, GetType(String), , , , , , ""))
+            m_DbFields.Add(New Utilities.DBField(TableName, Fields.Deleted.ToString(), False, GetType(Boolean), , , , , , ""))
 
             GetFields = m_DbFields
 

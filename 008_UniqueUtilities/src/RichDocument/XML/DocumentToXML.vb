@@ -116,9 +116,8 @@ Public Class DocumentToXML
         If String.IsNullOrEmpty(modelText.Foreground) = False Then Writer.WriteAttributeString(XMLAttribute.ForeColor, modelText.Foreground.ToString)
         If String.IsNullOrEmpty(modelText.Background) = False Then Writer.WriteAttributeString(XMLAttribute.BackColor, modelText.Background.ToString)
         If String.IsNullOrEmpty(modelText.FontFamilyName) = False Then Writer.WriteAttributeString(XMLAttribute.fontfamily, modelText.FontFamilyName.ToString)
-        ' Written in the current culture's number format, and read back by CDbl, which also uses
-        ' the current culture.
-        If modelText.FontSize.HasValue Then Writer.WriteAttributeString(XMLAttribute.fontsize, modelText.FontSize.Value.ToString)
+        ' Written in the invariant number format, which XMLToDocument reads back whatever the culture.
+        If modelText.FontSize.HasValue Then Writer.WriteAttributeString(XMLAttribute.fontsize, modelText.FontSize.Value.ToString(Globalization.CultureInfo.InvariantCulture))
         Writer.WriteString(modelText.Text)
         Writer.WriteEndElement()
     End Sub

@@ -88,8 +88,11 @@ Public Class XMLToDocument
                 Case XMLAttribute.fontfamily
                     model.FontFamilyName = reader.Value
                 Case XMLAttribute.fontsize
-                    ' CDbl throws on a non-numeric value.
-                    model.FontSize = CDbl(reader.Value)
+                    ' Read in the invariant format the writer uses; a size an older file wrote in the
+                    ' current culture's format is read by CDbl, which throws on a non-numeric value.
+                    Dim fontSize As Double
+                    If Double.TryParse(reader.Value, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, fontSize) = False Then fontSize = CDbl(reader.Value)
+                    model.FontSize = fontSize
                 Case Else:
                     ' Unknown attributes are ignored in normal runs and throw only under a
                     ' debugger.

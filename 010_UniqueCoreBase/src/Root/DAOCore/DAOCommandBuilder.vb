@@ -210,6 +210,7 @@ Friend Class DAOCommandBuilder
         m_sqlBuilder = New StringBuilder(sqlText)
         m_clnParameters = New List(Of Unique.Utilities.Search.Item)
         m_hstParameters = New Hashtable(New Unique.Utilities.ColInsensitiveComp)
+        m_sqlHelper = New DAOSqlHelper(m_sqlBuilder)
     End Sub
     Public Function AddSQLExpression(ByVal fieldName As String, ByVal operator_ As String, ByVal parameterValue As Object, _
             ByVal parameterDataType As System.Data.DbType) As Integer? Implements ICommandBuilderBase.AddSQLExpression

@@ -102,7 +102,7 @@ Namespace Helper.Accounting.SummaryTree
           Return Common.Schema.View.CallRecordList.Fields.Called_Number.ToString
 
         Case CustomViews.ViewGreatestDuration
-          Return Common.Schema.View.CallRecordList.Fields.Cost.ToString
+          Return Common.Schema.View.CallRecordList.Fields.Call_Duration.ToString
 
         Case CustomViews.CustomView
           ' The Custom View is actually returned and set when the custom criteria dialog is closed.
