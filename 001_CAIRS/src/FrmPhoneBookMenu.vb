@@ -143,10 +143,9 @@ Partial Public Class FrmPhoneBookMenu
 
     ''' <summary>
     ''' Grouping by a column is not done here; any grouping request reloads the form through
-    ''' InitForm, with the column name as the last view loaded.
+    ''' InitForm, and the column name is ignored.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(columnName As String)
-        m_lastViewLoaded = columnName
         InitForm()
     End Sub
 

@@ -141,7 +141,6 @@ Public Class FrmSubscriberMenu
     End Sub
 
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
-        m_lastViewLoaded = columnName
         Select Case columnName
             Case mc_SpAccessRequest
                 InitForm("Subscribers.LIST.SpAccessRequest")

@@ -93,11 +93,10 @@ Partial Public Class FrmUserCertificateMenu
     End Sub
 
     ''' <summary>
-    ''' columnName becomes the last view loaded, which alone decides the layout. New Users, Revoked
+    ''' columnName is not used. The layout depends only on the last view loaded. New Users, Revoked
     ''' Users and any other view get the default layout.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
-        m_lastViewLoaded = columnName
         Select Case Me.m_lastViewLoaded
             Case "Users with Profiles"
                 InitForm("UserCertificate.LIST.WithProfile")

@@ -98,7 +98,6 @@ Public Class FrmUserMenu
     End Class
 
     Protected Overrides Sub DoViewGrouping(ByVal columnName As String)
-        m_lastViewLoaded = columnName
         ' Disabled Users, New Users and any unknown view share the plain "Users.LIST" layout; they
         ' differ only by the filter built in LoadTreeData_AddModelStateKeys.
         Select Case m_lastViewLoaded

@@ -73,7 +73,6 @@ Public Class frmGeneralTaskMenu
     ''' views. Every other view uses the default task list.
     ''' </summary>
     Protected Overrides Sub DoViewGrouping(columnName As String)
-        m_lastViewLoaded = columnName
         Select Case columnName
             Case CustomViewList.OpenOrders, CustomViewList.AllOrders
                 InitForm("GeneralTask.LIST.ByOrder")

@@ -277,6 +277,15 @@ Public Class CAIRSMenuListForm
         MyBase.DoViewGrouping(columnName)
     End Sub
 
+    ''' <summary>
+    ''' The chosen view is recorded before the form groups or loads for it: forms that pick their
+    ''' list and search by m_lastViewLoaded read it in their own DoViewGrouping.
+    ''' </summary>
+    Public Overrides Sub ChangeView(ByVal viewKey As String)
+        m_lastViewLoaded = viewKey
+        MyBase.ChangeView(viewKey)
+    End Sub
+
 #End Region
 
 #Region "Actions"
