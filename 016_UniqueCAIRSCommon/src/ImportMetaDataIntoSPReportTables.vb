@@ -89,7 +89,8 @@ Public Class ImportMetaDataIntoSPReportTables
         SetDatabaseTypeBool(params.ConnectionStringSQL)
 
         ' Both ReportDetail and ReportDetailTables must hold rows for the update path to run. If
-        ' either is empty, every report in reportList is inserted again into both tables.
+        ' either is empty, every report in reportList is inserted into ReportDetail (unless it has
+        ' a row there already) and its tables into ReportDetailTables.
         If MetaDataExists(db) Then
             ' Only Sets, Circuits and Cells are refreshed here. Their ReportDetailTables rows are
             ' left as they are, so a change to GetTables output reaches existing databases only
@@ -105,9 +106,11 @@ Public Class ImportMetaDataIntoSPReportTables
         Else
             ' ImportMetaDataForReportDetail must run before ImportMetaDataForReportDetailTables,
             ' because the table rows are keyed by the GUID that GetReportDetailGUID reads back
-            ' from the ReportDetail row just inserted.
+            ' from the report's ReportDetail row (just inserted, or there already).
             For Each report As String In reportList
-                ImportMetaDataForReportDetail(report, db)
+                If db.FirstOrDefault(Of Guid)(GetGUIDQuery(report)) = Guid.Empty Then
+                    ImportMetaDataForReportDetail(report, db)
+                End If
                 ImportMetaDataForReportDetailTables(report, db)
             Next
         End If

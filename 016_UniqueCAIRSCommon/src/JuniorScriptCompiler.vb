@@ -274,11 +274,14 @@ Public Class JuniorScriptCompiler
                             ' TRIGGER line itself is never written to the output.
                             If match1 Then Exit Select
 
-                            'not a match, move past the trigger
-                            codeLine += 1
-                            Do Until lineKind = LineType.Trigger
-                                lineKind = GetLineType(lines(codeLine))
+                            'not a match, move past the trigger's section up to its END line, allowing
+                            'for nested triggers (to the last line when no END follows)
+                            Dim depth As Integer = 0
+                            Do Until depth = -1 OrElse codeLine = lines.GetUpperBound(0)
                                 codeLine += 1
+                                lineKind = GetLineType(lines(codeLine))
+                                If lineKind = LineType.Trigger Then depth += 1
+                                If lineKind = LineType.EndTrigger Then depth -= 1
                             Loop
 
                     End Select

@@ -123,6 +123,7 @@ namespace Unique.CAIRS.MetaSync
         protected SyncItemBase(DTOBasic metadataMainRecord)
         {
             mmItem = metadataMainRecord;
+            _jsonObject = Builder.DeserializeObject<T>(mmItem.JSONStandard);
         }
 
         internal string JsonStandard

@@ -130,10 +130,10 @@ Public Class EquipmentAndServiceBySafetyStock
 
    Public Function GetAllActions(ByVal includeSubActions As Boolean) As System.Collections.Hashtable Implements CoreBase.ActionBase.IActionClass.GetAllActions
       Dim allActions As New System.Collections.Hashtable
-      ' The two modes do not overlap. With sub-actions, only the three report lists are returned;
-      ' without them, only the basic set. A caller wanting both must call twice and merge the
-      ' results.
+      ' The basic set is returned in both modes. With sub-actions, the three report lists are
+      ' added to it.
       If includeSubActions Then
+         AddBasic.AddBasicActionsToHashTable(allActions, Me, includeSubActions)
          AddBasic.AddActionToHashTable(allActions, ListBelowLowSafetyStockLevel, Execute.Client, Execute.Server, Execute.WebService)
          AddBasic.AddActionToHashTable(allActions, ListBelowMediumSafetyStockLevel, Execute.Client, Execute.Server, Execute.WebService)
          AddBasic.AddActionToHashTable(allActions, ListByTotalAvailable, Execute.Client, Execute.Server, Execute.WebService)

@@ -56,9 +56,9 @@ Namespace Schema
 
             m_DbFields.Add(New DBField(TableName, Fields.BuildingGUID.ToString, True, GetType(Guid), , DbFieldDefault.NewGuidValue, p_fieldDescription:="The building that relates to this Emergency Response Location."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Emergency_Location_Floor.ToString, False, GetType(String), 50, DbFieldDefault.NewGuidValue, p_fieldDescription:="The floor."))
+            m_DbFields.Add(New DBField(TableName, Fields.Emergency_Location_Floor.ToString, False, GetType(String), 50, DbFieldDefault.None, p_fieldDescription:="The floor."))
 
-            m_DbFields.Add(New DBField(TableName, Fields.Emergency_Location_Room.ToString, False, GetType(String), 200, DbFieldDefault.NewGuidValue, p_fieldDescription:="The room."))
+            m_DbFields.Add(New DBField(TableName, Fields.Emergency_Location_Room.ToString, False, GetType(String), 200, DbFieldDefault.None, p_fieldDescription:="The room."))
 
             Return m_DbFields
         End Function

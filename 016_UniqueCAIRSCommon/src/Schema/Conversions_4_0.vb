@@ -131,13 +131,14 @@ Partial Public Class Conversions
                 If Not DropOldFieldsTable(params.DBConnection, conTrans) Then
                     Throw New Exception("Can't delete old work flow field table.")
                 End If
+                conTrans.Commit()
             Catch ex As Exception
                 ' The original error is kept as InnerException.
                 Throw New Exception("Failed to convert", ex)
             Finally
-                conTrans.Commit()
+                ' A transaction not committed by then is rolled back here.
+                conTrans.Dispose()
             End Try
-            conTrans.Dispose()
         End Sub
 
         Private Function DropOldFieldsTable(ByVal dbConn As SqlConnection, ByVal conTrans As SqlTransaction) As Boolean

@@ -353,7 +353,7 @@ Namespace Schema
 		End Property
 
 		Public Sub CreateTableConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateTableConstraints
-			CreateUNIQUEConstraint(dsNew.Tables([TableName]), Fn(Fields.DisplayKey), Fn(Fields.StandardFieldName))
+			CreateUNIQUEConstraint(dsNew.Tables([TableName]), Fn(Fields.DisplayKey), Fn(Fields.StandardFieldName), Fn(Fields.ProfileGUID))
 		End Sub
 
 		Public Sub CreateForeignKeyConstraints(ByVal dsNew As DataSet) Implements IClsDatabaseSchema.CreateForeignKeyConstraints

@@ -82,8 +82,8 @@ Namespace Schema
             m_DbFields = New DBFieldCollection
             ' GUID has no default, unlike the two link columns below.
             m_DbFields.Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid)))
-            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=NumberPlanMain.GUIDRelationship(), p_fieldDescription:=""))
-            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.SiteGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Site.GUIDRelationship(Nothing, False), p_fieldDescription:=""))
+            m_DbFields.Add(New DBField(TableName, Fields.SwitchGUID.ToString, True, GetType(System.Guid), p_fieldDefaultValue:=DbFieldDefault.Zeros, p_schemaRelationship:=Switch.GUIDRelationship(Nothing), p_fieldDescription:=""))
             Return m_DbFields
         End Function
 

@@ -359,7 +359,7 @@ Namespace Schema
       With m_DbFields
         .Add(New DBField(TableName, Fields.GUID.ToString, True, GetType(System.Guid), , DbFieldDefault.NewID))
         .Add(New DBField(TableName, Fields.UserGUID.ToString, True, GetType(System.Guid), , , UserLookup.GUIDRelationship))
-        .Add(New DBField(TableName, Fields.OrgGUID.ToString, True, GetType(System.Guid), , , Site.GUIDRelationship(, False), , , "Identifies the Org to associate to the user."))
+        .Add(New DBField(TableName, Fields.OrgGUID.ToString, True, GetType(System.Guid), , , OrgData.GUIDRelationship(), , , "Identifies the Org to associate to the user."))
       End With
       Return m_DbFields
     End Function

@@ -335,10 +335,10 @@ Partial Public Class View
 
             m_DbFields = New DBFieldCollection
 
-            ' Rows are grouped per item GUID and Billed_Date is taken with Min. EquipmentServiceItemLastBilledList
+            ' Rows are grouped per item GUID and Billed_Date is taken with Max. EquipmentServiceItemLastBilledList
             ' joins on this GUID and compares its billed dates against this date.
             m_DbFields.Add(New DBField(tblEquipmentServiceAssignedItem.TableName, tblEquipmentServiceAssignedItem.Fn(EquipmentServiceAssignedItem.Fields.GUID), Fields.GUID.ToString, GetType(System.Guid), Nothing, DBField.SqlAggregateType.GroupBy))
-            m_DbFields.Add(New DBField(tblBilledHistoryTable.TableName, tblBilledHistoryTable.Fn(BilledHistory.Fields.Billed_Date), Fields.Last_Run_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Min))
+            m_DbFields.Add(New DBField(tblBilledHistoryTable.TableName, tblBilledHistoryTable.Fn(BilledHistory.Fields.Billed_Date), Fields.Last_Run_Date.ToString, GetType(System.DateTime), Nothing, DBField.SqlAggregateType.Max))
 
             Return m_DbFields
 

@@ -238,7 +238,7 @@ WHERE {15} = {16}
 
 					' {11} and {14} use unqualified column names because they are prefixed with
 					' the MainChild alias in the template. The two WHERE values are written as
-					' byte literals, so only menu-to-report associations of the document group are
+					' byte literals, so only menu-to-report associations are
 					' listed.
 					Return String.Format(query,
 												  View.CreateSelectClause(Me.ViewFields, databaseType),

@@ -6,13 +6,13 @@ using Unique.CoreBase.DTO;
 namespace Unique.DTO.Table.FrameworkDisplayHiddenFieldProfile
 {
 	/// <summary>
-	/// The composite key is DisplayKey plus StandardFieldName; ProfileGUID is outside it, so
-	/// identity rests on that pair alone.
+	/// The composite key is DisplayKey, StandardFieldName and ProfileGUID, so each profile keeps
+	/// its own row for a field.
 	/// </summary>
 	[Serializable]
 	[TableOrView("FrameworkDisplayHiddenFieldProfile")]
 	[NPoco.TableName("FrameworkDisplayHiddenFieldProfile")]
-	[NPoco.PrimaryKey("DisplayKey,StandardFieldName")]
+	[NPoco.PrimaryKey("DisplayKey,StandardFieldName,ProfileGUID")]
 	[NPoco.ExplicitColumns]
 	public class DTOBasic : IDTOBase
 	{
@@ -27,6 +27,7 @@ namespace Unique.DTO.Table.FrameworkDisplayHiddenFieldProfile
 		[NPoco.Column("StandardFieldName")]
 		public string StandardFieldName { get; set; }
 
+		[PrimaryKey]
 		[Column("ProfileGUID")]
 		[NPoco.Column("ProfileGUID")]
 		public Guid ProfileGUID { get; set; }

@@ -117,8 +117,8 @@ Namespace Helpers.DAOCore.VendorMediaImport.Template
 
         Public Sub ValidateTemplateSettings()
             TemplateValidationHelper.Validate(Me.Template)
-            ' Only the Excel media type is checked for a delimiter here.
-            If Me.MediaType = DTO.Table.VendorMediaImportTemplate.MediaType.XLSX Then
+            ' Only the delimited file media type is checked for a delimiter here.
+            If Me.MediaType = DTO.Table.VendorMediaImportTemplate.MediaType.Delimited_File Then
                 If Me.Delimiter = String.Empty Then
                     Throw New UniqueException("The import template requires a delimiter, but there is no delimiter selected.  Template name = " & Me.Template.TemplateName)
                 End If

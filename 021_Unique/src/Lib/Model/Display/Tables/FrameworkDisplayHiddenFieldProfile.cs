@@ -5,7 +5,7 @@ namespace Unique.Lib.Model.Display
 {
     [Serializable]
     [TableName("FrameworkDisplayHiddenFieldProfile")]
-    [PrimaryKey("DisplayKey,StandardFieldName", AutoIncrement = false)]
+    [PrimaryKey("DisplayKey,StandardFieldName,ProfileGUID", AutoIncrement = false)]
     [ExplicitColumns]
     [DisplayModel]
     public class FrameworkDisplayHiddenFieldProfile : CairsDBRecord<FrameworkDisplayHiddenFieldProfile>
