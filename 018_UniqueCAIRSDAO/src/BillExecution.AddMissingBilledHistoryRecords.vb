@@ -293,6 +293,9 @@ Optional ByVal posParentBASGuid As Integer = -1) As Boolean
 			MyBase.DoUpdateWithoutDisplay(dtTempAssoc, Nothing)
 
 		Catch ex As Exception
+			' The billed row saved above has no association now: it is removed again.
+			drNewBilled.Delete()
+			MyBase.DoUpdateWithoutDisplay(drNewBilled.Table, Nothing)
 			' Duplicates are detected by the text of the database error message. Any other
 			' failure is wrapped and rethrown, which ends the loop in the caller, so the rows
 			' after it are not processed.

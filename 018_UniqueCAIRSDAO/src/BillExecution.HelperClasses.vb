@@ -486,7 +486,7 @@ Partial Friend Class BillExecution
 
         Public Property LineThickness() As Single?
             Get
-                Dim additional As String = m_schOverlay.Fn(Schema.BillOverlay.Fields.line_length)
+                Dim additional As String = m_schOverlay.Fn(Schema.BillOverlay.Fields.Line_Thickness)
                 If m_drBillOverlay.IsNull(additional) Then
                     Return Nothing
                 Else
@@ -495,7 +495,7 @@ Partial Friend Class BillExecution
                 End If
             End Get
             Set(ByVal Value As Single?)
-                Dim additional As String = m_schOverlay.Fn(Schema.BillOverlay.Fields.line_length)
+                Dim additional As String = m_schOverlay.Fn(Schema.BillOverlay.Fields.Line_Thickness)
                 If Value.HasValue Then
                     m_drBillOverlay(additional) = Value
                 Else

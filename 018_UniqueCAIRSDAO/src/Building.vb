@@ -248,7 +248,7 @@ Public Class Building
                                        , ByVal p_daoHelper As DAOHelper) As Boolean
         Dim trmDao As New Terminal
         For Each terminalGuid As Guid In lstTerminals
-            If trmDao.CrossTerminalInUse(terminalGuid, p_daoHelper) Then
+            If trmDao.TerminalFrameInUse(terminalGuid, p_daoHelper) Then
                 Return True
             End If
         Next

@@ -497,7 +497,7 @@ Public Class CairsNetSolrUtility
       ' This runs after the two dih placeholders are replaced, so only ${parent.field}
       ' references remain. The part before the last dot names an open ancestor reader, and the
       ' part after it names a column of that reader's current row.
-      For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(strQuery, "\$\{(.+)\.(.+)\}")
+      For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(strQuery, "\$\{([^}]+)\.([^}]+)\}")
         Dim parentEntity As String = m.Groups(1).Value
         Dim fieldName As String = m.Groups(2).Value
         Dim fieldExpr As String = m.Groups(0).Value

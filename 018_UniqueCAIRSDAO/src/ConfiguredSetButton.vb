@@ -586,7 +586,6 @@ Public Class ConfiguredSetButton
                 modState2.HashTable.Add("GUID", btn("GUID"))
                 setBtnDao.ProcessRequest(modState2, m_UserPrivs)
                 Dim setButtonDTO As DataRow = modState2.GetValueFromHash(Of DataSet)("DataSet").Tables(0).Rows(0)
-                setBtnDs.Tables(0).ImportRow(setButtonDTO)
                 setButtonDTO.AcceptChanges()
                 newRow = setButtonDTO
             Else
@@ -595,6 +594,9 @@ Public Class ConfiguredSetButton
             InsertButton(btn, newRow)
             If btn.RowState = DataRowState.Added Then
                 setBtnDs.Tables(0).Rows.Add(newRow)
+            Else
+                ' As in ProcessNumber, the edited row is imported with its state, so it is saved as an update.
+                setBtnDs.Tables(0).ImportRow(newRow)
             End If
         Next
 

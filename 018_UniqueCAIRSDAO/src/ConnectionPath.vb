@@ -378,8 +378,8 @@ Public Class ConnectionPath
 		For Each pathRangeDataRow As DataRow In pathRangeDataSet.Tables(0).Rows
 			For Each column As DataColumn In dtMain.Columns
 				' Null template columns leave each path's own value in place, so only
-				' filled-in fields are spread across the range.
-				If Not drMain.IsNull(column) Then
+				' filled-in fields are spread across the range; each path keeps its own GUID and number.
+				If Not drMain.IsNull(column) AndAlso column.ColumnName <> schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid, False) AndAlso column.ColumnName <> schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False) Then
 					pathRangeDataRow(column.ColumnName) = drMain(column)
 				End If
 			Next
@@ -436,10 +436,10 @@ Public Class ConnectionPath
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid, False))) = Guid.NewGuid()
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.ConnectionGroupGUID, False))) = connectionGroupGuid
 				newRow((schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False))) = i
-				' Template values are copied after the key columns, so any non-null key column
-				' in the template row replaces the value set above.
+				' Template values are copied after the key columns; the template's own GUID and
+				' number are skipped, so each new path keeps the ones set above.
 				For Each column As DataColumn In dtMain.Columns
-					If Not drMain.IsNull(column) Then
+					If Not drMain.IsNull(column) AndAlso column.ColumnName <> schConnectionPath.Fn(Schema.ConnectionPath.Fields.Guid, False) AndAlso column.ColumnName <> schConnectionPath.Fn(Schema.ConnectionPath.Fields.Path_Number, False) Then
 						newRow(column.ColumnName) = drMain(column)
 					End If
 				Next

@@ -314,7 +314,7 @@ Public Class DistributedEventServerSideManager
 		IsStopConsumer = True
 		' Every waiting session is released with Shutdown. IsStopConsumer is set before the
 		' consumer is pulsed, so the consumer loop exits after its current pass.
-		DoWakeUp(SessionEventStateLookup.Keys, DistributedEvents.ReturnType.Shutdown)
+		DoWakeUp(SessionEventStateLookup.Keys.ToList(), DistributedEvents.ReturnType.Shutdown)
 		DoWakeUpConsumer()
 	End Sub
 

@@ -309,17 +309,17 @@ Public Class ImportDependencyQuery
     While orderByList.EndsWith(",")
       orderByList = orderByList.Substring(0, orderByList.Length - 1)
     End While
-    ' For Building5 with both a ConnectionName and a Site filter, the WHERE text is replaced by
-    ' two IN subqueries. They restrict Connection1 by connection group name and Building5 by the
-    ' terminal's site.
+    ' For Building5 with both a ConnectionName and a Site filter, the WHERE text starts with two
+    ' IN subqueries, the other filters between them. They restrict Connection1 by connection group
+    ' name and Building5 by the terminal's site.
     If actionField = Common.Schema.ConnectionMultiple.Fields.Building5.ToString AndAlso Not (hstDepFilter Is Nothing) AndAlso hstDepFilter.Contains(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString) AndAlso hstDepFilter.Contains(Common.Schema.Site.Fields.Site.ToString) Then
       filterValues = " WHERE " & Common.Schema.ConnectionMultiple.Fields.Connection1.ToString & " IN (SELECT " & New Common.Schema.ConnectionPath().Fn(Common.Schema.ConnectionPath.Fields.Connection1, True) & _
         " FROM ConnectionGroup,ConnectionPath WHERE " & New Common.Schema.ConnectionGroup().Fn(Common.Schema.ConnectionGroup.Fields.GUID, True) & "=" & New Common.Schema.ConnectionPath().Fn(Common.Schema.ConnectionPath.Fields.ConnectionGroupGUID, True) & _
-        " AND " & Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString & "='" & hstDepFilter(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString).ToString.Replace("'", "''") & filterValues & "')"
+        " AND " & Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString & "='" & hstDepFilter(Common.Schema.ConnectionGroup.Fields.ConnectionName.ToString).ToString.Replace("'", "''") & "')" & filterValues
       filterValues &= " AND " & Common.Schema.ConnectionMultiple.Fields.Building5.ToString & " IN (SELECT " & New Common.Schema.Terminal().Fn(Common.Schema.Terminal.Fields.GUID, True) & _
         " FROM Terminal,Building,Site WHERE " & New Common.Schema.Terminal().Fn(Common.Schema.Terminal.Fields.BuildingGUID, True) & "=" & New Common.Schema.Building().Fn(Common.Schema.Building.Fields.GUID, True) & _
         " AND " & New Common.Schema.Building().Fn(Common.Schema.Building.Fields.SiteGUID, True) & "=" & New Common.Schema.Site().Fn(Common.Schema.Site.Fields.GUID, True) & _
-        " AND " & Common.Schema.Site.Fields.Site.ToString & "='" & hstDepFilter(Common.Schema.Site.Fields.Site.ToString).ToString.Replace("'", "''") & filterValues & "')"
+        " AND " & Common.Schema.Site.Fields.Site.ToString & "='" & hstDepFilter(Common.Schema.Site.Fields.Site.ToString).ToString.Replace("'", "''") & "')"
     Else
       ' When GetQuery_JoinPairs returns Nothing, no WHERE exists yet. The leading " AND " is
       ' dropped and WHERE is added.

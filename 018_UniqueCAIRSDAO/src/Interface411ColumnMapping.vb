@@ -95,7 +95,7 @@ Public Class Interface411ColumnMapping
 
         Dim dbCommand As DbCommand = DeleteInterface411_Column_Map_Command(h, Interface411GUID)
 
-        Dim affectedObjectCount As Integer = h.DB.ExecuteNonQuery(dbCommand)
+        Dim affectedObjectCount As Integer = h.DB.ExecuteNonQuery(dbCommand, Transaction)
     End Sub
 
     Private Function DeleteInterface411_Column_Map_Command(ByVal doHelper As DAOHelper, ByVal Interface411GUID As Guid) As DbCommand
@@ -172,17 +172,19 @@ Public Class Interface411ColumnMapping
 
         Dim dbCommand As DbCommand = b.BuildDbCommand
 
-        h.DB.ExecuteNonQuery(dbCommand)
+        h.DB.ExecuteNonQuery(dbCommand, Transaction)
     End Sub
 
      ''' <summary>
      ''' This replaces the saved rows rather than merging with them. The old rows are deleted first,
-     ''' then each grid row is inserted by its own command. Without a grid table the interface is
-     ''' left with no mappings.
+     ''' then each grid row is inserted by its own command, all in one transaction, so a failed
+     ''' insert keeps the old rows. Without a grid table the interface is left with no mappings.
      ''' </summary>
      Protected Overrides Sub DoUpdate(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim recordGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
 
+        InitializeConnectionAndTransaction()
+        Try
         'delete all existing records of this interface
         DeleteInterface411_Column_Map(recordGuid)
 
@@ -219,6 +221,15 @@ Public Class Interface411ColumnMapping
                 InsertInterface411_Column_Map(Guid.NewGuid, recordGuid, dRow.Item(sch_Nena_Index).ToString, dRow.Item(sch_Table_Name).ToString, dRow.Item(sch_Field_Name).ToString, dRow.Item(sch_Cust_Name).ToString)
             Next
         End If
+        Transaction.Commit()
+        Catch
+            Transaction.Rollback()
+            Throw
+        Finally
+            Connection.Close()
+            Transaction = Nothing
+            Connection = Nothing
+        End Try
 
     End Sub
 

@@ -142,7 +142,7 @@ Private Shared Function Settings() As DAOBaseHelper
 
         Dim dbCommand As DbCommand = DeleteInterface911_Column_Map_Command(h, Interface911GUID)
 
-        Dim affectedObjectCount As Integer = h.DB.ExecuteNonQuery(dbCommand)
+        Dim affectedObjectCount As Integer = h.DB.ExecuteNonQuery(dbCommand, Transaction)
     End Sub
 
     Private Function DeleteInterface911_Column_Map_Command(ByVal doHelper As DAOHelper, ByVal Interface911GUID As Guid) As DbCommand
@@ -259,17 +259,20 @@ Private Shared Function Settings() As DAOBaseHelper
 
         Dim dbCommand As DbCommand = b.BuildDbCommand()
 
-        h.DB.ExecuteNonQuery(dbCommand)
+        h.DB.ExecuteNonQuery(dbCommand, Transaction)
     End Sub
 
     ''' <summary>
     ''' This replaces the saved rows rather than merging with them. All saved rows are deleted, then
-    ''' each row of Interface_911_Custom_Table is inserted by its own command. Only that table name
-    ''' is looked up, and without it the interface keeps no mappings.
+    ''' each row of Interface_911_Custom_Table is inserted by its own command, all in one
+    ''' transaction, so a failed insert keeps the old rows. Only that table name is looked up, and
+    ''' without it the interface keeps no mappings.
     ''' </summary>
     Protected Overrides Sub DoUpdate(ByVal p_modelState As Unique.Utilities.ModelState)
         Dim recordGuid As Guid = GuidHelper.ObjectToGuid(p_modelState.HashTable("GUID"))
 
+        InitializeConnectionAndTransaction()
+        Try
         'delete all existing records of this interface
         DeleteInterface911_Column_Map(recordGuid)
 
@@ -309,8 +312,8 @@ Private Shared Function Settings() As DAOBaseHelper
         If Not customTable Is Nothing Then
             For Each dRow In customTable.Rows
                 ' Each row must have the ten schema-named columns. DataRow.Item throws
-                ' ArgumentException for a missing one, and by then the old rows are already
-                ' deleted.
+                ' ArgumentException for a missing one, and the old rows' delete is then rolled
+                ' back.
                 InsertInterface911_Column_Map(recordGuid, _
                                               dRow.Item(sch_Nena_Index).ToString, _
                                               dRow.Item(sch_Table_Name).ToString, _
@@ -324,6 +327,15 @@ Private Shared Function Settings() As DAOBaseHelper
                                               dRow.Item(sch_Set_Value).ToString)
             Next
         End If
+        Transaction.Commit()
+        Catch
+            Transaction.Rollback()
+            Throw
+        Finally
+            Connection.Close()
+            Transaction = Nothing
+            Connection = Nothing
+        End Try
     End Sub
 
 End Class

@@ -22,7 +22,7 @@ Public Class OfficeHuntGroupMember : Inherits Unique.CAIRS.DAO.DAOBase
         Dim result As New DAOBaseHelper("Office Hunt Group Member", DAOBaseHelper.Options.None)
         result.PrimarySortField = Common.Schema.OfficeHuntGroupMember.Fields.Number.ToString
         result.ParentGuidFieldName = Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString
-        result.PrimaryKeyName = Common.Schema.OfficeHuntGroupMember.Fields.OfficeHuntGroupGUID.ToString
+        result.PrimaryKeyName = Common.Schema.OfficeHuntGroupMember.Fields.GUID.ToString
         result.SourceSchema = New Common.Schema.OfficeHuntGroupMember
         With result.Actions
             .SelectKey = "OfficeHuntGroupMember.SELECT"

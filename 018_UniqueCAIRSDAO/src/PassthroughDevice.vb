@@ -9,7 +9,21 @@ Imports System.Text
 
 Public Class PassthroughDevice : Inherits DAOBase
     Private Shared m_actionClass As Common.Actions.PassthroughDevice
-    Private Shared m_sshClient As SSHConsole
+    ''' <summary>Each client session's open console, by the session's GUID, which its requests carry.</summary>
+    Private Shared m_sshClients As New System.Collections.Concurrent.ConcurrentDictionary(Of Guid, SSHConsole)
+    Private m_sessionGuid As Guid
+
+    ''' <summary>The console of the session whose request this is; Nothing removes it.</summary>
+    Private Property m_sshClient As SSHConsole
+        Get
+            Dim console As SSHConsole = Nothing
+            m_sshClients.TryGetValue(m_sessionGuid, console)
+            Return console
+        End Get
+        Set(value As SSHConsole)
+            If value Is Nothing Then m_sshClients.TryRemove(m_sessionGuid, Nothing) Else m_sshClients(m_sessionGuid) = value
+        End Set
+    End Property
 
     Public Sub New()
         MyBase.New(Settings())
@@ -27,6 +41,7 @@ Public Class PassthroughDevice : Inherits DAOBase
     End Function
 
     Protected Overrides Sub ManageCustomActionKey(p_modelState As Utilities.ModelState)
+        m_sessionGuid = p_modelState.SessionGuid
         Select Case p_modelState.ActionKey
             Case m_actionClass.RetrieveSettingsKey
                 DoRetrieveSettings(p_modelState)

@@ -397,7 +397,8 @@ Public Class PortalCurrentCharges
     '******************************
     Dim parentGroup As New Search.Group(Search.SearchOperator.[AND])
     parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "=", billFromDate, DbType.DateTime))
-    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "=", billToDate, DbType.DateTime))
+    ' The view has no end date column: the period's start must lie on or before the given end.
+    parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(View.PortalTCOPreviousCharge.Fields.Bill_From_Date), "<=", billToDate, DbType.DateTime))
     parentGroup.AddItemToSearch(New Search.Item(chargesView.Fn(chargesView.Fields.SubscriberGUID), "=", subscriberGuid, DbType.Guid))
     cmdBuilder.AddWhereClauseFromSearchGroup(parentGroup)
 

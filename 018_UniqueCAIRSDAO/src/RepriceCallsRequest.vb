@@ -268,19 +268,19 @@ Public Class RepriceCallsRequest
 
             Property CallPricingGroupGUID As Guid
                 Get
-                    Return DirectCast(DirectCast(m_dbCmd.Parameters.Item(0), IDataParameter).Value, Guid)
+                    Return DirectCast(DirectCast(m_dbCmd.Parameters.Item(1), IDataParameter).Value, Guid)
                 End Get
                 Set(ByVal value As Guid)
-                    DirectCast(m_dbCmd.Parameters.Item(0), IDataParameter).Value = value
+                    DirectCast(m_dbCmd.Parameters.Item(1), IDataParameter).Value = value
                 End Set
             End Property
 
             Property CallTypeGUID As Guid
                 Get
-                    Return DirectCast(DirectCast(m_dbCmd.Parameters.Item(1), IDataParameter).Value, Guid)
+                    Return DirectCast(DirectCast(m_dbCmd.Parameters.Item(0), IDataParameter).Value, Guid)
                 End Get
                 Set(ByVal value As Guid)
-                    DirectCast(m_dbCmd.Parameters.Item(1), IDataParameter).Value = value
+                    DirectCast(m_dbCmd.Parameters.Item(0), IDataParameter).Value = value
                 End Set
             End Property
 
@@ -1015,7 +1015,7 @@ Public Class RepriceCallsRequest
 
         ''' <summary>
         ''' The properties map to parameters in the order they were added: Cost 0,
-        ''' Foreign_Currency_Cost 1, Country 2, State 3, City 4, Is_Priced 5 and the call record
+        ''' Foreign_Currency 1, Country 2, State 3, City 4, Is_Priced 5 and the call record
         ''' GUID 6.
         ''' </summary>
         Public Class UpdateCallRecordCommand
@@ -1033,8 +1033,8 @@ Public Class RepriceCallsRequest
                 DAOBuilder.AddRawSQLText("UPDATE CallRecord SET ")
                 DAOBuilder.AddRawSQLText(Schema.CallRecord.Fields.Cost.ToString & "=")
                 DAOBuilder.AddSQLParameter(Schema.CallRecord.Fields.Cost.ToString, 1, DbType.Decimal)
-                DAOBuilder.AddRawSQLText("," & Schema.CallRecord.Fields.Foreign_Currency_Cost.ToString & "=")
-                DAOBuilder.AddSQLParameter(Schema.CallRecord.Fields.Foreign_Currency_Cost.ToString, 1, DbType.Decimal)
+                DAOBuilder.AddRawSQLText("," & Schema.CallRecord.Fields.Foreign_Currency.ToString & "=")
+                DAOBuilder.AddSQLParameter(Schema.CallRecord.Fields.Foreign_Currency.ToString, 1, DbType.Decimal)
                 DAOBuilder.AddRawSQLText("," & Schema.CallRecord.Fields.Country.ToString & "=")
                 DAOBuilder.AddSQLParameter(Schema.CallRecord.Fields.Country.ToString, String.Empty, DbType.String)
                 DAOBuilder.AddRawSQLText("," & Schema.CallRecord.Fields.State.ToString & "=")

@@ -95,7 +95,7 @@ Public Class SwitchFeatureExport
 			' The selects below fill the dataset stored under "DataSet", so it must be swapped to
 			' this feature's dataset before they run.
 			p_modelState.HashTable("DataSet") = dsThisFeature
-			Dim featurecodeGUID As Guid = GuidHelper.ObjectToGuid(dr(schSFCodeView.Fn(SwitchFeatureByType.Fields.GUID)))
+			Dim featurecodeGUID As Guid = GuidHelper.ObjectToGuid(dr(schSFCodeView.Fn(SwitchFeatureByType.Fields.FeatureCodeGUID)))
 
 
 			' Find the Real feature GUID.  The old process relied on the FC and SFC records matching in
@@ -149,7 +149,7 @@ Public Class SwitchFeatureExport
 
 			' feature code - custom field							
 			Dim schSwitchFeatureCustomField As New Common.Schema.SwitchFeatureCodeCustomField
-			Dim cfSearchString As New Search.Item(schSwitchFeatureCustomField.Fn(Common.Schema.SwitchFeatureCodeCustomField.Fields.SwitchFeatureCodeGUID), "=", featurecodeGUID, DbType.Guid)
+			Dim cfSearchString As New Search.Item(schSwitchFeatureCustomField.Fn(Common.Schema.SwitchFeatureCodeCustomField.Fields.CodeGUID), "=", featurecodeGUID, DbType.Guid)
 
 			Me.DoSelectWithoutDisplay(p_modelState, schSwitchFeatureCustomField.TableName, cfSearchString, True)
 			' get the lists
@@ -177,7 +177,7 @@ Public Class SwitchFeatureExport
 
 	Private Sub DoFeatureExport_GetCustomFieldLists(ByVal p_schSwitchFeatureCustomField As Common.Schema.SwitchFeatureCodeCustomField, ByVal p_schSwitchFeatureCustomFieldlist As SwitchFeatureCodeCustomFieldList, ByRef p_tempModelState As ModelState, ByVal p_MainGUID As Guid)
 		Dim dtCF As DataTable = DirectCast(p_tempModelState.HashTable("DataSet"), DataSet).Tables(p_schSwitchFeatureCustomField.TableName)
-		Dim listGUIDColumnName As String = p_schSwitchFeatureCustomFieldlist.Fn(SwitchFeatureCodeCustomFieldList.Fields.GUID)
+		Dim listGUIDColumnName As String = p_schSwitchFeatureCustomFieldlist.Fn(SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID)
 		Dim customcodefieldGUIDColumnName As String = p_schSwitchFeatureCustomField.Fn(Common.Schema.SwitchFeatureCodeCustomField.Fields.GUID)
 		Dim customcodefieldGUIDColumnOrdinal As Integer = dtCF.Columns(customcodefieldGUIDColumnName).Ordinal
 		'get the field    
@@ -193,13 +193,12 @@ Public Class SwitchFeatureExport
 		Next drcf
 	End Sub
 
-	'This function is used to find the guid for a feature code when the sender guid is the section guid, 
-	'additionally as a safegard for older databases the feature code record will be returned if found
+	'This function is used to find the guid of the feature that a feature code belongs to
 
 	Private Function DoFeatureExport_GetFeatureGUID(ByVal p_SFCGUID As Guid) As Guid
 		Dim schSFC As New Common.Schema.SwitchFeatureCode
 		' An empty GUID here stops the export at the check in DoFeatureExport.
-		Return GuidHelper.ObjectToGuid(MyBase.ExecuteScalarByRecord(schSFC.TableName, schSFC.Fn(Common.Schema.SwitchFeatureCode.Fields.GUID), p_SFCGUID, "GUID"))
+		Return GuidHelper.ObjectToGuid(MyBase.ExecuteScalarByRecord(schSFC.TableName, schSFC.Fn(Common.Schema.SwitchFeatureCode.Fields.Feature_GUID), p_SFCGUID, "GUID"))
 	End Function
 
 	Private Sub GetCustomCodeFieldList(ByVal p_schSwitchFeatureCustomFieldlist As SwitchFeatureCodeCustomFieldList, ByVal CustomCodeFieldGUID As Guid, ByVal dtCustomCodeFieldList As DataTable)
@@ -215,7 +214,7 @@ Public Class SwitchFeatureExport
 		cb.AddRawSQLText("SELECT * ")
 		cb.AddRawSQLText(" FROM " & p_schSwitchFeatureCustomFieldlist.TableName)
 		cb.AddRawSQLText(" WHERE ")
-		cb.AddSQLExpression(p_schSwitchFeatureCustomFieldlist.Fn(SwitchFeatureCodeCustomFieldList.Fields.SwitchFeatureCodeCustomFieldGUID), "=", CustomCodeFieldGUID, DbType.Guid)
+		cb.AddSQLExpression(p_schSwitchFeatureCustomFieldlist.Fn(SwitchFeatureCodeCustomFieldList.Fields.CodeFieldGUID), "=", CustomCodeFieldGUID, DbType.Guid)
 
 		da.SelectCommand = cb.BuildDbCommand()
 		da.SelectCommand.Connection = cn

@@ -637,14 +637,14 @@ Public Class SwitchRequest
       End Select
       'get parameters for the chosen script
       Dim scriptParamRows() As DataRow =
-        scriptParameterTable.Select(schma.Fn(Schema.SwitchScriptParameter.Fields.SwitchScriptGUID) & "= '" & script.ToString & "'")
+        scriptParameterTable.Select(schma.Fn(Schema.SwitchScriptParameter.Fields.ScriptGUID) & "= '" & script.ToString & "'")
 
       For Each paramRow As DataRow In scriptParamRows
 
         ' A script parameter maps to the control table column whose name equals its
-        ' relatedFieldGuid. Parameters with no such column are skipped.
+        ' RelatedCAIRSField. Parameters with no such column are skipped.
         Dim scriptDatacolumn As DataColumn =
-        dtControl.Columns(paramRow.Item(schma.Fn(Schema.SwitchScriptParameter.Fields.relatedFieldGuid)).ToString)
+        dtControl.Columns(paramRow.Item(schma.Fn(Schema.SwitchScriptParameter.Fields.RelatedCAIRSField)).ToString)
 
         If scriptDatacolumn Is Nothing Then
           Continue For
@@ -689,7 +689,7 @@ Public Class SwitchRequest
           ' saved for an earlier script are not inserted again; only rows added for this script
           ' are.
           Dim paramsIsSuccess = Add_Params(dtPrams)
-          p_modelState.HashTable.Add("ReturnValue", paramsIsSuccess And encompassingIsSuccess)
+          p_modelState.HashTable("ReturnValue") = paramsIsSuccess And encompassingIsSuccess
           ' Result reflects the last script only; an exception for an earlier script is
           ' overwritten by a later success.
           Result = True

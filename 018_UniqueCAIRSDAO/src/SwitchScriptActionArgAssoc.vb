@@ -64,20 +64,20 @@ Public Class SwitchScriptActionArgAssoc
         Dim switchScriptGUID As Guid = CType(p_modelState.HashTable("GUID"), Guid)
         Dim performUpdate As Boolean = False
         For Each dr As DataRow In dt_scriptParameters.Rows
-            Dim argName As String = CStr(dr(schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.Argument)))
+            Dim argName As String = CStr(dr(schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name)))
             ' Arguments are matched to parameters by name only.
-            Dim drArg() As DataRow = dt_ScriptArgs.Select(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.ArgName) + "='" + argName + "'")
+            Dim drArg() As DataRow = dt_ScriptArgs.Select(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.Parameter_Name) + "='" + argName + "'")
             If drArg.Length < 1 Then
                 performUpdate = True
-                Dim argValue As Object = dr(schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.Value))
+                Dim sortPosition As Object = dr(schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.SortPosition))
                 ' the arg is not in the table, so add it.
                 Dim drScriptArg As DataRow = dt_ScriptArgs.NewRow
                 ' Every added row gets a new GUID of its own.
-                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchGUID)) = Guid.NewGuid
-                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchScriptActionRDORDO_GUID)) = switchScriptGUID
-                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchScriptActionArg_asGUID)) = ScriptGUID
-                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.ArgName)) = argName
-                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.Sequence)) = argValue
+                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.GUID)) = Guid.NewGuid
+                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SwitchScriptActnAssocGUID)) = switchScriptGUID
+                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.ScriptGUID)) = ScriptGUID
+                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.Parameter_Name)) = argName
+                drScriptArg(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.SortPosition)) = sortPosition
                 dt_ScriptArgs.Rows.Add(drScriptArg)
             End If
         Next
@@ -86,10 +86,10 @@ Public Class SwitchScriptActionArgAssoc
             ' Runs from the last row down, because deleting a newly added row removes it from the
             ' collection and would shift the indices still to come.
             With dt_ScriptArgs.Rows(idx)
-                Dim argName As String = CStr(.Item(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.ArgName)))
+                Dim argName As String = CStr(.Item(argsSchema.Fn(View.SwitchScriptArgsToParameters.Fields.Parameter_Name)))
 
                 Dim sourceInStore() As DataRow = dt_scriptParameters.Select( _
-                    schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.Argument) + "='" + argName + "'")
+                    schemaParameters.Fn(Schema.SwitchScriptParameter.Fields.Parameter_Name) + "='" + argName + "'")
                 ' IF the Source does not have this item, remove it.
                 If sourceInStore.Length < 1 Then
                     performUpdate = True

@@ -73,7 +73,7 @@ Public Class TerminalFrame
     End Sub
 
     Friend Function FrameInUse(ByVal frameGuid As Guid, ByVal p_daoHelper As DAOHelper) As Boolean
-        Return RecordInUse(p_daoHelper, frameGuid, "ConnectionMultiple", Common.Schema.ConnectionMultiple.Fields.REF_TerminalFrame.ToString)
+        Return RecordInUse(p_daoHelper, frameGuid, "ConnectionMultiple", Common.Schema.ConnectionMultiple.Fields.FrameGUID.ToString)
     End Function
 
 End Class

@@ -160,7 +160,7 @@ namespace SqlServerStandIn
                 {
                     case "42P01": return new TdsException(208, "Invalid object name '" + Quoted(m) + "'.");
                     case "42703": return new TdsException(207, "Invalid column name '" + Quoted(m) + "'.");
-                    case "23505": return new TdsException(2627, "Violation of UNIQUE KEY constraint '" + pe.ConstraintName + "'. Cannot insert duplicate key. " + pe.Detail, 14);
+                    case "23505": return new TdsException(2627, "Violation of UNIQUE KEY constraint '" + pe.ConstraintName + "'. Cannot insert duplicate key in object 'dbo." + pe.TableName + "'. " + pe.Detail, 14);
                     case "23503": return new TdsException(547, "The statement conflicted with the FOREIGN KEY constraint \"" + pe.ConstraintName + "\". " + pe.Detail);
                     case "23502": return new TdsException(515, "Cannot insert the value NULL into column '" + pe.ColumnName + "', table '" + pe.TableName + "'; column does not allow nulls.");
                     case "TD701": return new TdsException(3701, m, 11);
